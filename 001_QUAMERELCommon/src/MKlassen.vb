@@ -1392,6 +1392,8 @@ Public Module MKlassen
         Ausgeschaltet = 1
         zurZeitKeineInfos = 2
         Eingeschaltet = 3
+        Eingeloggt = 4
+        Aufgeweckt = 5
     End Enum
 
     Public Enum EHäufigkeit As Integer
@@ -1451,6 +1453,7 @@ Public Module MKlassen
     Public Enum eVersion As Integer
         Standard = 0
         Trail = 1
+        Beta = 2
     End Enum
 
     ''' <summary>

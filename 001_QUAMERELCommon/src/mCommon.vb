@@ -12,6 +12,7 @@ Public Module mCommon
     ''' The order matters, because callers compare with "&gt; Normal" and "= Ausführlich".
     ''' </summary>
     Public Enum eLoglevel As Integer
+        Niemals = -1
         Normal
         Mittel
         Ausführlich

@@ -110,7 +110,7 @@ Public Module mDatenbank
 
             ' Every failure is logged, whether or not a message box was shown. For unclassified
             ' errors fehlerString is empty, so the log shows "()".
-            SchreibeLogDatei("Lesen der MACs aus der Datenbank (" & fehlerString & "):" & ex.ToString, ELogÜberschrift.Datenbank)
+            SchreibeLogDatei("Lesen der MACs aus der Datenbank (" & fehlerString & "):" & ex.ToString, ELogÜberschrift.Fehler)
             conn.Close()
             ' Returns 0 for unclassified failures. MatcheMACundComputer stops only on -1, so after
             ' a 0 it carries on with whatever rows were filled.
@@ -137,7 +137,7 @@ Public Module mDatenbank
             SQLdata.Fill(ErgebnisTabelle)
             conn.Close()
         Catch ex As Exception
-            SchreibeLogDatei("FrageInDatenbankNachBetriebssystem: " & ex.ToString, ELogÜberschrift.Datenbank)
+            SchreibeLogDatei("FrageInDatenbankNachBetriebssystem: " & ex.ToString, ELogÜberschrift.Fehler)
             conn.Close()
         End Try
     End Sub
@@ -174,7 +174,7 @@ Public Module mDatenbank
                 'möglicherweise hängt die DB
                 errorZahl = -1
             End If
-            SchreibeLogDatei("Schreiben der MAC in die Datenbank " & ex.ToString, ELogÜberschrift.Datenbank)
+            SchreibeLogDatei("Schreiben der MAC in die Datenbank " & ex.ToString, ELogÜberschrift.Fehler)
             conn.Close()
             Return errorZahl
         End Try
@@ -209,7 +209,7 @@ Public Module mDatenbank
 
             conn.Dispose()
         Catch ex As Exception
-            SchreibeLogDatei("Schreiben der Betriebssysteminfos in die Datenbank (" & PCName & "):" & ex.ToString, ELogÜberschrift.Datenbank)
+            SchreibeLogDatei("Schreiben der Betriebssysteminfos in die Datenbank (" & PCName & "):" & ex.ToString, ELogÜberschrift.Fehler)
             conn.Close()
         End Try
 
@@ -247,11 +247,11 @@ Public Module mDatenbank
                 SchreibeMACinDB(PCName, macText)
             End If
         Catch ex As Exception
-            SchreibeLogDatei("Updaten der MAC in der Datenbank " & PCName & " :" & ex.ToString, ELogÜberschrift.Datenbank)
+            SchreibeLogDatei("Updaten der MAC in der Datenbank " & PCName & " :" & ex.ToString, ELogÜberschrift.Fehler)
             ' The check is on the English message text. The permissions of the database files are
             ' changed, but the failed update is not repeated here.
             If ex.ToString.Contains("because the database is read-only") Then
-                SchreibeLogDatei("Ändere Dateizugriff für Datenbank", ELogÜberschrift.Information)
+                SchreibeLogDatei("Ändere Dateizugriff für Datenbank", ELogÜberschrift.Info)
                 SchreibeBerechtigungenFürDatenbank()
             End If
             conn.Close()
@@ -287,7 +287,7 @@ Public Module mDatenbank
             conn.Dispose()
 
         Catch ex As Exception
-            SchreibeLogDatei("Updaten der Betriebsystem-Infos in der Datenbank " & ex.ToString, ELogÜberschrift.Datenbank)
+            SchreibeLogDatei("Updaten der Betriebsystem-Infos in der Datenbank " & ex.ToString, ELogÜberschrift.Fehler)
             conn.Close()
         End Try
     End Sub
@@ -310,10 +310,10 @@ Public Module mDatenbank
                     ' Item(1) is the MAC column, given the SELECT order in
                     ' FrageInDatenbankNachMAC.
                     reading.NetzwerkInfo.AddMACsAlsCsv(line.Item(1).ToString, gMACAddressFilter)
-                    reading.Status = EComputerStatus.Powered
+                    reading.Status = EComputerStatus.zurZeitKeineInfos
                 Next
             Catch ex As Exception
-                SchreibeLogDatei("MatcheMACundComputer: " & ex.ToString, ELogÜberschrift.Datenbank)
+                SchreibeLogDatei("MatcheMACundComputer: " & ex.ToString, ELogÜberschrift.Fehler)
             End Try
         Next
         Return 1
@@ -353,7 +353,7 @@ Public Module mDatenbank
 
                 Next
             Catch ex As Exception
-                SchreibeLogDatei("MatcheBetriebssystemUndComputer: " & ex.ToString, ELogÜberschrift.Datenbank)
+                SchreibeLogDatei("MatcheBetriebssystemUndComputer: " & ex.ToString, ELogÜberschrift.Fehler)
             End Try
         Next
     End Sub
@@ -418,7 +418,7 @@ Public Module mDatenbank
                 End If
 
             Catch ex As Exception
-                SchreibeLogDatei("MatcheHardwareUndComputer: " & ex.ToString, ELogÜberschrift.Datenbank)
+                SchreibeLogDatei("MatcheHardwareUndComputer: " & ex.ToString, ELogÜberschrift.Fehler)
             End Try
         Next
     End Sub
@@ -465,14 +465,14 @@ Public Module mDatenbank
 
             Catch ex As Exception
                 MsgBox("Fehler beim leeren der Datenbank" & ex.ToString, vbInformation, gtxtÜberschriftMsgBox)
-                SchreibeLogDatei("Leeren der Datenbank " & ex.ToString, ELogÜberschrift.Datenbank)
+                SchreibeLogDatei("Leeren der Datenbank " & ex.ToString, ELogÜberschrift.Fehler)
                 conn.Close()
             End Try
 
             'Alle Computer durchlaufen und den PC hochzählen, aufzeichnungen zurücksetzen
             For Each meinComputer As cComputer In imeineComputer
                 meinComputer.NetzwerkInfo.ClearMac()
-                meinComputer.Status = EComputerStatus.Undefined
+                meinComputer.Status = EComputerStatus.nochNieKontaktiert
             Next
 
         End If
@@ -499,7 +499,7 @@ Public Module mDatenbank
 
         Catch ex As Exception
             MsgBox("Fehler beim löschen des Computers: " & ex.ToString, vbInformation, gtxtÜberschriftMsgBox)
-            SchreibeLogDatei("Löschen eines Computers aus der Computertabelle " & ex.ToString, ELogÜberschrift.Datenbank)
+            SchreibeLogDatei("Löschen eines Computers aus der Computertabelle " & ex.ToString, ELogÜberschrift.Fehler)
             conn.Close()
 
         End Try
@@ -512,7 +512,7 @@ Public Module mDatenbank
             cmd.ExecuteNonQuery()
             cmd.Connection.Close()
         Catch ex As Exception
-            SchreibeLogDatei("Löschen eines Computers aus der Betriebssystemtabelle " & ex.ToString, ELogÜberschrift.Datenbank)
+            SchreibeLogDatei("Löschen eines Computers aus der Betriebssystemtabelle " & ex.ToString, ELogÜberschrift.Fehler)
             conn.Close()
 
         End Try
@@ -526,7 +526,7 @@ Public Module mDatenbank
             cmd.ExecuteNonQuery()
             cmd.Connection.Close()
         Catch ex As Exception
-            SchreibeLogDatei("Computers aus der Softwaretabelle " & ex.ToString, ELogÜberschrift.Datenbank)
+            SchreibeLogDatei("Computers aus der Softwaretabelle " & ex.ToString, ELogÜberschrift.Fehler)
             conn.Close()
 
         End Try
@@ -540,7 +540,7 @@ Public Module mDatenbank
             cmd.ExecuteNonQuery()
             cmd.Connection.Close()
         Catch ex As Exception
-            SchreibeLogDatei("Löschen eines Computers aus der Softwaretabelle " & ex.ToString, ELogÜberschrift.Datenbank)
+            SchreibeLogDatei("Löschen eines Computers aus der Softwaretabelle " & ex.ToString, ELogÜberschrift.Fehler)
             conn.Close()
 
         End Try
@@ -558,7 +558,7 @@ Public Module mDatenbank
                 cmd.ExecuteNonQuery()
                 cmd.Connection.Close()
             Catch ex As Exception
-                SchreibeLogDatei("Löschen eines Computers aus der  Prozessortabelle " & ex.ToString, ELogÜberschrift.Datenbank)
+                SchreibeLogDatei("Löschen eines Computers aus der  Prozessortabelle " & ex.ToString, ELogÜberschrift.Fehler)
                 conn.Close()
 
             End Try
@@ -572,7 +572,7 @@ Public Module mDatenbank
                 cmd.ExecuteNonQuery()
                 cmd.Connection.Close()
             Catch ex As Exception
-                SchreibeLogDatei("Löschen eines Computers aus der Diskstabelle " & ex.ToString, ELogÜberschrift.Datenbank)
+                SchreibeLogDatei("Löschen eines Computers aus der Diskstabelle " & ex.ToString, ELogÜberschrift.Fehler)
                 conn.Close()
 
             End Try
@@ -587,7 +587,7 @@ Public Module mDatenbank
             cmd.ExecuteNonQuery()
             cmd.Connection.Close()
         Catch ex As Exception
-            SchreibeLogDatei("Löschen des Computers aus der Datenbank " & ex.ToString, ELogÜberschrift.Datenbank)
+            SchreibeLogDatei("Löschen des Computers aus der Datenbank " & ex.ToString, ELogÜberschrift.Fehler)
             conn.Close()
 
         End Try
@@ -601,7 +601,7 @@ Public Module mDatenbank
             cmd.ExecuteNonQuery()
             cmd.Connection.Close()
         Catch ex As Exception
-            SchreibeLogDatei("Löschen des Computers aus der Datenbank " & ex.ToString, ELogÜberschrift.Datenbank)
+            SchreibeLogDatei("Löschen des Computers aus der Datenbank " & ex.ToString, ELogÜberschrift.Fehler)
             conn.Close()
 
         End Try
@@ -645,7 +645,7 @@ Public Module mDatenbank
             UpdateProzessorInDatenbank(HardwareID, meinComputer.Hardware)
         Catch ex As Exception
 
-            SchreibeLogDatei("Schreiben der Hardware in die Datenbank " & ex.ToString, ELogÜberschrift.Datenbank)
+            SchreibeLogDatei("Schreiben der Hardware in die Datenbank " & ex.ToString, ELogÜberschrift.Fehler)
             conn.Close()
         End Try
 
@@ -691,7 +691,7 @@ Public Module mDatenbank
             UpdateProzessorInDatenbank(HardwareID, meinComputer.Hardware)
         Catch ex As Exception
 
-            SchreibeLogDatei("Update der Hardware in der Datenbank " & ex.ToString, ELogÜberschrift.Datenbank)
+            SchreibeLogDatei("Update der Hardware in der Datenbank " & ex.ToString, ELogÜberschrift.Fehler)
             conn.Close()
         End Try
 
@@ -713,7 +713,7 @@ Public Module mDatenbank
             cmd.ExecuteNonQuery()
             cmd.Connection.Close()
         Catch ex As Exception
-            SchreibeLogDatei("Löschen der alten Disks aus der Datenbank " & ex.ToString, ELogÜberschrift.Datenbank)
+            SchreibeLogDatei("Löschen der alten Disks aus der Datenbank " & ex.ToString, ELogÜberschrift.Fehler)
             conn.Close()
 
         End Try
@@ -734,7 +734,7 @@ Public Module mDatenbank
                 cmd.Connection.Close()
             Catch ex As Exception
 
-                SchreibeLogDatei("Schreiben der Disks in die Datenbank :" & ex.ToString & vbCrLf & item.display, ELogÜberschrift.Datenbank)
+                SchreibeLogDatei("Schreiben der Disks in die Datenbank :" & ex.ToString & vbCrLf & item.display, ELogÜberschrift.Fehler)
                 conn.Close()
             End Try
         Next
@@ -752,7 +752,7 @@ Public Module mDatenbank
             cmd.ExecuteNonQuery()
             cmd.Connection.Close()
         Catch ex As Exception
-            SchreibeLogDatei("Löschen des alten Prozessors aus der Datenbank " & ex.ToString, ELogÜberschrift.Datenbank)
+            SchreibeLogDatei("Löschen des alten Prozessors aus der Datenbank " & ex.ToString, ELogÜberschrift.Fehler)
             conn.Close()
 
         End Try
@@ -773,7 +773,7 @@ Public Module mDatenbank
                 cmd.Connection.Close()
             Catch ex As Exception
 
-                SchreibeLogDatei("Schreiben der Prozessoren in die Datenbank " & ex.ToString, ELogÜberschrift.Datenbank)
+                SchreibeLogDatei("Schreiben der Prozessoren in die Datenbank " & ex.ToString, ELogÜberschrift.Fehler)
                 conn.Close()
             End Try
         Next
@@ -815,7 +815,7 @@ Public Module mDatenbank
             conn.Close()
         Catch ex As Exception
 
-            SchreibeLogDatei("Lesen der Hardware aus der Datenbank " & ex.ToString, ELogÜberschrift.Datenbank)
+            SchreibeLogDatei("Lesen der Hardware aus der Datenbank " & ex.ToString, ELogÜberschrift.Fehler)
             conn.Close()
         End Try
     End Sub
@@ -859,7 +859,7 @@ Public Module mDatenbank
             End If
             Return 0
         Catch ex As Exception
-            SchreibeLogDatei("Lesen aus der HardwareID aus der Datenbank " & ex.ToString, ELogÜberschrift.Datenbank)
+            SchreibeLogDatei("Lesen aus der HardwareID aus der Datenbank " & ex.ToString, ELogÜberschrift.Fehler)
             Return -1
         End Try
 
@@ -885,7 +885,7 @@ Public Module mDatenbank
             cmd.Connection.Close()
 
         Catch ex As Exception
-            SchreibeLogDatei("Löschen der alten Software aus der Datenbank " & ex.ToString, ELogÜberschrift.Datenbank)
+            SchreibeLogDatei("Löschen der alten Software aus der Datenbank " & ex.ToString, ELogÜberschrift.Fehler)
             conn.Close()
 
         End Try
@@ -900,7 +900,7 @@ Public Module mDatenbank
             cmd.Connection.Close()
 
         Catch ex As Exception
-            SchreibeLogDatei("Löschen der alten Software (Datum) aus der Datenbank " & ex.ToString, ELogÜberschrift.Datenbank)
+            SchreibeLogDatei("Löschen der alten Software (Datum) aus der Datenbank " & ex.ToString, ELogÜberschrift.Fehler)
             conn.Close()
 
         End Try
@@ -927,7 +927,7 @@ Public Module mDatenbank
 
         Catch ex As Exception
 
-            SchreibeLogDatei("Schreiben der Software in die Datenbank " & ex.ToString, ELogÜberschrift.Datenbank)
+            SchreibeLogDatei("Schreiben der Software in die Datenbank " & ex.ToString, ELogÜberschrift.Fehler)
             conn.Close()
         End Try
         'Das Datum auf den aktuellen Tag schreiben. Auch die halben Tage fallen heraus
@@ -943,7 +943,7 @@ Public Module mDatenbank
 
         Catch ex As Exception
 
-            SchreibeLogDatei("Schreiben des Softwaredatums in die Datenbank " & ex.ToString, ELogÜberschrift.Datenbank)
+            SchreibeLogDatei("Schreiben des Softwaredatums in die Datenbank " & ex.ToString, ELogÜberschrift.Fehler)
             conn.Close()
         End Try
     End Sub
@@ -975,7 +975,7 @@ Public Module mDatenbank
             End Try
 
         Catch ex As Exception
-            SchreibeLogDatei("Lesen der Notizen aus der Datenbank " & ex.ToString, ELogÜberschrift.Datenbank)
+            SchreibeLogDatei("Lesen der Notizen aus der Datenbank " & ex.ToString, ELogÜberschrift.Fehler)
             conn.Close()
             Return ""
 
@@ -1013,7 +1013,7 @@ Public Module mDatenbank
             End Try
 
         Catch ex As Exception
-            SchreibeLogDatei("Suchen von Notizen in der Datenbank " & ex.ToString, ELogÜberschrift.Datenbank)
+            SchreibeLogDatei("Suchen von Notizen in der Datenbank " & ex.ToString, ELogÜberschrift.Fehler)
             conn.Close()
             Return Nothing
 
@@ -1051,7 +1051,7 @@ Public Module mDatenbank
             End Try
 
         Catch ex As Exception
-            SchreibeLogDatei("Lesen des Softwaredatums aus der Datenbank " & ex.ToString, ELogÜberschrift.Datenbank)
+            SchreibeLogDatei("Lesen des Softwaredatums aus der Datenbank " & ex.ToString, ELogÜberschrift.Fehler)
             conn.Close()
             Return ""
 
@@ -1090,7 +1090,7 @@ Public Module mDatenbank
             conn.Dispose()
 
         Catch ex As Exception
-            SchreibeLogDatei("Schreiben der Notizen in die Datenbank " & ex.ToString, ELogÜberschrift.Datenbank)
+            SchreibeLogDatei("Schreiben der Notizen in die Datenbank " & ex.ToString, ELogÜberschrift.Fehler)
             conn.Close()
         End Try
 
@@ -1098,25 +1098,22 @@ Public Module mDatenbank
 
 
     ''' <summary>
-    ''' Returns 2 when every statement ran, 1 when the error text contains 0x80040E21, and 0 for
+    ''' Returns 2 when every statement ran, 1 when the table already exists (0x80040E21, SQL error 2714), and 0 for
     ''' other failures. The statements run in order, and the first failure stops the rest.
     ''' </summary>
     Public Function OLE_ErweitereDatenbankSchemaVxx() As Integer
-        Dim conn As New OleDbConnection
-        Dim SQLdata As New OleDbDataAdapter
-        Dim cmd As New OleDbCommand
+        Dim conn As New SqlConnection
+        Dim SQLdata As New SqlDataAdapter
+        Dim cmd As New SqlCommand
         Dim ds As New DataTable
         Try
-            cmd.CommandText = "Create Table  Betriebssystem (Computername char(30), KlartextName char(70) ,Version char(15), ServicePackMajor char(5), ServicePackMinor char(5), OsArchitectutre char(15), InstallDate date,Datum date, primary key(Computername))"
-            cmd.ExecuteNonQuery()
-            SchreibeLogDatei("Date die Datenbank auf das Schema 4.4 ab", ELogÜberschrift.Information)
             conn.ConnectionString = gConnectionString
             cmd.Connection = conn
             conn.Open()
-            'Spalten erweitern 
-            'Betriebssystem
-            cmd.CommandText = "Alter Table  Betriebssystem Add installdate date"
+            cmd.CommandText = "Create Table  Betriebssystem (Computername char(30), KlartextName char(70) ,Version char(15), ServicePackMajor char(5), ServicePackMinor char(5), OsArchitectutre char(15), InstallDate date,Datum date, primary key(Computername))"
             cmd.ExecuteNonQuery()
+            SchreibeLogDatei("Date die Datenbank auf das Schema 4.4 ab", ELogÜberschrift.Info)
+            'Spalten erweitern 
             'Hardware
             cmd.CommandText = "Alter Table  Hardware Add Hersteller char(30)"
             cmd.ExecuteNonQuery()
@@ -1133,14 +1130,14 @@ Public Module mDatenbank
             Return 2
         Catch ex As Exception
             Dim rc As Integer
-            If ex.ToString.Contains("0x80040E21") Then
+            If ex.ToString.Contains("0x80040E21") OrElse (TypeOf ex Is SqlException AndAlso CType(ex, SqlException).Number = 2714) Then
                 SchreibeLogDatei("Datenbank hat bereits das Schema 4.4", ELogÜberschrift.Warnung)
                 rc = 1
             Else
                 ' The command that failed is logged together with the exception.
                 SchreibeLogDatei("Erweitern der Datenbank auf Schema 4.4" & vbCrLf & _
                                  "  Command: " & cmd.CommandText & vbCrLf & _
-                                 "  " & ex.ToString, ELogÜberschrift.Datenbank)
+                                 "  " & ex.ToString, ELogÜberschrift.Fehler)
                 rc = 0
             End If
             conn.Close()
@@ -1157,7 +1154,7 @@ Public Module mDatenbank
     Public Sub SchreibeBerechtigungenFürDatenbank()
         Dim nRc As Integer = 1
         Dim strFileName As String = "C:\ProgramData\VELMENEX Software\TJs Computermanager\computer.mdf"
-        SchreibeLogDatei("Erster Start: Setze NTFS Berechtigungen für Datenbank: " & strFileName, ELogÜberschrift.Information)
+        SchreibeLogDatei("Erster Start: Setze NTFS Berechtigungen für Datenbank: " & strFileName, ELogÜberschrift.Info)
         If AddDirectorySecurity(strFileName, "jeder", FileSystemRights.Modify, AccessControlType.Allow) = 0 Then
             nRc = AddDirectorySecurity(strFileName, "everyone", FileSystemRights.Modify, AccessControlType.Allow)
         End If
@@ -1169,7 +1166,7 @@ Public Module mDatenbank
         ' nRc holds the result of the most recent "everyone" attempt only. It stays 1 when both
         ' files succeed with "jeder".
         If nRc = 0 Then
-            SchreibeLogDatei("Konnte keine Berechtigungen für die Dateien computer.mdf und computer_log.ldf setzen: " & strFileName, ELogÜberschrift.Datenbank)
+            SchreibeLogDatei("Konnte keine Berechtigungen für die Dateien computer.mdf und computer_log.ldf setzen: " & strFileName, ELogÜberschrift.Fehler)
             MsgBox("Konnte keine Berechtigungen für die Dateien computer.mdf und computer_log.ldf setzen" & vbCrLf & _
                    "Bitte geben Sie für folgende Dateien jeden Vollzugriff:" & vbCrLf & _
                    "C:\ProgramData\VELMENEX Software\TJs Computermanager\computer.mdf" & vbCrLf & _
@@ -1217,7 +1214,7 @@ Public Module mDatenbank
             Return 1
 
         Catch ex As Exception
-            SchreibeLogDatei("Setzen der NTFS Berechtigungen für Account " & Account & ": " & ex.ToString, ELogÜberschrift.Datenbank)
+            SchreibeLogDatei("Setzen der NTFS Berechtigungen für Account " & Account & ": " & ex.ToString, ELogÜberschrift.Fehler)
             Return 0
         End Try
 

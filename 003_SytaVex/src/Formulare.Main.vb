@@ -25,7 +25,7 @@ Partial Public Class frmMain
             ' there.
             RemoteStart("WINRM.cmd qc -q -force", cb.Name, 30)
             ' cmd /k and -noexit keep both windows open after the session command returns.
-            AufrufProgrammInSystemVerzeichnis("cmd", "/k ""Powershell.exe -noexit Enter-PSSession -Computername " + cb.Name + """", eProgrommAufruf.Normal)
+            AufrufProgrammInSystemVerzeichnis("cmd", "/k ""Powershell.exe -noexit Enter-PSSession -Computername " + cb.Name + """", eProgrommAufruf.System32)
         End Sub
     End Class
 

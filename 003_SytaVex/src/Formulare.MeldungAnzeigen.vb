@@ -54,7 +54,7 @@ Public Class frmMeldungAnzeigen
         link = link.Replace("file://", "")
         Try
             ' Any error while starting Notepad is ignored.
-            AufrufProgrammInSystemVerzeichnis("notepad", link, eProgrommAufruf.Normal)
+            AufrufProgrammInSystemVerzeichnis("notepad", link, eProgrommAufruf.System32)
         Catch ex As Exception
         End Try
     End Sub

@@ -44,7 +44,7 @@ Public Class frmBerichtsAuswahl
         ' Any type other than Software or Versionsbericht is worded as Hardware.
         If Berichtsart = EBerichtsart.Software Then
             txt = "Software"
-        ElseIf Berichtsart = EBerichtsart.Versionsbericht Then
+        ElseIf Berichtsart = EBerichtsart.Version Then
             txt = "Windows Version"
         Else
             txt = "Hardware"

@@ -277,7 +277,7 @@ Public Class frmAnmeldeSnapShot
             ' Fehler beim Löschen unterdrücken -- ggf. Berechtigung zu gering
         End Try
 
-        mCommon.speicherTextDatei(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\VELMENEX Software\TJs Computermanager\" & Dateiname, ÜberwachungsComputer.SaveToCSVMitDoppelUndLeerBereinigung)
+        mCommon.speicherTextDatei(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\VELMENEX Software\TJs Computermanager\" & Dateiname, ÜberwachungsComputer.SaveToCSVMitDoppelUndLeerBereinigung, mCommon.ELogÜberschrift.Keine)
 
     End Sub
 

@@ -55,7 +55,7 @@ Public Class frmEweitertesHerunterfahren
         Dim parameter As New CUebergabeParameterHerunterfahern(gZeitKonstanteFuerShutdown)
         parameter.aktionStr = "herunterfahren"
         parameter.aktionVerb = "heruntergefahren"
-        parameter.aktion = EComputerAktion.shredown
+        parameter.aktion = EComputerAktion.Shutdown
         Dim found As Integer
         Dim PlMz As String
         Dim antwort As MsgBoxResult

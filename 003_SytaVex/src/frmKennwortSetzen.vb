@@ -64,7 +64,6 @@ Public Class frmKennwortSetzen
         For Each comp As String In Me.lstComputer.Items
             Dim Kennwortgesetzt As Boolean = False
 
-            Dim config As System.Management.Automation.Runspaces.RunspaceConfiguration = System.Management.Automation.Runspaces.RunspaceConfiguration.Create()
             Dim state As System.Management.Automation.Runspaces.InitialSessionState = System.Management.Automation.Runspaces.InitialSessionState.CreateDefault
 
             ' Each computer gets its own runspace, so $user, $account and $error from one computer
@@ -78,8 +77,9 @@ Public Class frmKennwortSetzen
             cmd.Parameters.Add("-Count", 2)
             cmd.Parameters.Add("-quiet")
 
-            Dim ping = Runspace.CreatePipeline()
-            ping.Commands.Add(cmd)
+            Dim ping As System.Management.Automation.PowerShell = System.Management.Automation.PowerShell.Create()
+            ping.Runspace = Runspace
+            ping.Commands.AddCommand(cmd)
 
             SchreibeStatusleiste(ZeigeInStatusleisteAction, "Teste Verbindung zu " & comp)
             Try
@@ -98,7 +98,8 @@ Public Class frmKennwortSetzen
                                          "return $False" & vbNewLine &
                                          "}"
 
-                    Dim Pipeline3 As System.Management.Automation.Runspaces.Pipeline = Runspace.CreatePipeline()
+                    Dim Pipeline3 As System.Management.Automation.PowerShell = System.Management.Automation.PowerShell.Create()
+                    Pipeline3.Runspace = Runspace
                     Pipeline3.Commands.AddScript(Script1)
                     SchreibeStatusleiste(ZeigeInStatusleisteAction, "Überprüfe ob Benutzer " & User & " auf " & comp & " existiert")
                     Try
@@ -120,7 +121,8 @@ Public Class frmKennwortSetzen
                                              "}"
 
 
-                            Dim Pipeline4 As System.Management.Automation.Runspaces.Pipeline = Runspace.CreatePipeline()
+                            Dim Pipeline4 As System.Management.Automation.PowerShell = System.Management.Automation.PowerShell.Create()
+                            Pipeline4.Runspace = Runspace
                             Pipeline4.Commands.AddScript(Script3)
                             SchreibeStatusleiste(ZeigeInStatusleisteAction, "Setzte Kennwort von " & User & " auf " & comp)
 
@@ -148,7 +150,7 @@ Public Class frmKennwortSetzen
 
                             Catch ex As Exception
                                 txtMeldung &= comp & ": Fehler beim Setzen des Kennworts, bitte überprüfen ob das Kennwort den Anforderungen entspricht."
-                                mCommon.SchreibeLogDatei("'Kennwort setzen' (Kennwort setzen) " & comp & " Benutzer:" & User & ex.ToString & vbNewLine & FirmKennFehler)
+                                mCommon.SchreibeLogDatei("'Kennwort setzen' (Kennwort setzen) " & comp & " Benutzer:" & User & ex.ToString & vbNewLine & FirmKennFehler, mCommon.ELogÜberschrift.Fehler)
                             End Try
                         Else ' Benutzer anlegen
                             txtMeldung &= comp & ": der Benutzer war nicht vorhanden" & vbNewLine
@@ -164,7 +166,8 @@ Public Class frmKennwortSetzen
                                                 "$account.SetPassword($password)" & vbNewLine &
                                                 "$Account.SetInfo()"
 
-                            Dim Pipeline As System.Management.Automation.Runspaces.Pipeline = Runspace.CreatePipeline()
+                            Dim Pipeline As System.Management.Automation.PowerShell = System.Management.Automation.PowerShell.Create()
+                            Pipeline.Runspace = Runspace
                             Pipeline.Commands.AddScript(BenutzerAnlegenScript)
 
                             Dim FirmKennFehler As String = ""
@@ -189,20 +192,20 @@ Public Class frmKennwortSetzen
                                 Else 'Fehler beim User erstellen
                                     txtMeldung &= comp & ": Fehler beim Anlegen des Benutzers"
                                     If Not PipelineErgebnis.item(0) Is Nothing Then
-                                        mCommon.SchreibeLogDatei("'Kennwort setzen' (Benutzer anlegen) " & comp & " Benutzer:" & PipelineErgebnis.item(0).ToString)
+                                        mCommon.SchreibeLogDatei("'Kennwort setzen' (Benutzer anlegen) " & comp & " Benutzer:" & PipelineErgebnis.item(0).ToString, mCommon.ELogÜberschrift.Fehler)
                                     End If
                                 End If
 
                             Catch ex As Exception
                                 txtMeldung &= comp & ": Fehler beim Anlegen des Benutzers, bitte überprüfen ob das Kennwort den Anforderungen entspricht."
-                                mCommon.SchreibeLogDatei("'Kennwort setzen' (Benutzer anlegen) " & comp & " Benutzer:" & User & ex.ToString & vbNewLine & FirmKennFehler)
+                                mCommon.SchreibeLogDatei("'Kennwort setzen' (Benutzer anlegen) " & comp & " Benutzer:" & User & ex.ToString & vbNewLine & FirmKennFehler, mCommon.ELogÜberschrift.Fehler)
                             End Try
                             End If
                         End If
                     Catch ex As Exception
                         ' A failed user check only goes to the log. Kennwortgesetzt stays False,
                         ' so activation is skipped for this computer.
-                        mCommon.SchreibeLogDatei("'Kennwort setzen' (Überprüfung des Benutzers) " & comp & " Benutzer:" & User & ex.ToString)
+                        mCommon.SchreibeLogDatei("'Kennwort setzen' (Überprüfung des Benutzers) " & comp & " Benutzer:" & User & ex.ToString, mCommon.ELogÜberschrift.Fehler)
                     End Try
 
 
@@ -227,7 +230,8 @@ Public Class frmKennwortSetzen
                             End If
                             ScriptAktivDeaktivi = ScriptAktivDeaktivi & "$Account.SetInfo()"
 
-                            Dim Pipeline5 As System.Management.Automation.Runspaces.Pipeline = Runspace.CreatePipeline()
+                            Dim Pipeline5 As System.Management.Automation.PowerShell = System.Management.Automation.PowerShell.Create()
+                            Pipeline5.Runspace = Runspace
                             Pipeline5.Commands.AddScript(ScriptAktivDeaktivi)
                             Dim FirmKennFehler As String = ""
                             Try
@@ -241,7 +245,7 @@ Public Class frmKennwortSetzen
                                 End If
 
                             Catch ex As Exception
-                                mCommon.SchreibeLogDatei("'Kennwort setzen' (Benutzer deaktivieren/aktivieren) " & comp & " Benutzer:" & User & ex.ToString)
+                                mCommon.SchreibeLogDatei("'Kennwort setzen' (Benutzer deaktivieren/aktivieren) " & comp & " Benutzer:" & User & ex.ToString, mCommon.ELogÜberschrift.Fehler)
                                 txtMeldung &= comp & ":Fehler beim Deaktivieren bzw. Aktivieren des Benutzers"
                             End Try
                         End If
@@ -256,7 +260,7 @@ Public Class frmKennwortSetzen
             Catch ex As Exception
                 ' A failure here, including the ping, is only logged and adds no summary line for
                 ' this computer.
-                mCommon.SchreibeLogDatei("'Kennwort setzen' (Überprüfung der Verbindung):" & comp & ex.ToString)
+                mCommon.SchreibeLogDatei("'Kennwort setzen' (Überprüfung der Verbindung):" & comp & ex.ToString, mCommon.ELogÜberschrift.Fehler)
             End Try
         Next
         SchreibeStatusleiste(ZeigeInStatusleisteAction, "")

@@ -5,7 +5,6 @@ Imports System.Management.Instrumentation
 Imports System.ComponentModel
 Imports QUAMERELCommon
 Public Class frmLetzteAnmeldung
-    Dim Filter As String = "DWM-1;DWM-2;DWM-3;DWM-4;DWM-5;DWM-6;DWM-7;UMFD-0;UMFD-1;UMFD-2;UMFD-3;UMFD-4;defaultuser0"
     Public PCName As String
     Public Enum eEventLogArt
         System

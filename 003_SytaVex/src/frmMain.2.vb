@@ -57,8 +57,8 @@ Partial Public Class frmMain
                 If meinPC.NetzwerkInfo.IstMACBekannt Then
                     ' Once a MAC is known, a never-reached computer moves from unbekannt to
                     ' keineInfos.
-                    If meinPC.Status = EComputerStatus.unbekannt Then
-                        meinPC.Status = EComputerStatus.keineInfos
+                    If meinPC.Status = EComputerStatus.nochNieKontaktiert Then
+                        meinPC.Status = EComputerStatus.zurZeitKeineInfos
                     End If
                     ' Newly found MACs are written with SchreibeMACinDB. Known MACs that changed
                     ' go through UpdateMACinDB below.
@@ -236,12 +236,12 @@ Partial Public Class frmMain
                     dataG1.Rows(xx).Cells("Status").Style.ForeColor = Color.Red
                     dataG1.Rows(xx).Cells("StatusIcon").Value = My.Resources.aus
                     dataG1.Rows(xx).Cells("StatusIcon").Style.SelectionBackColor = Color.Red
-                ElseIf meinComputer.Status = EComputerStatus.unbekannt Then
+                ElseIf meinComputer.Status = EComputerStatus.nochNieKontaktiert Then
                     dataG1.Rows(xx).Cells("Computer").Style.ForeColor = Color.Gray
                     dataG1.Rows(xx).Cells("Status").Style.ForeColor = Color.Gray
                     dataG1.Rows(xx).Cells("StatusIcon").Value = My.Resources.niochnie
                     dataG1.Rows(xx).Cells("StatusIcon").Style.SelectionBackColor = SystemColors.Highlight
-                ElseIf meinComputer.Status = EComputerStatus.keineInfos Then
+                ElseIf meinComputer.Status = EComputerStatus.zurZeitKeineInfos Then
                     dataG1.Rows(xx).Cells("Computer").Style.ForeColor = Color.Black
                     dataG1.Rows(xx).Cells("Status").Style.ForeColor = Color.Black
                     dataG1.Rows(xx).Cells("StatusIcon").Value = My.Resources.keineInfos
@@ -331,9 +331,9 @@ Partial Public Class frmMain
                 rTxtComputerName.SelectionColor = Color.Green
             ElseIf meinPC.Status = EComputerStatus.ausgeschaltet Then
                 rTxtComputerName.SelectionColor = Color.Red
-            ElseIf meinPC.Status = EComputerStatus.unbekannt Then
+            ElseIf meinPC.Status = EComputerStatus.nochNieKontaktiert Then
                 rTxtComputerName.SelectionColor = Color.Gray
-            ElseIf meinPC.Status = EComputerStatus.keineInfos Then
+            ElseIf meinPC.Status = EComputerStatus.zurZeitKeineInfos Then
                 rTxtComputerName.SelectionColor = Color.Black
             End If
             rTxtComputerName.SelectionFont = New Font("Segoe UI", 11, FontStyle.Bold)
@@ -478,6 +478,13 @@ Partial Public Class frmMain
 
 #Region "Timer"
 
+    ''' <summary>
+    ''' Thread body of the status ping loop: pings one computer and sets its status.
+    ''' </summary>
+    Private Sub PingThreadRun(computerName As String)
+        meinManagement.ping(computerName, True)
+    End Sub
+
     Private Sub tmrFürPingStatusUpdate_Tick(sender As Object, e As EventArgs) Handles tmrFürPingStatusErmitteln.Tick
 
         '' geändert. der Timer soll feueren bis anzug im Programm feueert. Dann bei adruck auf Aktualisieren Status wieder neu anfangen
@@ -520,7 +527,7 @@ Partial Public Class frmMain
                     ' A slot that has never held a thread is Nothing and throws here; the Catch
                     ' then starts the first thread for that slot.
                     If PingThreads(i).IsAlive Then
-                        If gLogLevel = eLoglevel.debugging Then
+                        If gLogLevel = eLoglevel.Ausführlich Then
                             SchreibeLogDatei("tmrFürPingStatusUpdate_Tick:Normalping Thread " & i & " nicht bereit", eLogÜberschrift.Info)
                         End If
 
@@ -544,7 +551,7 @@ Partial Public Class frmMain
                 Dim meinComputerName As String = CType(IpingListe.Item(zeiger), cComputer).Name
                 Try
                     If PingThreads(i).IsAlive Then
-                        If gLogLevel = eLoglevel.debugging Then
+                        If gLogLevel = eLoglevel.Ausführlich Then
                             SchreibeLogDatei("tmrFürPingStatusUpdate_Tick: Umlaufping:Thread " & i & " nicht bereit", eLogÜberschrift.Info)
                         End If
 
@@ -587,8 +594,8 @@ Partial Public Class frmMain
     Private Sub ClickAppStatistik()
         Dim AusCount As Integer = meinManagement.ErmittleStatistik(EComputerStatus.ausgeschaltet)
         Dim einCount As Integer = meinManagement.ErmittleStatistik(EComputerStatus.eingeschaltet)
-        Dim unbekn As Integer = meinManagement.ErmittleStatistik(EComputerStatus.unbekannt)
-        Dim KeineInfos As Integer = meinManagement.ErmittleStatistik(EComputerStatus.keineInfos)
+        Dim unbekn As Integer = meinManagement.ErmittleStatistik(EComputerStatus.nochNieKontaktiert)
+        Dim KeineInfos As Integer = meinManagement.ErmittleStatistik(EComputerStatus.zurZeitKeineInfos)
         ' Example: 30 on out of 120 shows 25%. With no computers Sum is 0 and every percentage
         ' shows as NaN.
         Dim Sum As Integer = AusCount + einCount + unbekn + KeineInfos
@@ -622,7 +629,7 @@ Partial Public Class frmMain
         If e.Cancelled Then
             tmrFürBackgroundworkerMACAdresse.Start()
         Else
-            If meinManagement.ErmittleStatistik(EComputerStatus.unbekannt) > 0 Then
+            If meinManagement.ErmittleStatistik(EComputerStatus.nochNieKontaktiert) > 0 Then
                 tmrFürBackgroundworkerMACAdresse.Interval = gZeitKonstanteFürMAC * 1000
                 tmrFürBackgroundworkerMACAdresse.Start()
             End If
@@ -641,11 +648,11 @@ Partial Public Class frmMain
 #Region "Kontext Menüü"
 
     Private Sub ToolStripUndContextMenü_ShutDown_Click(sender As Object, e As EventArgs) Handles contMenüDatGrid_ItemShutdown.Click
-        HerunterfahrenAbmeldenRestarten(EComputerAktion.herunterfahren)
+        HerunterfahrenAbmeldenRestarten(EComputerAktion.Shutdown)
     End Sub
 
     Private Sub ToolStripUndContextMenü_Restart_Click(sender As Object, e As EventArgs) Handles contMenüDatGrid_ItemNeuStarten.Click
-        HerunterfahrenAbmeldenRestarten(EComputerAktion.neustarten)
+        HerunterfahrenAbmeldenRestarten(EComputerAktion.Reboot)
     End Sub
 
 

@@ -2,7 +2,6 @@ Imports System.Data.SqlClient
 Imports System.Net.Sockets
 Imports System.ServiceProcess
 Imports System.Windows.Forms.VisualStyles.VisualStyleElement
-Imports Microsoft.Reporting.WinForms
 Imports QUAMERELCommon
 Imports QUAMERELDatenbank
 Imports QUAMERELCommon.MKlassen
@@ -28,21 +27,21 @@ Partial Public Class frmMain
         gtxtMeldung = New CUebergabeParameterHerunterfahern(gZeitKonstanteFuerShutdown)
 
 
-        If aktion = EComputerAktion.Herunterfahren Then
+        If aktion = EComputerAktion.Shutdown Then
             gtxtMeldung.aktionStr = "Computer herunterfahren"
             gtxtMeldung.aktionVerb = "heruntergefahren"
             gtxtMeldung.Meldung = MeineKlassenUNDGloableVariablen.gStandardMelungHerunterfahern
-            gtxtMeldung.aktion = EComputerAktion.Herunterfahren
-        ElseIf aktion = EComputerAktion.Neustart Then
+            gtxtMeldung.aktion = EComputerAktion.Shutdown
+        ElseIf aktion = EComputerAktion.Reboot Then
             gtxtMeldung.aktionStr = "Computer neustarten"
             gtxtMeldung.aktionVerb = "neugestartet"
             gtxtMeldung.Meldung = MeineKlassenUNDGloableVariablen.gStandardMelungNeustarten
-            gtxtMeldung.aktion = EComputerAktion.Neustart
-        ElseIf aktion = EComputerAktion.Abmelden Then
+            gtxtMeldung.aktion = EComputerAktion.Reboot
+        ElseIf aktion = EComputerAktion.LogOff Then
             gtxtMeldung.aktionStr = "Benutzer abmelden"
             gtxtMeldung.aktionVerb = "Benutzer abgemeldet"
             gtxtMeldung.Meldung = MeineKlassenUNDGloableVariablen.gStandardMelungAbmelden
-            gtxtMeldung.aktion = EComputerAktion.Abmelden
+            gtxtMeldung.aktion = EComputerAktion.LogOff
 
         Else
             MsgBox("Fehler")
@@ -163,7 +162,7 @@ Partial Public Class frmMain
         Else
             For Each zeile As DataGridViewRow In dataG1.SelectedRows
                 Computer = zeile.Cells("Computer").Value
-                AufrufProgrammInSystemVerzeichnis("mstsc.exe", "-v:" + Computer.Name, eProgrommAufruf.mitWarten)
+                AufrufProgrammInSystemVerzeichnis("mstsc.exe", "-v:" + Computer.Name, eProgrommAufruf.System32)
             Next
 
         End If
@@ -177,7 +176,7 @@ Partial Public Class frmMain
         Else
             For Each zeile As DataGridViewRow In dataG1.SelectedRows
                 Computer = zeile.Cells("Computer").Value
-                AufrufProgrammInSystemVerzeichnis("mmc.exe", "compmgmt.msc /computer:" + Computer.Name, eProgrommAufruf.mitWarten)
+                AufrufProgrammInSystemVerzeichnis("mmc.exe", "compmgmt.msc /computer:" + Computer.Name, eProgrommAufruf.System32)
             Next
 
         End If
@@ -191,7 +190,7 @@ Partial Public Class frmMain
         Else
             For Each zeile As DataGridViewRow In dataG1.SelectedRows
                 Computer = zeile.Cells("Computer").Value
-                AufrufProgrammInSystemVerzeichnis("eventvwr.exe", Computer.Name, eProgrommAufruf.mitWarten)
+                AufrufProgrammInSystemVerzeichnis("eventvwr.exe", Computer.Name, eProgrommAufruf.System32)
             Next
 
         End If
@@ -206,7 +205,7 @@ Partial Public Class frmMain
             For Each zeile As DataGridViewRow In dataG1.SelectedRows
                 Computer = zeile.Cells("Computer").Value
                 ' Opens the administrative share C$ of each selected computer.
-                AufrufProgrammInSystemVerzeichnis("explorer.exe", "\\" + Computer.Name + "\C$", eProgrommAufruf.ohneWarten)
+                AufrufProgrammInSystemVerzeichnis("explorer.exe", "\\" + Computer.Name + "\C$", eProgrommAufruf.WindowsVereichnis)
             Next
 
         End If
@@ -249,7 +248,7 @@ Partial Public Class frmMain
                 If Laufwerk <> "" Then
                     ' The chosen drive letter plus "$" names the administrative share. Example: D
                     ' gives \\name\D$. An empty result skips this computer.
-                    AufrufProgrammInSystemVerzeichnis("explorer.exe", "\\" + Computer.Name + "\" + Laufwerk + "$", eProgrommAufruf.ohneWarten)
+                    AufrufProgrammInSystemVerzeichnis("explorer.exe", "\\" + Computer.Name + "\" + Laufwerk + "$", eProgrommAufruf.WindowsVereichnis)
                 End If
 
             Next
@@ -307,7 +306,7 @@ Partial Public Class frmMain
         Else
             For Each zeile As DataGridViewRow In dataG1.SelectedRows
                 Computer = zeile.Cells("Computer").Value
-                AufrufProgrammInSystemVerzeichnis("mmc.exe", "services.msc /computer:" + Computer.Name, eProgrommAufruf.mitWarten)
+                AufrufProgrammInSystemVerzeichnis("mmc.exe", "services.msc /computer:" + Computer.Name, eProgrommAufruf.System32)
             Next
 
         End If
@@ -328,7 +327,7 @@ Partial Public Class frmMain
         Dim Hardware As New cHardwareInfo
         Dim Betriebssystem As New cBetriebssystemInfo
 
-        If Berichtserstellung.Berichtsart = EBerichtsart.BerichtHardware Then
+        If Berichtserstellung.Berichtsart = EBerichtsart.Hardware Then
             Dim varDatenbankhalt As Boolean
             Dim varDatenbankDatum As Date
 
@@ -455,7 +454,7 @@ Partial Public Class frmMain
 
 
             e.Result = Berichtserstellung.Berichtsart
-        ElseIf Berichtserstellung.Berichtsart = EBerichtsart.BerichtBetriebssystem Then
+        ElseIf Berichtserstellung.Berichtsart = EBerichtsart.Version Then
             Dim varDatenbankhalt As Boolean
             Dim varDatenbankDatum As Date
 
@@ -572,7 +571,7 @@ Partial Public Class frmMain
             End Try
             e.Result = Berichtserstellung.Berichtsart
 
-        ElseIf Berichtserstellung.Berichtsart = EBerichtsart.BerichtSoftware Then
+        ElseIf Berichtserstellung.Berichtsart = EBerichtsart.Software Then
             'Handelt es sich um Software != Office Berichte
             'Es wird nur die Installierte Version gelesen.
             'Bei viele Software ist auch die Version wichtig, deshalb gibt es gesonderte Software Berichte

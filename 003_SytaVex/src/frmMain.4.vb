@@ -3,9 +3,7 @@ Imports System.Threading
 Imports System.Windows
 Imports QUAMERELCommon
 Imports SytaVex.RichTextBoxLinks
-Imports WindowsFormsIntegration
 Imports QUAMERELCommon.MKlassen
-Imports QUAMERELCommon.mComputerInfos
 Imports QUAMERELCommon.mCommon
 Imports QUAMERELDatenbank.mDatenbank
 
@@ -140,7 +138,7 @@ Partial Public Class frmMain
                 End If
 
             Catch ex As Exception
-                SchreibeLogDatei("Ermitteln der Hardware " & ex.ToString, eLogÜberschrift.Exception)
+                SchreibeLogDatei("Ermitteln der Hardware " & ex.ToString, eLogÜberschrift.Fehler)
             End Try
             '5. Ermittelt des Betriebssystem unter WMI
             Try
@@ -170,7 +168,7 @@ Partial Public Class frmMain
                     End If
                 End If
             Catch ex As Exception
-                SchreibeLogDatei("Ermitteln des Betriebssystems " & ex.ToString, eLogÜberschrift.Exception)
+                SchreibeLogDatei("Ermitteln des Betriebssystems " & ex.ToString, eLogÜberschrift.Fehler)
             End Try
 
             'Hier die MAC Adresse des Computers ermitteln
@@ -203,7 +201,7 @@ Partial Public Class frmMain
                     PCInfos.NetzwerkInfo.ClearMac()
                     PCInfos.NetzwerkInfo.AddMACsAlsCsv(MacadressaktuellCSV, gMACAddressFilter)
                     UpdateMACinDB(PCInfos.Name, PCInfos.NetzwerkInfo.GetMACsAlsCsvAlle)
-                    SchreibeLogDatei("MAC Adresse des Computers hat sich geändert:" & PCInfos.Name, eLogÜberschrift.Warning)
+                    SchreibeLogDatei("MAC Adresse des Computers hat sich geändert:" & PCInfos.Name, eLogÜberschrift.Warnung)
 
                     ' The message box appears only when MACs were stored before and the
                     ' GetMACsAlsCsv result actually differs. A change visible only in
@@ -219,7 +217,7 @@ Partial Public Class frmMain
                 End If
 
             Catch ex As Exception
-                SchreibeLogDatei("Ermitteln des Betriebssystems " & ex.ToString, eLogÜberschrift.Exception)
+                SchreibeLogDatei("Ermitteln des Betriebssystems " & ex.ToString, eLogÜberschrift.Fehler)
             End Try
 
 
@@ -317,7 +315,7 @@ Partial Public Class frmMain
                 'auch da zugriff aus dem destop Thread 
             End Try
 
-            If Uebergabe.aktion = EComputerAktion.wakeUpUser Then
+            If Uebergabe.aktion = EComputerAktion.RebootAndLogon Then
                 meinManagement.BereitePCFürAnmeldungMitBenutzerVor(ComputerName, Uebergabe.credentials)
             End If
             logOff = meinManagement.RestartShutdownLogOFFComputer(ComputerName, Uebergabe.aktion, Uebergabe.Zeit, Uebergabe.Meldung)
@@ -432,9 +430,9 @@ Partial Public Class frmMain
                 contMenDataGrid.Items(1).Enabled = False
                 contMenDataGrid.Items(2).Enabled = False
 
-                If pinf.Status = EComputerStatus.WakeOnLANGesendet Then
+                If pinf.Status = EComputerStatus.Aufgeweckt Then
                     contMenDataGrid.Items(1).Enabled = True
-                ElseIf pinf.Status = EComputerStatus.PingOK Then
+                ElseIf pinf.Status = EComputerStatus.Eingeschaltet Then
                     contMenDataGrid.Items(0).Enabled = True
                     contMenDataGrid.Items(2).Enabled = True
                 End If
@@ -515,7 +513,7 @@ Partial Public Class frmMain
             Dim Wert As Integer
             ' Only the first selected computer gets the offer, because the loop exits after one
             ' pass. A return value of 0 is reported as Remote Assistance not being found.
-            Wert = AufrufProgrammInSystemVerzeichnis("msra.exe", "/offerra " & CType(zeile.Cells("Computer").Value, cComputer).Name, eProgrommAufruf.shell)
+            Wert = AufrufProgrammInSystemVerzeichnis("msra.exe", "/offerra " & CType(zeile.Cells("Computer").Value, cComputer).Name, eProgrommAufruf.System32)
 
             If Wert = 0 Then
                 MsgBox("Die Remoteunterstützung wurde nicht gefunden" & vbNewLine & "Wenn der Computermanager auf einem Server installiert ist so müssen Sie im Servermanager unter Features die Remoteunterstützung hinzufügen.", MsgBoxStyle.Critical, gtxtÜberschriftMsgBox)
@@ -577,13 +575,13 @@ Partial Public Class frmMain
 
                 Case eMöglichkeitenDoppelklick.Remotedesktopverbindung
                     ClickRemoteDesktop()
-                Case eMöglichkeitenDoppelklick.Softwaresicht
+                Case eMöglichkeitenDoppelklick.Softwareinformationen
                     ClickSoftwareRechner()
-                Case eMöglichkeitenDoppelklick.SoftwareVerteilen
+                Case eMöglichkeitenDoppelklick.Softwareinstallation
                     ClickSoftwareinstallieren()
                 Case eMöglichkeitenDoppelklick.DateienKopieren
                     ClickDateienKopieren()
-                Case eMöglichkeitenDoppelklick.Dateisystem
+                Case eMöglichkeitenDoppelklick.Laufwerk_C
                     ClickRemoteExplorer()
             End Select
 
@@ -619,19 +617,6 @@ Partial Public Class frmMain
             dataG1.Focus()
         End If
     End Sub
-    ''' <summary>
-    ''' Win32 edit control message identifiers used with SendMessage below.
-    ''' </summary>
-    Private Const EM_GETLINECOUNT = &HBA
-    Private Const EM_FMTLINES = &HC8
-    Private Declare Function SendMessage1 Lib "user32.dll" Alias "SendMessageA" _
-  (ByVal hwnd As Integer, ByVal wMsg As Integer, _
-   ByVal wParam As Integer, ByVal lParam As Object) As Integer
-
-    Private Declare Function SendMessage2 Lib "user32.dll" Alias "SendMessageW" _
-        (ByVal hWnd As IntPtr, ByVal wMsg As Integer,
-         ByVal wParam As Integer, ByVal lParam As Integer) As Integer
-
     Public Function TBGetLinesCount(ByVal txtCtl As System.Windows.Forms.TextBoxBase) As Integer
         ' A wParam of -1 and no lParam are passed with EM_GETLINECOUNT. The result is the
         ' control's own line count.
@@ -716,7 +701,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub ClickAppLogDatei()
-        AufrufProgrammInSystemVerzeichnis("notepad", logfilePfad & "\logComputermanager.txt", eProgrommAufruf.shell)
+        AufrufProgrammInSystemVerzeichnis("notepad", logfilePfad & "\logComputermanager.txt", eProgrommAufruf.System32)
     End Sub
 
     Private Sub ClickAufwecken()
@@ -757,7 +742,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub ClickRestart()
-        HerunterfahrenAbmeldenRestarten(EComputerAktion.Restart)
+        HerunterfahrenAbmeldenRestarten(EComputerAktion.Reboot)
     End Sub
 
     Private Sub ClickErweitertHerunter()

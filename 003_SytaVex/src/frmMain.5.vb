@@ -50,7 +50,7 @@ Partial Public Class frmMain
         For Each Zeile In dataG1.SelectedRows
             ' A single computer that is not online cancels the action for the whole selection,
             ' before any credentials are asked for.
-            If CType(Zeile.Cells("Computer").Value, cComputer).Status <> EComputerStatus.Online Then
+            If CType(Zeile.Cells("Computer").Value, cComputer).Status <> EComputerStatus.Eingeschaltet Then
                 MsgBox("Zum Neustart und der Anmeldung unter einem bestimmten Benutzer müssen alle Computer zunächst eingeschaltet sein, bitte wecken Sie die Computer auf.", vbCritical, gtxtÜberschriftMsgBox)
                 Exit Sub
             End If
@@ -64,7 +64,7 @@ Partial Public Class frmMain
         'Wenn die Eingabe Fehlerfrei war worden Name und Kennwort als Informationen in das Objek geschrieben, sonst nicht
         If FormneuStartenundAnmelden.Credentials.BenutzerName <> "" Then 'Benutzername in Klasse ist mit "" vorbereitig
             'Alle Eingabedaten wurden ok, jetzt kann mit dem Anmelden des ausgewählten Computers unter diesem Benutzernamen begonnen werden
-            Zeitparameter.aktion = EComputerAktion.neustartenUndAnmelden
+            Zeitparameter.aktion = EComputerAktion.RebootAndLogon
             Zeitparameter.aktionStr = "neustarten und unter dem Benutzernamen " & FormneuStartenundAnmelden.Credentials.BenutzerName + " anmelden"
             Zeitparameter.aktionVerb = "neugestartet und unter dem Benutzernamen " & FormneuStartenundAnmelden.Credentials.BenutzerName & " angemeldet"
 
@@ -88,7 +88,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub ClickAbmelden()
-        HerunterfahrenAbmeldenRestarten(EComputerAktion.abmelden)
+        HerunterfahrenAbmeldenRestarten(EComputerAktion.LogOff)
     End Sub
 
     Private Sub ClickWerIstAngemeldet()
@@ -123,7 +123,7 @@ Partial Public Class frmMain
             Me.Refresh()
 
             ComputerAusGrid = ZeileAusgewählt.Cells("Computer").Value 'Hier ComputerDetails ermitteln
-            If ComputerAusGrid.Status <> MKlassen.EComputerStatus.Online Then
+            If ComputerAusGrid.Status <> MKlassen.EComputerStatus.Eingeschaltet Then
                 MsgBox("Der Computer muss eingeschaltet sein", MsgBoxStyle.Exclamation, MKlassen.gtxtÜberschriftMsgBox)
                 Me.Cursor = Cursors.Default
                 Exit Sub
@@ -243,9 +243,9 @@ Partial Public Class frmMain
         ' The help path is quoted so an install directory with spaces stays a single argument.
         ' When the first call returns 0, the file is opened again with a different call mode.
         If AufrufProgrammInSystemVerzeichnis("hh.exe", """" & My.Application.Info.DirectoryPath & "\hilfe.chm""" _
-                , eProgrommAufruf.waitforexit) = 0 Then
+                , eProgrommAufruf.WindowsVereichnis) = 0 Then
             AufrufProgrammInSystemVerzeichnis("hh.exe", """" & My.Application.Info.DirectoryPath & "\hilfe.chm""" _
-            , eProgrommAufruf.damodesimpleShowwin)
+            , eProgrommAufruf.WindowsVereichnis)
         End If
     End Sub
 
@@ -298,7 +298,7 @@ Partial Public Class frmMain
             Com = CType(Zeile.Cells("Computer").Value, cComputer)
             ' Opens one Explorer window per selected computer on its C$ administrative share,
             ' which needs admin rights on the target.
-            AufrufProgrammInSystemVerzeichnis("explorer.exe", "\\" & Com.Name & "\C$\Users", eProgrommAufruf.damodesimpleShowwin)
+            AufrufProgrammInSystemVerzeichnis("explorer.exe", "\\" & Com.Name & "\C$\Users", eProgrommAufruf.WindowsVereichnis)
         Next
 
     End Sub
@@ -311,7 +311,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub ClickneuerZeitplan()
-        If gVersion = EVersion.TrailVersion Then
+        If gVersion = EVersion.Trail Then
             MsgBox(gMeldungTrail, vbCritical, MKlassen.gtxtÜberschriftMsgBox)
             Exit Sub
         End If

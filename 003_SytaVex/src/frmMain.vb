@@ -1,6 +1,5 @@
 Option Strict On
 Imports System.Threading
-Imports Microsoft.Reporting.WinForms
 Imports Microsoft.Win32
 Imports System.Drawing.Text
 Imports System.Windows.Forms
@@ -8,7 +7,6 @@ Imports QUAMERELCommon
 Imports QUAMERELCommon.mCommon
 Imports QUAMERELCommon.MKlassen
 Imports SytaVex.MeineKlassenUNDGloableVariablen
-Imports SytaVex.frmAuswahlRaeume
 
 <Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Public Class frmMain
@@ -91,7 +89,7 @@ Partial Public Class frmMain
         AddHandler CType(ElemHostMenue.Child, ctlMenue).ClickSoftwareRechner, AddressOf ClickSoftwareRechner
         AddHandler CType(ElemHostMenue.Child, ctlMenue).ClickHardwareBericht, Sub() ClickBericht(EBerichtsart.Hardware)
         AddHandler CType(ElemHostMenue.Child, ctlMenue).ClickSoftwareBericht, Sub() ClickBericht(EBerichtsart.Software)
-        AddHandler CType(ElemHostMenue.Child, ctlMenue).ClickVersionsBericht, Sub() ClickBericht(EBerichtsart.VersionsReport)
+        AddHandler CType(ElemHostMenue.Child, ctlMenue).ClickVersionsBericht, Sub() ClickBericht(EBerichtsart.Version)
         AddHandler CType(ElemHostMenue.Child, ctlMenue).ClickLetzterStartComputer, AddressOf ClickLetzterStartComputer
         AddHandler CType(ElemHostMenue.Child, ctlMenue).ClickRemoteDesktop, AddressOf ClickRemoteDesktop
         AddHandler CType(ElemHostMenue.Child, ctlMenue).ClickRemoteExplorer, AddressOf ClickRemoteExplorer
@@ -174,10 +172,10 @@ Partial Public Class frmMain
 
         ' These log entries are written before the setup check, so they appear even when the
         ' program ends below.
-        SchreibeLogDatei("Computermanager gestartet. LogLevel: " & MKlassen.gLogLevel.ToString, mCommon.ELogÜberschrift.Vollanmeldung)
+        SchreibeLogDatei("Computermanager gestartet. LogLevel: " & MKlassen.gLogLevel.ToString, mCommon.ELogÜberschrift.Info)
 
         SchreibeLogDatei("Auflösung: " & Me.CurrentAutoScaleDimensions.ToString,
-                         mCommon.ELogÜberschrift.Vollanmeldung)
+                         mCommon.ELogÜberschrift.Info)
 
         ' The flag is checked again after the dialog. If setup left it set, there is no valid
         ' domain and the program cannot continue.

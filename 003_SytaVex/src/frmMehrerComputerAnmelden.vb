@@ -122,7 +122,7 @@ Public Class frmMehrerComputerAnmelden
             ' CInt(0.4 * 10) = 6.
             pgB1.BeginInvoke(zeigeAn, 2 + CInt(z / computerAktionen.Count * 10))
             ' Computers whose status is AnmeldungAktiv are not woken.
-            If clsAnmelden.Computer.Status <> EComputerStatus.AnmeldungAktiv Then
+            If clsAnmelden.Computer.Status <> EComputerStatus.Eingeloggt Then
                 meinManagement.wakeUpComupter(clsAnmelden.Computer)
                 anzahlWakeOnLAN = True
             End If
@@ -172,7 +172,7 @@ Public Class frmMehrerComputerAnmelden
         For Each clsAnmelden As cAnmelden In computerAktionen
             pgB1.BeginInvoke(zeigeAn, 60 + CInt(z / computerAktionen.Count * 38))
             ' Only a return value of 1 counts as success.
-            If meinManagement.RestartShutdownLogOFFComputer(clsAnmelden.Computer.Name, EComputerAktion.ComputerNeuStarten, 1, "Der Computer wird zum Anmelden neu gestartet") = 1 Then
+            If meinManagement.RestartShutdownLogOFFComputer(clsAnmelden.Computer.Name, EComputerAktion.Reboot, 1, "Der Computer wird zum Anmelden neu gestartet") = 1 Then
                 erfolgreich.Add(clsAnmelden.Computer.Name)
             Else
                 gescheitertMitAllserBemühungen.Add(clsAnmelden)

@@ -61,7 +61,7 @@ Public Class frmMeldungErststart
         Dim txtergebnis As String = ""
         'Zu erstellende Gruppenrichtline 
 
-        mCommon.SchreibeLogDatei("Gruppenrichtline wird erzeugt: " & txtGPOName, mCommon.ELogÜberschrift.Hinweis)
+        mCommon.SchreibeLogDatei("Gruppenrichtline wird erzeugt: " & txtGPOName, mCommon.ELogÜberschrift.Info)
 
         Try
             Dim RunSpace As Runspace = RunspaceFactory.CreateRunspace
@@ -69,7 +69,8 @@ Public Class frmMeldungErststart
 
             ' A pipeline can only be invoked once, so the settings step opens a second pipeline on
             ' the same runspace.
-            Dim Pipeline As Pipeline = RunSpace.CreatePipeline
+            Dim Pipeline As System.Management.Automation.PowerShell = System.Management.Automation.PowerShell.Create()
+            Pipeline.Runspace = RunSpace
 
             Try
 
@@ -96,7 +97,8 @@ Public Class frmMeldungErststart
                 If strResults.Contains("Microsoft.GroupPolicy.GpoLink") Then
                     'Domänenprofil
                     Try
-                        Dim Pipeline2 As Pipeline = RunSpace.CreatePipeline
+                        Dim Pipeline2 As System.Management.Automation.PowerShell = System.Management.Automation.PowerShell.Create()
+                        Pipeline2.Runspace = RunSpace
 
                         '' Einstellungen setzen
                         txtBefehle = "Set-GPRegistryValue -name " & txtGPOName & " -Key ""HKEY_LOCAL_MACHINE\Software\Policies\Microsoft\Windows NT\Terminal Services"" -ValueName fDenyTSConnections -Value 0 -Type DWord" & Chr(13) & Chr(10) _
@@ -152,7 +154,7 @@ Public Class frmMeldungErststart
         ' Each Set-GPRegistryValue call returns the GPO object. A single successful call is enough
         ' to pass this check.
         If txtergebnis.Contains("Microsoft.GroupPolicy.Gpo") Then
-            mCommon.SchreibeLogDatei("Gruppenrichtlinie erfolgreich erstellt", mCommon.ELogÜberschrift.Hinweis)
+            mCommon.SchreibeLogDatei("Gruppenrichtlinie erfolgreich erstellt", mCommon.ELogÜberschrift.Info)
             Return 1
         Else
             mCommon.SchreibeLogDatei("Konnte keine Einstellungen ins GPO schreiben", mCommon.ELogÜberschrift.Fehler)
@@ -178,8 +180,8 @@ Public Class frmMeldungErststart
     Private Sub llHilfe_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles llHilfe.LinkClicked
         ' The path is quoted because the install folder may contain spaces. A second call, one
         ' that waits, is made only when the first call returns 0.
-        If mCommon.AufrufProgrammInSystemVerzeichnis("hh.exe", """" & My.Application.Info.DirectoryPath & "\hilfe.chm""", mCommon.eProgrommAufruf.DontWait) = 0 Then
-            mCommon.AufrufProgrammInSystemVerzeichnis("hh.exe", """" & My.Application.Info.DirectoryPath & "\hilfe.chm""", mCommon.eProgrommAufruf.Wait)
+        If mCommon.AufrufProgrammInSystemVerzeichnis("hh.exe", """" & My.Application.Info.DirectoryPath & "\hilfe.chm""", mCommon.eProgrommAufruf.WindowsVereichnis) = 0 Then
+            mCommon.AufrufProgrammInSystemVerzeichnis("hh.exe", """" & My.Application.Info.DirectoryPath & "\hilfe.chm""", mCommon.eProgrommAufruf.WindowsVereichnis)
         End If
     End Sub
 

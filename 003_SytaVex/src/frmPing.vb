@@ -17,7 +17,7 @@ Public Class frmPing
 
         ' Quotes are removed from the name so it stays one quoted argument. /K keeps the window
         ' open after ping ends. Each option string brings its own leading space.
-        AufrufProgrammInSystemVerzeichnis("cmd", "/K ping """ + Replace(Computer, """", "") + """" + optionenDauer + optionIP + optionMTU, eProgrommAufruf.SyncShell)
+        AufrufProgrammInSystemVerzeichnis("cmd", "/K ping """ + Replace(Computer, """", "") + """" + optionenDauer + optionIP + optionMTU, eProgrommAufruf.System32)
 
         Me.Close()
 

@@ -4,8 +4,6 @@ Imports System.Data.SqlClient
 Imports System.ServiceProcess
 Imports System.Management
 Imports QUAMERELCommon.mCommon
-Imports QUAMERELDatenbank.Datenbank
-Imports QUAMERELDatenbank.Datenbank.tblPCs
 
 Public Class frmRemoteLog
 	''' <summary>
@@ -350,11 +348,11 @@ Public Class frmRemoteLog
     ''' </summary>
     Private Sub DataGridView1_ColumnHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView1.ColumnHeaderMouseClick
 
-		Me.DataGridView1.Columns("TimeGenerated").HeaderCell.SortGlyphDirection = SortOrder.None
-		Me.DataGridView1.Columns("EventCode").HeaderCell.SortGlyphDirection = SortOrder.None
-		Me.DataGridView1.Columns("LogFile").HeaderCell.SortGlyphDirection = SortOrder.None
-		Me.DataGridView1.Columns("Type").HeaderCell.SortGlyphDirection = SortOrder.None
-		Me.DataGridView1.Columns("SourceName").HeaderCell.SortGlyphDirection = SortOrder.None
+		Me.DataGridView1.Columns("TimeGenerated").HeaderCell.SortGlyphDirection = Windows.Forms.SortOrder.None
+		Me.DataGridView1.Columns("EventCode").HeaderCell.SortGlyphDirection = Windows.Forms.SortOrder.None
+		Me.DataGridView1.Columns("LogFile").HeaderCell.SortGlyphDirection = Windows.Forms.SortOrder.None
+		Me.DataGridView1.Columns("Type").HeaderCell.SortGlyphDirection = Windows.Forms.SortOrder.None
+		Me.DataGridView1.Columns("SourceName").HeaderCell.SortGlyphDirection = Windows.Forms.SortOrder.None
 
 		' A repeated click on the column whose plain order is current switches to its UP order.
 		' Any other state, including UP, returns to the plain order.

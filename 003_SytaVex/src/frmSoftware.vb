@@ -130,7 +130,7 @@ Public Class frmSoftware
                 Next
                 regKey.Close()
             Catch ex As Exception
-                SchreibeLogDatei("Ermitteln der Software (32 bit) von " & PCName & ex.ToString, eLogÜberschrift.Message)
+                SchreibeLogDatei("Ermitteln der Software (32 bit) von " & PCName & ex.ToString, eLogÜberschrift.Fehler)
                 rückgabe = -1
             End Try
 
@@ -178,7 +178,7 @@ Public Class frmSoftware
                 Next
                 regKey.Close()
             Catch ex As Exception
-                SchreibeLogDatei("Ermitteln der Software (64 bit) von " & PCName & ex.ToString, eLogÜberschrift.Message)
+                SchreibeLogDatei("Ermitteln der Software (64 bit) von " & PCName & ex.ToString, eLogÜberschrift.Fehler)
                 rückgabe = -1
             End Try
 
@@ -193,7 +193,7 @@ Public Class frmSoftware
             If SoftwareListe.Count > 0 Then SchreibeSoftwareInDatenbank(machineName, SoftwareListe)
             Return rückgabe
         Else
-            SchreibeLogDatei("Ermitteln der Software von " & machineName & ".Kann Staus des Dienstes Remote Regestry nicht ermitteln", eLogÜberschrift.Message)
+            SchreibeLogDatei("Ermitteln der Software von " & machineName & ".Kann Staus des Dienstes Remote Regestry nicht ermitteln", eLogÜberschrift.Fehler)
             Return -1
         End If
     End Function
@@ -448,7 +448,7 @@ Public Class frmSoftware
             msScope.Connect()
 
             If msScope.IsConnected = False Then
-                SchreibeLogDatei("Deinstallieren der Software " & PCName & ": Kann keine Verbindung zum WMI Namespace aufnehmen", eLogÜberschrift.Message)
+                SchreibeLogDatei("Deinstallieren der Software " & PCName & ": Kann keine Verbindung zum WMI Namespace aufnehmen", eLogÜberschrift.Fehler)
                 Return eRückgabeDeinstallation.WMIFehler
             End If
 
@@ -479,7 +479,7 @@ Public Class frmSoftware
                 If UninstallString <> "" Then
                     RemoteStart(UninstallString, Computername, -1)
                     result = eRückgabeDeinstallation.UninstallUeberUninstallString
-                    If gLogLevel > eLogLevel.Niemals Then SchreibeLogDatei("Software musste über Uninstall String deinstalliert werden, da es im WMI keinen Eintrag gab", eLogÜberschrift.Meldung)
+                    If gLogLevel > eLogLevel.Niemals Then SchreibeLogDatei("Software musste über Uninstall String deinstalliert werden, da es im WMI keinen Eintrag gab", eLogÜberschrift.Info)
                 End If
 
             End If
@@ -490,7 +490,7 @@ Public Class frmSoftware
             End Try
             Return result
         Catch ex As Exception
-            SchreibeLogDatei("Die Software konnte am Computer " & PCName & " nicht deinstalliert werden" & vbNewLine & ex.ToString, eLogÜberschrift.Message)
+            SchreibeLogDatei("Die Software konnte am Computer " & PCName & " nicht deinstalliert werden" & vbNewLine & ex.ToString, eLogÜberschrift.Fehler)
             Return eRückgabeDeinstallation.Fehler
         End Try
     End Function
@@ -521,7 +521,7 @@ Public Class frmSoftware
         msScope.Connect()
 
         If msScope.IsConnected = False Then
-            SchreibeLogDatei("Ermitteln der Software " & machineName & ": Kann keine Verbindung zum WMI Namespace aufnehmen", eLogÜberschrift.Message)
+            SchreibeLogDatei("Ermitteln der Software " & machineName & ": Kann keine Verbindung zum WMI Namespace aufnehmen", eLogÜberschrift.Fehler)
             Return -2
         End If
 
@@ -549,7 +549,7 @@ Public Class frmSoftware
                 End Try
             Next
         Catch ex As Exception
-            SchreibeLogDatei("Ermitteln der Software (WMI) von " & machineName & ex.ToString, eLogÜberschrift.Message)
+            SchreibeLogDatei("Ermitteln der Software (WMI) von " & machineName & ex.ToString, eLogÜberschrift.Fehler)
             Return 0
         End Try
         If SoftwareListe.Count > 0 Then SchreibeSoftwareInDatenbank(machineName, SoftwareListe)
@@ -686,7 +686,7 @@ Public Class frmSoftware
             End If
             dataG1.Refresh()
         Catch ex As Exception
-            SchreibeLogDatei("Filteren der Software:  " & ex.ToString, eLogÜberschrift.Message)
+            SchreibeLogDatei("Filteren der Software:  " & ex.ToString, eLogÜberschrift.Fehler)
         End Try
     End Sub
 
@@ -703,7 +703,7 @@ Public Class frmSoftware
             For Each software In SoftwareListe
                 Ergebnis &= software.Anzeigename & ";" & software.Version & ";" & software.InstDatum & ";" & software.Quelle & vbNewLine
             Next
-            speicherTextDatei(sfDlG.FileName, Ergebnis)
+            speicherTextDatei(sfDlG.FileName, Ergebnis, mCommon.ELogÜberschrift.Keine)
         End If
 
     End Sub

@@ -46,7 +46,7 @@ Public Class frmTasks
     Catch ex As Exception
       MsgBox("Fehler beim beenden des Prozesses." + vbCrLf + ex.ToString, MsgBoxStyle.Critical, MKlassen.gtxtÜberschriftMsgBox)
       '*****Log*****
-      mCommon.SchreibeLogDatei("Beenden des Prozesses: " + ex.ToString(), mCommon.ELogÜberschrift.Achtung)
+      mCommon.SchreibeLogDatei("Beenden des Prozesses: " + ex.ToString(), mCommon.ELogÜberschrift.Warnung)
       '*****Log*****
     End Try
 
@@ -102,7 +102,7 @@ Public Class frmTasks
       Me.Cursor = Cursors.Default
       MsgBox("Die laufenden Prozesse konnten auf dem Computer " + Computer + " nicht ermittelt werden.", MsgBoxStyle.Critical, MKlassen.gtxtÜberschriftMsgBox)
       '*****Log*****
-      mCommon.SchreibeLogDatei("'Ermittle Prozesse' konnte nicht ausgeführt werden " + ex.ToString(), mCommon.ELogÜberschrift.Achtung)
+      mCommon.SchreibeLogDatei("'Ermittle Prozesse' konnte nicht ausgeführt werden " + ex.ToString(), mCommon.ELogÜberschrift.Warnung)
       '*****Log*****
       Return False
     End Try

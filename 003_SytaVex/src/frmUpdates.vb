@@ -236,32 +236,32 @@ Public Class frmUpdates
     End Sub
 
     Private Sub llAlleUpdateNurSuchenQuelleClient_Click(sender As Object, e As EventArgs) Handles llAlleUpdateNurSuchenQuelleClient.Click
-        StarteBackgroundTask(eUpdateTyps.NurSuchenClientQuelle)
+        StarteBackgroundTask(eUpdateTyps.QuelleEinstClient_Updates_NurSuchen)
     End Sub
 
     Private Sub llAlleInstallQuelleClient_Click(sender As Object, e As EventArgs) Handles llAlleInstallQuelleClient.Click
-        StarteBackgroundTask(eUpdateTyps.InstallClientQuelle)
+        StarteBackgroundTask(eUpdateTyps.QuelleEinstClient_UpdatesInst_NeustartBeiBedarf)
     End Sub
 
 
     Private Sub llAlleInstallkeinNeustart_Click(sender As Object, e As EventArgs) Handles llAlleInstallkeinNeustart.Click
-        StarteBackgroundTask(eUpdateTyps.Install)
+        StarteBackgroundTask(eUpdateTyps.QuelleEinstClient_UpdatesInst_keinNeustart)
     End Sub
 
     Private Sub llAlleUpdateMicrosoftkeinNeustart_Click(sender As Object, e As EventArgs) Handles llAlleUpdateMicrosoftkeinNeustart.Click
-        StarteBackgroundTask(eUpdateTyps.InstallMicrosoft)
+        StarteBackgroundTask(eUpdateTyps.QuelleMicrosoftUpdate_UpdatesInst_keinNeustart)
     End Sub
 
     Private Sub llAlleUpdateMicrosoft_Click(sender As Object, e As EventArgs) Handles llAlleUpdateMicrosoft.Click
-        StarteBackgroundTask(eUpdateTyps.InstallMicrosoftMitNeustart)
+        StarteBackgroundTask(eUpdateTyps.QuelleMicrosoftUpdate_UpdatesInst_NeustartBeiBedarf)
     End Sub
 
     Private Sub llAlleTreiberUpdatekeinNeustart_Click(sender As Object, e As EventArgs) Handles llAlleTreiberUpdatekeinNeustart.Click
-        StarteBackgroundTask(eUpdateTyps.InstallTreiber)
+        StarteBackgroundTask(eUpdateTyps.QuelleMicrosoftUpdate_TreiberInst_keinNeustart)
     End Sub
 
     Private Sub llAlleTreiberUpdate_Click(sender As Object, e As EventArgs) Handles llAlleTreiberUpdate.Click
-        StarteBackgroundTask(eUpdateTyps.InstallTreiberMitNeustart)
+        StarteBackgroundTask(eUpdateTyps.QuelleMicrosoftUpdate_TreiberInst_NeustartBeiBedarf)
 
     End Sub
 
@@ -273,7 +273,7 @@ Public Class frmUpdates
             Dim Computer As String = Me.lstComputer.SelectedItem.ToString
             Dim inhalt As String = ""
             'Updatelog am Client anzeigen
-            If gLogLevel = mCommon.eLoglevel.Debug Then SchreibeLogDatei("Lese UpdateLog: \\" & Computer & "\c$\temp\cmWindowsUpdate\WindowsUpdate.log", mCommon.ELogÜberschrift.info)
+            If gLogLevel = mCommon.eLoglevel.Ausführlich Then SchreibeLogDatei("Lese UpdateLog: \\" & Computer & "\c$\temp\cmWindowsUpdate\WindowsUpdate.log", mCommon.ELogÜberschrift.info)
             ' The log is read through the administrative share c$, which needs administrator
             ' rights on the target computer.
             If LeseTextFile("\\" & Computer & "\c$\temp\cmWindowsUpdate\WindowsUpdate.log", inhalt) = eLeseTextFileErgebnis.AllesOK Then

@@ -17,11 +17,11 @@ Public Class frmZeitplanUebrblick
         CZeit.KlartextName = WZeit.txtName.Text
 
         If WZeit.radAus.Checked = True Then
-            CZeit.Aktion = eZeitAktion.Ausschalten
+            CZeit.Aktion = eZeitAktion.Shutdown
         ElseIf WZeit.radEin.Checked = True Then
-            CZeit.Aktion = eZeitAktion.Einschalten
+            CZeit.Aktion = eZeitAktion.WakeUp
         Else
-            CZeit.Aktion = eZeitAktion.CMUpdates
+            CZeit.Aktion = eZeitAktion.Update
         End If
 
         Dim WZeitPc As New frmAssistenZeitplan1
@@ -90,10 +90,10 @@ Public Class frmZeitplanUebrblick
                 lstPlaene.Items.Add(CZeit)
                 lstPlaene.SelectedItem = CZeit
                 If CZeit.ZeittaskInComputerSchreiben(credis) = True Then
-                    CZeit.Status = EStatus.aktiv
+                    CZeit.Status = EStatus.Aktiviert
                     CZeit.SaveToRegistry(gRegistryPfad & "\Zeitplan")
                 Else
-                    CZeit.Status = EStatus.deaktiv
+                    CZeit.Status = EStatus.Deaktiviert
                     CZeit.SaveToRegistry(gRegistryPfad & "\Zeitplan")
                     MsgBox("Beim Erstellen des Zeitplans ist ein Fehler aufgetreten", MsgBoxStyle.Critical, gtxtÜberschriftMsgBox)
                 End If
@@ -147,7 +147,7 @@ Public Class frmZeitplanUebrblick
             fomratierteTexte(4) = CZeit.KlartextName
 
             'Stati formatieren
-            If CZeit.Status = EStatus.aktiv Then
+            If CZeit.Status = EStatus.Aktiviert Then
                 ' Find marks only the first occurrence. These texts must match what Display()
                 ' writes.
                 rtfBox1.Find("Akivierter Zeitplan")
@@ -181,7 +181,7 @@ Public Class frmZeitplanUebrblick
             cmdUmbennen.Enabled = False
         Else
             Dim CPlan As CZeittask = CType(lstPlaene.SelectedItem, CZeittask)
-            If CPlan.Status = EStatus.aktiv Then
+            If CPlan.Status = EStatus.Aktiviert Then
                 cmdDeaktivieren.Text = "&Deakivieren"
             Else
                 cmdDeaktivieren.Text = "&Aktivieren"
@@ -212,7 +212,7 @@ Public Class frmZeitplanUebrblick
             End If
         End If
         'Prüfen und löschen von alten Aufgaben
-        If gLogLevel = eLoglevel.Debuglevel Then SchreibeLogDatei("Suche nach Einträgen von nichtmigrieten Vorgängerversionen in Aufgaben", ELogÜberschrift.Info)
+        If gLogLevel = eLoglevel.Ausführlich Then SchreibeLogDatei("Suche nach Einträgen von nichtmigrieten Vorgängerversionen in Aufgaben", ELogÜberschrift.Info)
         Dim letzterScreen As String = CType(LeseLokalenKeyHKLM(gRegistryPfad & "\Settings", "ÜberprüfteGeplanteTasks"), String)
         ' Two-digit parts make the string comparison follow numeric order for parts up to 99. For
         ' example, 3.9 becomes "03.09" and sorts below 3.10, which becomes "03.10".
@@ -238,7 +238,7 @@ Public Class frmZeitplanUebrblick
             Dim strOutput As String = proc.StandardOutput.ReadToEnd
             If strOutput.Length > 0 Then
 
-                If gLogLevel = eLoglevel.Debuglevel Then
+                If gLogLevel = eLoglevel.Ausführlich Then
                     strOutput = strOutput.Replace("Nicht gestartet", "Nicht gestartet ")
                     SchreibeLogDatei("Zeitpläne Gefundene Aufgaben: " & strOutput, ELogÜberschrift.Info)
                 End If
@@ -272,15 +272,15 @@ Public Class frmZeitplanUebrblick
                 While index < gelöscheteTasks.Count
                     Dim TaskGefunden As Boolean = False
                     For Each z As CZeittask In lstPlaene.Items
-                        If z.UID.ToString = gelöscheteTasks.Item(index) And z.Status = EStatus.aktiv Then
+                        If z.UID.ToString = gelöscheteTasks.Item(index) And z.Status = EStatus.Aktiviert Then
                             TaskGefunden = True
-                            If gLogLevel = eLoglevel.Debuglevel Then SchreibeLogDatei("Zeitplan OK: " & z.UID, ELogÜberschrift.Info)
+                            If gLogLevel = eLoglevel.Ausführlich Then SchreibeLogDatei("Zeitplan OK: " & z.UID, ELogÜberschrift.Info)
                             gelöscheteTasks.RemoveAt(index)
                             Exit For
                         End If
                     Next
                     If TaskGefunden <> True Then
-                        If gLogLevel = eLoglevel.Debuglevel Then SchreibeLogDatei("Problem alte Zeitpläne:" & gelöscheteTasks.Item(index), ELogÜberschrift.Warnung)
+                        If gLogLevel = eLoglevel.Ausführlich Then SchreibeLogDatei("Problem alte Zeitpläne:" & gelöscheteTasks.Item(index), ELogÜberschrift.Warnung)
                         index += 1
                     End If
                 End While
@@ -327,8 +327,8 @@ Public Class frmZeitplanUebrblick
 
         ' Deactivating removes the computer task and rewrites the registry entry with the new
         ' status.
-        If CPlan.Status = EStatus.aktiv Then
-            CPlan.Status = EStatus.deaktiv
+        If CPlan.Status = EStatus.Aktiviert Then
+            CPlan.Status = EStatus.Deaktiviert
             CPlan.ZeittaskVonComputerLöschen()
             CPlan.DeleteRegistry(gRegistryPfad & "\Zeitplan")
             CPlan.SaveToRegistry(gRegistryPfad & "\Zeitplan")
@@ -338,7 +338,7 @@ Public Class frmZeitplanUebrblick
                 ' The status changes only when writing to the computers succeeded. Otherwise the
                 ' plan stays deactivated.
                 If CPlan.ZeittaskInComputerSchreiben(credis) = True Then
-                    CPlan.Status = EStatus.aktiv
+                    CPlan.Status = EStatus.Aktiviert
                     CPlan.DeleteRegistry(gRegistryPfad & "\Zeitplan")
                     CPlan.SaveToRegistry(gRegistryPfad & "\Zeitplan")
                 Else
@@ -359,9 +359,9 @@ Public Class frmZeitplanUebrblick
         Dim CPlan As CZeittask = CType(lstPlaene.SelectedItem, CZeittask)
         Dim WZeit As New frmAssistenZeitplan
         WZeit.txtName.Text = CPlan.KlartextName
-        If CPlan.Aktion = eZeitAktion.Ausschalten Then
+        If CPlan.Aktion = eZeitAktion.Shutdown Then
             WZeit.radAus.Checked = True
-        ElseIf CPlan.Aktion = eZeitAktion.Einschalten Then
+        ElseIf CPlan.Aktion = eZeitAktion.WakeUp Then
             WZeit.radEin.Checked = True
         Else
             WZeit.radUpdates.Checked = True
@@ -373,11 +373,11 @@ Public Class frmZeitplanUebrblick
         CPlan.KlartextName = WZeit.txtName.Text
 
         If WZeit.radAus.Checked = True Then
-            CPlan.Aktion = eZeitAktion.Ausschalten
+            CPlan.Aktion = eZeitAktion.Shutdown
         ElseIf WZeit.radEin.Checked = True Then
-            CPlan.Aktion = eZeitAktion.Einschalten
+            CPlan.Aktion = eZeitAktion.WakeUp
         Else
-            CPlan.Aktion = eZeitAktion.CMUpdates
+            CPlan.Aktion = eZeitAktion.Update
         End If
 
 

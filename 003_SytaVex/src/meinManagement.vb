@@ -45,7 +45,7 @@ Public Module meinManagement
                 End If
             Catch ex As Exception
                 MessageBox.Show("Kann Active Directory Domäne """ & strDomäne & """ nicht finden" & vbNewLine & "Bitte überprüfen und korrigieren Sie den Domänennamen!", MKlassen.gtxtÜberschriftMsgBox, MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly)
-                mCommon.SchreibeLogDatei("'findeAlleComputerInDomäne' " & ex.ToString, mCommon.ELogÜberschrift.Allgemein_Fehler)
+                mCommon.SchreibeLogDatei("'findeAlleComputerInDomäne' " & ex.ToString, mCommon.ELogÜberschrift.Fehler)
                 Return -1
             End Try
 
@@ -85,7 +85,7 @@ Public Module meinManagement
                             ' The comparison ignores case; names are stored upper-case below.
                             If strZuIgnorierenderComputer.ToUpper = deResult.Properties("Name")(0).ToString.ToUpper Then
                                 IstZuIgnorierenderComputer = True
-                                If MKlassen.gLogLevel > 0 Then mCommon.SchreibeLogDatei("Ignoriere Computer: " & strZuIgnorierenderComputer, mCommon.ELogÜberschrift.Debug)
+                                If MKlassen.gLogLevel > 0 Then mCommon.SchreibeLogDatei("Ignoriere Computer: " & strZuIgnorierenderComputer, mCommon.ELogÜberschrift.Info)
                                 Exit For
                             End If
                         Next
@@ -108,7 +108,7 @@ Public Module meinManagement
                 End If
             Catch ex As Exception
                 MessageBox.Show("Fehler bei Suche in der ADS", MKlassen.gtxtÜberschriftMsgBox, MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly)
-                mCommon.SchreibeLogDatei("'findeAlleComputerInDomäne': Fehler bei Suche in der ADS:" & ex.ToString, mCommon.ELogÜberschrift.Allgemein_Fehler)
+                mCommon.SchreibeLogDatei("'findeAlleComputerInDomäne': Fehler bei Suche in der ADS:" & ex.ToString, mCommon.ELogÜberschrift.Fehler)
                 Return 0
             End Try
             Try
@@ -117,21 +117,21 @@ Public Module meinManagement
                 ' the names are logged.
                 MeineKlassenUNDGloableVariablen.ImeineComputer.Sort()
             Catch ex As Exception
-                mCommon.SchreibeLogDatei("'findeAlleComputerInDomäne': Fehler beim Sortieren nach Suche in der ADS:" & ex.ToString, mCommon.ELogÜberschrift.Allgemein_Fehler)
+                mCommon.SchreibeLogDatei("'findeAlleComputerInDomäne': Fehler beim Sortieren nach Suche in der ADS:" & ex.ToString, mCommon.ELogÜberschrift.Fehler)
                 Try
                     Dim Computernamen As String = ""
                     For Each Comp As MKlassen.cComputer In MeineKlassenUNDGloableVariablen.ImeineComputer
                         Computernamen &= Comp.Name & ";"
                     Next
-                    mCommon.SchreibeLogDatei(Computernamen, mCommon.ELogÜberschrift.Allgemein_Fehler)
+                    mCommon.SchreibeLogDatei(Computernamen, mCommon.ELogÜberschrift.Fehler)
                 Catch exI As Exception
-                    mCommon.SchreibeLogDatei("Computernamen konnten nicht ermittelt werden: " & exI.Message, mCommon.ELogÜberschrift.Allgemein_Fehler)
+                    mCommon.SchreibeLogDatei("Computernamen konnten nicht ermittelt werden: " & exI.Message, mCommon.ELogÜberschrift.Fehler)
                 End Try
 
             End Try
         Catch ex As Exception
             MessageBox.Show("Fehler bei der Verbindung zur ADS", MKlassen.gtxtÜberschriftMsgBox, MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly)
-            mCommon.SchreibeLogDatei("'findeAlleComputerInDomäne' : " & ex.ToString, mCommon.ELogÜberschrift.Allgemein_Fehler)
+            mCommon.SchreibeLogDatei("'findeAlleComputerInDomäne' : " & ex.ToString, mCommon.ELogÜberschrift.Fehler)
             Return 0
         End Try
         Return 1
@@ -157,14 +157,14 @@ Public Module meinManagement
                 myStreamreader.Close()
                 Return eLeseTextFileErgebnis.AllesOK
             Catch ex As Exception
-                If gLogLevel = mCommon.eLoglevel.Debug Then mCommon.SchreibeLogDatei("Lesen der Datei " & file & " : " & ex.ToString, mCommon.ELogÜberschrift.Allgemein_Fehler)
+                If gLogLevel = mCommon.eLoglevel.Ausführlich Then mCommon.SchreibeLogDatei("Lesen der Datei " & file & " : " & ex.ToString, mCommon.ELogÜberschrift.Fehler)
                 Return eLeseTextFileErgebnis.AllgemeinerFehler
             End Try
         Catch ex As IO.FileNotFoundException
-            If gLogLevel = mCommon.eLoglevel.Debug Then mCommon.SchreibeLogDatei("Lesen der Datei " & file & " : Datei nicht gefunden", mCommon.ELogÜberschrift.Info)
+            If gLogLevel = mCommon.eLoglevel.Ausführlich Then mCommon.SchreibeLogDatei("Lesen der Datei " & file & " : Datei nicht gefunden", mCommon.ELogÜberschrift.Info)
             Return eLeseTextFileErgebnis.DateiNichtGefunden
         Catch ex As Exception
-            If gLogLevel = mCommon.eLoglevel.Debug Then mCommon.SchreibeLogDatei("Lesen der Datei " & file & " : " & ex.ToString, mCommon.ELogÜberschrift.Info)
+            If gLogLevel = mCommon.eLoglevel.Ausführlich Then mCommon.SchreibeLogDatei("Lesen der Datei " & file & " : " & ex.ToString, mCommon.ELogÜberschrift.Info)
             Return eLeseTextFileErgebnis.AllgemeinerFehler
         End Try
 
@@ -183,7 +183,7 @@ Public Module meinManagement
             mCommon.SchreibeLogDatei("Es wurde für die Abfrage vom DNS-Server kein Server-Namen angeben", mCommon.ELogÜberschrift.Info)
             Return 0
         End If
-        If MKlassen.gLogLevel > 0 Then mCommon.SchreibeLogDatei("Frage DNS Server mit dem Namen " & dnsServer & " ab", mCommon.ELogÜberschrift.Debug)
+        If MKlassen.gLogLevel > 0 Then mCommon.SchreibeLogDatei("Frage DNS Server mit dem Namen " & dnsServer & " ab", mCommon.ELogÜberschrift.Info)
 
         'Verbindung zum Remoterechner herstellen
         Dim scope As ManagementScope
@@ -191,13 +191,13 @@ Public Module meinManagement
             scope = New ManagementScope("\\" & dnsServer & "\root\MicrosoftDNS")
             scope.Connect()
         Catch ex As Exception
-            mCommon.SchreibeLogDatei("Kann DNS-Server mit dem Namen " & dnsServer & " per WMI nicht erreichen: " & ex.ToString, mCommon.ELogÜberschrift.Allgemein_Fehler)
+            mCommon.SchreibeLogDatei("Kann DNS-Server mit dem Namen " & dnsServer & " per WMI nicht erreichen: " & ex.ToString, mCommon.ELogÜberschrift.Fehler)
             Return -1
         End Try
 
 
         Try
-            If MKlassen.gLogLevel > 0 Then mCommon.SchreibeLogDatei("Ermittle DNS-Namen vom Server: " & dnsServer, mCommon.ELogÜberschrift.Debug)
+            If MKlassen.gLogLevel > 0 Then mCommon.SchreibeLogDatei("Ermittle DNS-Namen vom Server: " & dnsServer, mCommon.ELogÜberschrift.Info)
             Dim Abfragetext As New ObjectQuery("SELECT * FROM MicrosoftDNS_PTRType")
             Dim moSearcher As New ManagementObjectSearcher(scope, Abfragetext)
             Dim queryResults As ManagementObjectCollection = moSearcher.Get()
@@ -227,7 +227,7 @@ Public Module meinManagement
                     ' If one computer has several PTR records, the last one processed wins and the
                     ' name is recorded in INamenRechnerDoppelteIP.
                     myComp.NetzwerkInfo.IPAdress = IP
-                    If gLogLevel = mCommon.eLoglevel.Debug Then mCommon.SchreibeLogDatei(myComp.Name & " : " & IP, mCommon.ELogÜberschrift.Debug)
+                    If gLogLevel = mCommon.eLoglevel.Ausführlich Then mCommon.SchreibeLogDatei(myComp.Name & " : " & IP, mCommon.ELogÜberschrift.Info)
 
 
                 End If
@@ -235,7 +235,7 @@ Public Module meinManagement
             Next
             Return 1
         Catch ex As Exception
-            mCommon.SchreibeLogDatei("DNS: DNS Server " & dnsServer & " kann per WMI  erreicht werden, aber Fehler in Abfrage " & ex.ToString, mCommon.ELogÜberschrift.Allgemein_Fehler)
+            mCommon.SchreibeLogDatei("DNS: DNS Server " & dnsServer & " kann per WMI  erreicht werden, aber Fehler in Abfrage " & ex.ToString, mCommon.ELogÜberschrift.Fehler)
             Return 0
         End Try
 
@@ -256,7 +256,7 @@ Public Module meinManagement
             mCommon.SchreibeLogDatei("Es wurde für die Abfrage vom DNS-Server kein Server-Namen angeben", mCommon.ELogÜberschrift.Info)
             Return 0
         End If
-        If MKlassen.gLogLevel > 0 Then mCommon.SchreibeLogDatei("Frage DNS Server mit dem Namen " & dnsServer & " ab", mCommon.ELogÜberschrift.Debug)
+        If MKlassen.gLogLevel > 0 Then mCommon.SchreibeLogDatei("Frage DNS Server mit dem Namen " & dnsServer & " ab", mCommon.ELogÜberschrift.Info)
 
         'Verbindung zum Remoterechner herstellen
         Dim scope As ManagementScope
@@ -264,13 +264,13 @@ Public Module meinManagement
             scope = New ManagementScope("\\" & dnsServer & "\root\MicrosoftDNS")
             scope.Connect()
         Catch ex As Exception
-            mCommon.SchreibeLogDatei("Kann DNS Server mit dem Namen " & dnsServer & " per WMI nicht erreichen: " & ex.ToString, mCommon.ELogÜberschrift.Allgemein_Fehler)
+            mCommon.SchreibeLogDatei("Kann DNS Server mit dem Namen " & dnsServer & " per WMI nicht erreichen: " & ex.ToString, mCommon.ELogÜberschrift.Fehler)
             Return -1
         End Try
 
 
         Try
-            If MKlassen.gLogLevel > 0 Then mCommon.SchreibeLogDatei("Ermittle DNS-Namen vom Server: " & dnsServer, mCommon.ELogÜberschrift.Debug)
+            If MKlassen.gLogLevel > 0 Then mCommon.SchreibeLogDatei("Ermittle DNS-Namen vom Server: " & dnsServer, mCommon.ELogÜberschrift.Info)
             ' Backslash and single quote are escaped for the WQL string literal. The zone is named
             ' in dot notation.
             Dim Abfragetext As New ObjectQuery("SELECT * FROM MicrosoftDNS_AType WHERE  ContainerName='" & Replace(Replace(MeineKlassenUNDGloableVariablen.gdomäne.PuntkSchreibweise, "\", "\\"), "'", "\'") & "'")
@@ -306,14 +306,14 @@ Public Module meinManagement
                             myComp.NetzwerkInfo.IPAdress = IP
                         End If
 
-                        If gLogLevel = mCommon.eLoglevel.Debug Then mCommon.SchreibeLogDatei(myComp.Name & " : " & IP, mCommon.ELogÜberschrift.Debug)
+                        If gLogLevel = mCommon.eLoglevel.Ausführlich Then mCommon.SchreibeLogDatei(myComp.Name & " : " & IP, mCommon.ELogÜberschrift.Info)
                     End If
 
                 End If
             Next
             Return 1
         Catch ex As Exception
-            mCommon.SchreibeLogDatei("DNS: DNS-Server " & dnsServer & " kann per WMI  erreicht werden, aber Fehler in Abfrage " & ex.ToString, mCommon.ELogÜberschrift.Allgemein_Fehler)
+            mCommon.SchreibeLogDatei("DNS: DNS-Server " & dnsServer & " kann per WMI  erreicht werden, aber Fehler in Abfrage " & ex.ToString, mCommon.ELogÜberschrift.Fehler)
             Return 0
         End Try
 
@@ -336,7 +336,7 @@ Public Module meinManagement
         Dim ZuIgnorierendeKarten() As String = Split(gMACAdapterFilter, ";")
         If ComputerMussVorherGepingtWerden Then
             ping(Computer.Name, True)
-            If Not Computer.Status = MKlassen.EComputerStatus.Eingeschltet Then Return ""
+            If Not Computer.Status = MKlassen.EComputerStatus.Eingeschaltet Then Return ""
         End If
 
         'Verbindung zum Remoterechner herstellen
@@ -345,7 +345,7 @@ Public Module meinManagement
             scope = New ManagementScope("\\" & Computer.Name & "\root\cimv2")
             scope.Connect()
         Catch ex As Exception
-            If gLogLevel = mCommon.eLoglevel.Debug Then mCommon.SchreibeLogDatei("Ermittle MAC-Adresse: Kann Computer " & Computer.Name & " nicht erreichen", mCommon.ELogÜberschrift.Info)
+            If gLogLevel = mCommon.eLoglevel.Ausführlich Then mCommon.SchreibeLogDatei("Ermittle MAC-Adresse: Kann Computer " & Computer.Name & " nicht erreichen", mCommon.ELogÜberschrift.Info)
             Return MacAdressen
         End Try
 
@@ -365,10 +365,10 @@ Public Module meinManagement
                     End If
                 Next
                 If Not ZuIgnorierendeKarte Then
-                    If gLogLevel = mCommon.eLoglevel.Debug Then mCommon.SchreibeLogDatei("MAC:" & mo("Name").ToString & ":" & mo("MACAddress").ToString, mCommon.ELogÜberschrift.Debug)
+                    If gLogLevel = mCommon.eLoglevel.Ausführlich Then mCommon.SchreibeLogDatei("MAC:" & mo("Name").ToString & ":" & mo("MACAddress").ToString, mCommon.ELogÜberschrift.Info)
                     MacAdressen &= mo("MACAddress") & ";"
                 Else
-                    If gLogLevel = mCommon.eLoglevel.Debug Then mCommon.SchreibeLogDatei("MAC: Gefiltert" & mo("Name").ToString & ":" & mo("MACAddress").ToString, mCommon.ELogÜberschrift.Debug)
+                    If gLogLevel = mCommon.eLoglevel.Ausführlich Then mCommon.SchreibeLogDatei("MAC: Gefiltert" & mo("Name").ToString & ":" & mo("MACAddress").ToString, mCommon.ELogÜberschrift.Info)
                 End If
 
             End If
@@ -391,7 +391,7 @@ Public Module meinManagement
         Dim address As IPAddress
         Dim OperationErfolgreich As Boolean = False
         Dim Subnetz As String
-        If pc.NetzwerkInfo.IstMACBekannt = False Then Return -1
+        If pc.NetzwerkInfo.IstMACBekannt = False OrElse pc.NetzwerkInfo.MACAdressen Is Nothing Then Return -1
         For Each item As String In pc.NetzwerkInfo.MACAdressen
             Try
                 ' Separators are changed to dashes before the MAC goes to CWakeOnLan.
@@ -442,9 +442,9 @@ Public Module meinManagement
                 Else
                     Subnetz = "unbekannt."
                 End If
-                If gLogLevel > 2 Then mCommon.SchreibeLogDatei("WakeUp Paket an " & pc.Name & " (" & item & ") geschickt. Subnet " & Subnetz, mCommon.ELogÜberschrift.Debug)
+                If gLogLevel > 2 Then mCommon.SchreibeLogDatei("WakeUp Paket an " & pc.Name & " (" & item & ") geschickt. Subnet " & Subnetz, mCommon.ELogÜberschrift.Info)
             Catch ex As Exception
-                mCommon.SchreibeLogDatei("Aufwecken von MAC: " & item & vbNewLine & ex.Message.ToString, mCommon.ELogÜberschrift.Allgemein_Fehler)
+                mCommon.SchreibeLogDatei("Aufwecken von MAC: " & item & vbNewLine & ex.Message.ToString, mCommon.ELogÜberschrift.Fehler)
                 OperationErfolgreich = True
             End Try
         Next
@@ -491,12 +491,12 @@ Public Module meinManagement
             Dim query As New ObjectQuery("SELECT * FROM Win32_OperatingSystem")
             Dim Options(1) As Object
             Select Case aktion
-                Case MKlassen.EComputerAktion.Neustart
-                    Options(0) = 4
-                Case MKlassen.EComputerAktion.Ausschalten
+                Case MKlassen.EComputerAktion.Reboot, MKlassen.EComputerAktion.RebootAndLogon
+                    Options(0) = 6
+                Case MKlassen.EComputerAktion.Shutdown
                     Options(0) = 5
                 Case Else
-                    Options(0) = 6
+                    Options(0) = 4
             End Select
             Options(1) = 0
             Dim moSearcher As New ManagementObjectSearcher(scope, query)
@@ -514,7 +514,7 @@ Public Module meinManagement
 
             Return 1
         Catch ex As Exception
-            If gLogLevel > 0 Then mCommon.SchreibeLogDatei("Shutdown/LogOff/Reboot von " & Computername & ":" & ex.ToString, mCommon.ELogÜberschrift.Allgemein_Fehler)
+            If gLogLevel > 0 Then mCommon.SchreibeLogDatei("Shutdown/LogOff/Reboot von " & Computername & ":" & ex.ToString, mCommon.ELogÜberschrift.Fehler)
             Return 0
         End Try
 
@@ -527,7 +527,7 @@ Public Module meinManagement
         Dim AktionsText As String
         Select Case aktion
 
-            Case MKlassen.EComputerAktion.Ausschalten
+            Case MKlassen.EComputerAktion.Shutdown
                 ' /f closes running applications without asking; /t is the delay in seconds.
                 AktionsText = " /s /t " & zeit & " /f "
 
@@ -607,8 +607,8 @@ Public Module meinManagement
                     reply = pinger.Send(PCName, timeout, buffer, options)
                 End If
             Catch ex As Exception
-                If gefunderComputer.Status = MKlassen.EComputerStatus.Eingeschltet Or gefunderComputer.Status = MKlassen.EComputerStatus.Eingeloggt Then
-                    gefunderComputer.Status = MKlassen.EComputerStatus.Unbekannt
+                If gefunderComputer.Status = MKlassen.EComputerStatus.Eingeschaltet Or gefunderComputer.Status = MKlassen.EComputerStatus.Eingeloggt Then
+                    gefunderComputer.Status = MKlassen.EComputerStatus.nochNieKontaktiert
                 End If
             End Try
             If Not reply Is Nothing Then
@@ -621,11 +621,11 @@ Public Module meinManagement
             ' A reply always sets Eingeschltet, even over Eingeloggt. Without a reply, only
             ' Eingeschltet and Eingeloggt fall back to Unbekannt; other states are kept.
             If ComputerGepingt Then
-                gefunderComputer.Status = MKlassen.EComputerStatus.Eingeschltet
+                gefunderComputer.Status = MKlassen.EComputerStatus.Eingeschaltet
             Else
 
-                If gefunderComputer.Status = MKlassen.EComputerStatus.Eingeschltet Or gefunderComputer.Status = MKlassen.EComputerStatus.Eingeloggt Then
-                    gefunderComputer.Status = MKlassen.EComputerStatus.Unbekannt
+                If gefunderComputer.Status = MKlassen.EComputerStatus.Eingeschaltet Or gefunderComputer.Status = MKlassen.EComputerStatus.Eingeloggt Then
+                    gefunderComputer.Status = MKlassen.EComputerStatus.nochNieKontaktiert
                 End If
             End If
         End If
@@ -652,7 +652,7 @@ Public Module meinManagement
         MehrerVorhanden = False
 
         Try
-            If gLogLevel = mCommon.eLoglevel.Debug Then mCommon.SchreibeLogDatei("Ermittle IP von " & DNSName.ToLower & "." & IdnsSuffix, mCommon.ELogÜberschrift.Debug)
+            If gLogLevel = mCommon.eLoglevel.Ausführlich Then mCommon.SchreibeLogDatei("Ermittle IP von " & DNSName.ToLower & "." & IdnsSuffix, mCommon.ELogÜberschrift.Info)
             Dim hostEntry As IPHostEntry = Dns.GetHostEntry(DNSName.ToLower & "." & IdnsSuffix)
             IPAdresse = hostEntry.AddressList.ToList
             'Namensauflösung mit IPV6
@@ -694,7 +694,7 @@ Public Module meinManagement
                 ErmittelteIPAdresse = String.Empty
             End If
         Catch ex As Exception
-            If gLogLevel = mCommon.eLoglevel.Debug Then mCommon.SchreibeLogDatei("IP-Adresse von  " & DNSName.ToLower & " konnte nicht ermittelt werdern", mCommon.ELogÜberschrift.Info)
+            If gLogLevel = mCommon.eLoglevel.Ausführlich Then mCommon.SchreibeLogDatei("IP-Adresse von  " & DNSName.ToLower & " konnte nicht ermittelt werdern", mCommon.ELogÜberschrift.Info)
             ErmittelteIPAdresse = String.Empty
         End Try
     End Sub
@@ -706,11 +706,11 @@ Public Module meinManagement
     Public Function ErmittleHostName(IPAdresse As String) As String
 
         Try
-            If gLogLevel = mCommon.eLoglevel.Debug Then mCommon.SchreibeLogDatei("Ermittle Hostname von " & IPAdresse, mCommon.ELogÜberschrift.Debug)
+            If gLogLevel = mCommon.eLoglevel.Ausführlich Then mCommon.SchreibeLogDatei("Ermittle Hostname von " & IPAdresse, mCommon.ELogÜberschrift.Info)
             Dim strHostname As String = Dns.GetHostEntry(IPAdresse).HostName.ToString
             Return strHostname
         Catch ex As Exception
-            If gLogLevel > 0 Then mCommon.SchreibeLogDatei("Hostname zu " & IPAdresse & " konnte nicht ermittelt werdern", mCommon.ELogÜberschrift.Allgemein_Fehler)
+            If gLogLevel > 0 Then mCommon.SchreibeLogDatei("Hostname zu " & IPAdresse & " konnte nicht ermittelt werdern", mCommon.ELogÜberschrift.Fehler)
             Return String.Empty
         End Try
     End Function
@@ -737,7 +737,7 @@ Public Module meinManagement
             For Each item In iPInterfaceProperties.DnsAddresses
                 ' Link-local and site-local IPv6 entries are skipped.
                 If item.IsIPv6LinkLocal = True Or item.IsIPv6SiteLocal = True Then Continue For
-                If gLogLevel > 0 Then mCommon.SchreibeLogDatei("'ErmittleDNSServerIP' Folgender DNS Sever wird versucht: " & item.ToString, mCommon.ELogÜberschrift.Debug)
+                If gLogLevel > 0 Then mCommon.SchreibeLogDatei("'ErmittleDNSServerIP' Folgender DNS Sever wird versucht: " & item.ToString, mCommon.ELogÜberschrift.Info)
                 ZeichenKette = ErmittleHostName(item.ToString)
                 If ZeichenKette <> "" Then Return ZeichenKette
             Next
@@ -853,7 +853,7 @@ Public Module meinManagement
             Return MeineHardware
 
         Catch ex As Exception
-            If gLogLevel > 0 Then mCommon.SchreibeLogDatei("Problem beim ermitteln der Hardware auf PC  " & pc & " WMI ist aber OK: " & ex.ToString, mCommon.ELogÜberschrift.Allgemein_Fehler)
+            If gLogLevel > 0 Then mCommon.SchreibeLogDatei("Problem beim ermitteln der Hardware auf PC  " & pc & " WMI ist aber OK: " & ex.ToString, mCommon.ELogÜberschrift.Fehler)
             Return Nothing
         End Try
 
@@ -912,7 +912,7 @@ Public Module meinManagement
 
 
         Catch ex As Exception
-            If gLogLevel > 0 Then mCommon.SchreibeLogDatei("Problem beim ermitteln des Betriebssystems auf PC  " & pc & " WMI ist OK: " & ex.ToString, mCommon.ELogÜberschrift.Allgemein_Fehler)
+            If gLogLevel > 0 Then mCommon.SchreibeLogDatei("Problem beim ermitteln des Betriebssystems auf PC  " & pc & " WMI ist OK: " & ex.ToString, mCommon.ELogÜberschrift.Fehler)
             Return Nothing
         End Try
 
@@ -1138,7 +1138,7 @@ Public Module meinManagement
             service.Refresh()
             Return service.Status
         Catch ex As Exception
-            If gLogLevel > 0 Then mCommon.SchreibeLogDatei("Kann den Satus vom Service " & meinService & " auf " & Computer & " nicht bestimmen", mCommon.ELogÜberschrift.Allgemein_Fehler)
+            If gLogLevel > 0 Then mCommon.SchreibeLogDatei("Kann den Satus vom Service " & meinService & " auf " & Computer & " nicht bestimmen", mCommon.ELogÜberschrift.Fehler)
             ' 0 is not a ServiceControllerStatus member. Callers test for CType(0,
             ' ServiceControllerStatus) to detect an unreachable PC or an unknown service.
             Return CType(0, ServiceControllerStatus)
@@ -1164,7 +1164,7 @@ Public Module meinManagement
 
             Return 1
         Catch ex As Exception
-            mCommon.SchreibeLogDatei("Konnte das Servcie " & ServicezumStarten & " auf " & Computer & " nicht starten", mCommon.ELogÜberschrift.Allgemein_Fehler)
+            mCommon.SchreibeLogDatei("Konnte das Servcie " & ServicezumStarten & " auf " & Computer & " nicht starten", mCommon.ELogÜberschrift.Fehler)
             Return 0
 
         End Try
@@ -1184,7 +1184,7 @@ Public Module meinManagement
             service.Stop()
             Return 1
         Catch ex As Exception
-            mCommon.SchreibeLogDatei("Konnte das Servcie " & StartService & " auf " & Computer & " nicht stoppen", mCommon.ELogÜberschrift.Allgemein_Fehler)
+            mCommon.SchreibeLogDatei("Konnte das Servcie " & StartService & " auf " & Computer & " nicht stoppen", mCommon.ELogÜberschrift.Fehler)
             Return 0
 
         End Try
@@ -1222,9 +1222,9 @@ Public Module meinManagement
         ' Set the new access settings.
 
 
-        If MKlassen.gLogLevel = mCommon.eLoglevel.Debug Then mCommon.SchreibeLogDatei("'AddDirectorySecurity' :vor der Anwendung", mCommon.ELogÜberschrift.Debug)
+        If MKlassen.gLogLevel = mCommon.eLoglevel.Ausführlich Then mCommon.SchreibeLogDatei("'AddDirectorySecurity' :vor der Anwendung", mCommon.ELogÜberschrift.Info)
         dInfo.SetAccessControl(dSecurity)
-        If MKlassen.gLogLevel = mCommon.eLoglevel.Debug Then mCommon.SchreibeLogDatei("'AddDirectorySecurity' :Nach der Anwendung", mCommon.ELogÜberschrift.Debug)
+        If MKlassen.gLogLevel = mCommon.eLoglevel.Ausführlich Then mCommon.SchreibeLogDatei("'AddDirectorySecurity' :Nach der Anwendung", mCommon.ELogÜberschrift.Info)
 
     End Sub
 
@@ -1265,7 +1265,7 @@ Public Module meinManagement
 
                 End If
             Catch ex As Exception
-                mCommon.SchreibeLogDatei("Löschen der Abzweigungspunkte in " & DInfo.FullName & " : " & ex.ToString, mCommon.ELogÜberschrift.Allgemein_Fehler)
+                mCommon.SchreibeLogDatei("Löschen der Abzweigungspunkte in " & DInfo.FullName & " : " & ex.ToString, mCommon.ELogÜberschrift.Fehler)
             End Try
 
         Next
@@ -1278,7 +1278,7 @@ Public Module meinManagement
         Dim ServiceSatus As ServiceControllerStatus = ErmittleServiceStatus(ComputerName, "RemoteRegistry")
         Select Case ServiceSatus
             Case CType(0, ServiceControllerStatus)
-                mCommon.SchreibeLogDatei("Schreiben in die Registry " & ComputerName & ". Kann Staus des Dienstes Remote Regestry nicht ermitteln", mCommon.ELogÜberschrift.Allgemein_Fehler)
+                mCommon.SchreibeLogDatei("Schreiben in die Registry " & ComputerName & ". Kann Staus des Dienstes Remote Regestry nicht ermitteln", mCommon.ELogÜberschrift.Fehler)
                 Return -1
             Case ServiceControllerStatus.Running
             Case Else
@@ -1298,7 +1298,7 @@ Public Module meinManagement
             rKeySub.SetValue(eintrag.Schlüssel, eintrag.Wert, eintrag.Typ)
             rKey.Close()
         Catch ex As Exception
-            mCommon.SchreibeLogDatei("Schreiben in die Registry " & ComputerName, mCommon.ELogÜberschrift.Allgemein_Fehler)
+            mCommon.SchreibeLogDatei("Schreiben in die Registry " & ComputerName, mCommon.ELogÜberschrift.Fehler)
             Return -1
         End Try
         ' Leaves RemoteRegistry as found: only a service that was Stopped on entry is stopped
@@ -1322,7 +1322,7 @@ Public Module meinManagement
 
         Select Case ServiceSatus
             Case CType(0, ServiceControllerStatus)
-                mCommon.SchreibeLogDatei("Fehler beim Schreiben in die Registry " & ComputerName & ". Kann Staus des Dienstes Remote Regestry nicht ermitteln", mCommon.ELogÜberschrift.Allgemein_Fehler)
+                mCommon.SchreibeLogDatei("Fehler beim Schreiben in die Registry " & ComputerName & ". Kann Staus des Dienstes Remote Regestry nicht ermitteln", mCommon.ELogÜberschrift.Fehler)
                 Return -1
             Case ServiceControllerStatus.Running
             Case Else
@@ -1349,7 +1349,7 @@ Public Module meinManagement
 
             rKey.Close()
         Catch ex As Exception
-            mCommon.SchreibeLogDatei("Schreiben in die Registry " & ComputerName, mCommon.ELogÜberschrift.Allgemein_Fehler)
+            mCommon.SchreibeLogDatei("Schreiben in die Registry " & ComputerName, mCommon.ELogÜberschrift.Fehler)
             Return -1
         End Try
         If ServiceSatus = ServiceControllerStatus.Stopped Then
@@ -1364,12 +1364,12 @@ Public Module meinManagement
         Return 1
     End Function
     Public Function VerschlüsselText(MeinText As String, VerschlüsselungsPasswort As String) As String
-        Dim meineAes As New Security.Cryptography.AesManaged
+        Dim meineAes As New System.Security.Cryptography.AesManaged
         Dim Salt() As Byte = New Byte() {&H0, &H0, &H0, &H0, &H0, &H0, &H0, &H0}
         Dim IV() As Byte
         ' The salt is fixed, so the same password always yields the same key and IV. Nothing
         ' besides the Base64 text has to be stored.
-        Dim helper As New Security.Cryptography.Rfc2898DeriveBytes(VerschlüsselungsPasswort, Salt)
+        Dim helper As New System.Security.Cryptography.Rfc2898DeriveBytes(VerschlüsselungsPasswort, Salt)
         ' Key and IV both come from one PBKDF2 stream, the key bytes first and the IV bytes after
         ' them. EntSchlüsselText draws them in the same order with the same salt, so a text can
         ' only be decrypted with the password that encrypted it.
@@ -1377,7 +1377,7 @@ Public Module meinManagement
         meineAes.IV = helper.GetBytes(meineAes.IV.Length)
 
         Dim ms As New IO.MemoryStream()
-        Dim cs = New Security.Cryptography.CryptoStream(ms, meineAes.CreateEncryptor(), Security.Cryptography.CryptoStreamMode.Write)
+        Dim cs = New System.Security.Cryptography.CryptoStream(ms, meineAes.CreateEncryptor(), System.Security.Cryptography.CryptoStreamMode.Write)
         ' In eine Byte Array konvertieren
         IV = Text.Encoding.UTF8.GetBytes(MeinText)
         ' Verschlüsselung
@@ -1386,17 +1386,17 @@ Public Module meinManagement
         Return Convert.ToBase64String(ms.ToArray())
     End Function
     Public Function EntSchlüsselText(MeinText As String, VerschlüsselungsPasswort As String) As String
-        Dim meineAes2 As New Security.Cryptography.AesManaged
+        Dim meineAes2 As New System.Security.Cryptography.AesManaged
         Dim Salt() As Byte = New Byte() {&H0, &H0, &H0, &H0, &H0, &H0, &H0, &H0}
         Dim Ivn() As Byte
-        Dim helper As New Security.Cryptography.Rfc2898DeriveBytes(VerschlüsselungsPasswort, Salt)
+        Dim helper As New System.Security.Cryptography.Rfc2898DeriveBytes(VerschlüsselungsPasswort, Salt)
         ' Same salt and same draw order as VerschlüsselText. Changing either function alone makes
         ' every stored text unreadable.
         meineAes2.Key = helper.GetBytes(meineAes2.Key.Length)
         meineAes2.IV = helper.GetBytes(meineAes2.IV.Length)
 
         Dim ms As New IO.MemoryStream
-        Dim cs = New Security.Cryptography.CryptoStream(ms, meineAes2.CreateDecryptor, Security.Cryptography.CryptoStreamMode.Write)
+        Dim cs = New System.Security.Cryptography.CryptoStream(ms, meineAes2.CreateDecryptor, System.Security.Cryptography.CryptoStreamMode.Write)
         ' Invalid Base64 and decryption errors both yield an empty string, so callers cannot tell
         ' them from an encrypted empty text.
         Try
@@ -1445,7 +1445,7 @@ Public Module meinManagement
         Dim Servicestatus As ServiceControllerStatus = ErmittleServiceStatus(GewaehlterPC, "RemoteRegistry")
         Select Case Servicestatus
             Case CType(0, ServiceControllerStatus)
-                mCommon.SchreibeLogDatei("Fehler beim Ermitteln der Profile von " & GewaehlterPC & ". Kann Status des Dienstes Remote Registry nicht ermitteln", mCommon.ELogÜberschrift.Allgemein_Fehler)
+                mCommon.SchreibeLogDatei("Fehler beim Ermitteln der Profile von " & GewaehlterPC & ". Kann Status des Dienstes Remote Registry nicht ermitteln", mCommon.ELogÜberschrift.Fehler)
                 Return Nothing
             Case ServiceControllerStatus.Running
             Case Else
@@ -1507,7 +1507,7 @@ Public Module meinManagement
             Next
             rKey.Close()
         Catch ex As Exception
-            mCommon.SchreibeLogDatei("ZeigeProfileAn: Fehler beim Verbinden zur Remote Registry " & GewaehlterPC & ": " & ex.ToString, mCommon.ELogÜberschrift.Allgemein_Fehler)
+            mCommon.SchreibeLogDatei("ZeigeProfileAn: Fehler beim Verbinden zur Remote Registry " & GewaehlterPC & ": " & ex.ToString, mCommon.ELogÜberschrift.Fehler)
         End Try
         If Servicestatus = ServiceControllerStatus.Stopped Then StopService(GewaehlterPC, "RemoteRegistry")
         If AnzahlProfile >= 0 Then Return ProfilListe
@@ -1524,7 +1524,7 @@ Public Module meinManagement
         ' Pfad des zu löschenden Users
         Dim COMMDLG_PfadProfilBgd As String = "\\" & GewaehlterPC & "\" & gewähltesProfil.ProfileImagePath.Replace(":", "$")
 
-        If MKlassen.gLogLevel > 0 Then mCommon.SchreibeLogDatei("Lösche Profil: " & COMMDLG_PfadProfilBgd, mCommon.ELogÜberschrift.Debug)
+        If MKlassen.gLogLevel > 0 Then mCommon.SchreibeLogDatei("Lösche Profil: " & COMMDLG_PfadProfilBgd, mCommon.ELogÜberschrift.Info)
         Dim i As Integer = 0
 
         ' Prüfen, ob Remote Registry läuft, dieser Dienst wird im Windows XP und 2003 nach Abmeldung nicht aktiv beendet.
@@ -1535,7 +1535,7 @@ Public Module meinManagement
         ' service is still not running, and the registry open then fails into the Catch.
         Select Case Servicestatus
             Case CType(0, ServiceControllerStatus)
-                mCommon.SchreibeLogDatei("Fehler beim Löschen des Profils aus der Registry von " & GewaehlterPC & ". Kann Status des Dienstes Remote Regestry nicht ermitteln", mCommon.ELogÜberschrift.Allgemein_Fehler)
+                mCommon.SchreibeLogDatei("Fehler beim Löschen des Profils aus der Registry von " & GewaehlterPC & ". Kann Status des Dienstes Remote Regestry nicht ermitteln", mCommon.ELogÜberschrift.Fehler)
                 Return False
             Case ServiceControllerStatus.Running
             Case Else
@@ -1559,7 +1559,7 @@ Public Module meinManagement
             ' Profil löschen
             rKeySub.DeleteSubKeyTree(gewähltesProfil.SID)
         Catch ex As Exception
-            mCommon.SchreibeLogDatei("Löschen des Keys " & RegistryPath & gewähltesProfil.SID & " auf " & GewaehlterPC & ": " & ex.ToString, mCommon.ELogÜberschrift.Allgemein_Fehler)
+            mCommon.SchreibeLogDatei("Löschen des Keys " & RegistryPath & gewähltesProfil.SID & " auf " & GewaehlterPC & ": " & ex.ToString, mCommon.ELogÜberschrift.Fehler)
             ' Only this key counts as a failure; the keys below may be absent on the target.
             i += 1
         End Try
@@ -1620,33 +1620,33 @@ Public Module meinManagement
 
         ' Verzeichnis des Nutzers prüfen
         Dim DirDInfo As DirectoryInfo
-        If MKlassen.gLogLevel = mCommon.eLoglevel.Debug Then mCommon.SchreibeLogDatei("Profil: Beginne mit dem Löschen", mCommon.ELogÜberschrift.Debug)
+        If MKlassen.gLogLevel = mCommon.eLoglevel.Ausführlich Then mCommon.SchreibeLogDatei("Profil: Beginne mit dem Löschen", mCommon.ELogÜberschrift.Info)
         DirDInfo = New DirectoryInfo(COMMDLG_PfadProfilBgd)
         If DirDInfo.Exists Then
             ' Ownership goes to the running user before the folder's ACL is changed, since
             ' AddDirectorySecurity has to write the DACL.
             ChangeOwner(COMMDLG_PfadProfilBgd, My.User.CurrentPrincipal.Identity.Name)
-            If MKlassen.gLogLevel = mCommon.eLoglevel.Debug Then mCommon.SchreibeLogDatei("Profil: Change Owner fertig", mCommon.ELogÜberschrift.Debug)
+            If MKlassen.gLogLevel = mCommon.eLoglevel.Ausführlich Then mCommon.SchreibeLogDatei("Profil: Change Owner fertig", mCommon.ELogÜberschrift.Info)
             ' Sicherstellen, dass win. den Ordner löschen kann
             LoescheAlleAbzweigungspunkte(DirDInfo)
-            If MKlassen.gLogLevel = mCommon.eLoglevel.Debug Then mCommon.SchreibeLogDatei("Profil: Abzweigungspunkte eins", mCommon.ELogÜberschrift.Debug)
+            If MKlassen.gLogLevel = mCommon.eLoglevel.Ausführlich Then mCommon.SchreibeLogDatei("Profil: Abzweigungspunkte eins", mCommon.ELogÜberschrift.Info)
             ' FullControl for the running user on the folder and, by inheritance, on everything
             ' below it; SetzeAttributeRekursiv and Delete need these rights.
             AddDirectorySecurity(COMMDLG_PfadProfilBgd, My.User.CurrentPrincipal.Identity.Name, FileSystemRights.FullControl, AccessControlType.Allow)
-            If MKlassen.gLogLevel = mCommon.eLoglevel.Debug Then mCommon.SchreibeLogDatei("Profil: Rechte Fertig", mCommon.ELogÜberschrift.Debug)
+            If MKlassen.gLogLevel = mCommon.eLoglevel.Ausführlich Then mCommon.SchreibeLogDatei("Profil: Rechte Fertig", mCommon.ELogÜberschrift.Info)
             ' Clears read-only, hidden and system flags so Delete(True) does not stop at them.
             SetzeAttributeRekursiv(DirDInfo)
-            If MKlassen.gLogLevel = mCommon.eLoglevel.Debug Then mCommon.SchreibeLogDatei("Profil:  Rekursiv Fertig", mCommon.ELogÜberschrift.Debug)
+            If MKlassen.gLogLevel = mCommon.eLoglevel.Ausführlich Then mCommon.SchreibeLogDatei("Profil:  Rekursiv Fertig", mCommon.ELogÜberschrift.Info)
             ' Second pass after the rights and attribute changes. Directories the first pass could
             ' not enter can now be listed, and their junctions are removed before the recursive
             ' Delete.
             LoescheAlleAbzweigungspunkte(DirDInfo)
-            If MKlassen.gLogLevel = mCommon.eLoglevel.Debug Then mCommon.SchreibeLogDatei("Profil: Abzweigungspunkte zwei", mCommon.ELogÜberschrift.Debug)
+            If MKlassen.gLogLevel = mCommon.eLoglevel.Ausführlich Then mCommon.SchreibeLogDatei("Profil: Abzweigungspunkte zwei", mCommon.ELogÜberschrift.Info)
             Try
                 ' Profil löschen
                 DirDInfo.Delete(True)
             Catch ex As Exception
-                mCommon.SchreibeLogDatei("Profil: Löschen des Verzeichnis:" & DirDInfo.FullName & " : " & ex.ToString, mCommon.ELogÜberschrift.Allgemein_Fehler)
+                mCommon.SchreibeLogDatei("Profil: Löschen des Verzeichnis:" & DirDInfo.FullName & " : " & ex.ToString, mCommon.ELogÜberschrift.Fehler)
                 i += 1
             End Try
         End If
@@ -1704,13 +1704,14 @@ Public Module meinManagement
         Dim Ergebnis As Boolean = False
         Dim psCommands As String = "Get-Command Get-WuInstall"
         Dim PowerShellRunSpace As System.Management.Automation.Runspaces.Runspace
-        Dim commandsPipeline As System.Management.Automation.Runspaces.Pipeline
+        Dim commandsPipeline As System.Management.Automation.PowerShell
 
         Try
             PowerShellRunSpace = System.Management.Automation.Runspaces.RunspaceFactory.CreateRunspace
             PowerShellRunSpace.Open()
 
-            commandsPipeline = PowerShellRunSpace.CreatePipeline()
+            commandsPipeline = System.Management.Automation.PowerShell.Create()
+            commandsPipeline.Runspace = PowerShellRunSpace
             Try
                 commandsPipeline.Commands.AddScript(psCommands)
 
@@ -1727,11 +1728,11 @@ Public Module meinManagement
                     Ergebnis = False
                 End If
             Catch ex As Exception
-                mCommon.SchreibeLogDatei("Versuch festzustellen, ob Lokaler PC PSWIndowsUpdate versteht" & ex.ToString, mCommon.ELogÜberschrift.Allgemein_Fehler)
+                mCommon.SchreibeLogDatei("Versuch festzustellen, ob Lokaler PC PSWIndowsUpdate versteht" & ex.ToString, mCommon.ELogÜberschrift.Fehler)
             End Try
             PowerShellRunSpace.Close()
         Catch ex As Exception
-            mCommon.SchreibeLogDatei("Versuch Powershell zu starten" & ex.ToString, mCommon.ELogÜberschrift.Allgemein_Fehler)
+            mCommon.SchreibeLogDatei("Versuch Powershell zu starten" & ex.ToString, mCommon.ELogÜberschrift.Fehler)
         End Try
 
         Return Ergebnis
@@ -1754,13 +1755,14 @@ Public Module meinManagement
             "Install-Module -Name pswindowsupdate -Repository MeinTempPsRepository" & vbCrLf &
             "Unregister-PSRepository -name MeinTempPsRepository"
         Dim PowerShellRunSpace As System.Management.Automation.Runspaces.Runspace
-        Dim commandsPipeline As System.Management.Automation.Runspaces.Pipeline
+        Dim commandsPipeline As System.Management.Automation.PowerShell
 
         Try
             PowerShellRunSpace = System.Management.Automation.Runspaces.RunspaceFactory.CreateRunspace
             PowerShellRunSpace.Open()
 
-            commandsPipeline = PowerShellRunSpace.CreatePipeline()
+            commandsPipeline = System.Management.Automation.PowerShell.Create()
+            commandsPipeline.Runspace = PowerShellRunSpace
             Try
                 commandsPipeline.Commands.AddScript(psCommands)
 
@@ -1780,11 +1782,11 @@ Public Module meinManagement
                     Ergebnis.RückgabeText = "Fehler beim Installieren der Voraussetzungen am lokalen PC, bitte Überprüfen Sie ob eine Internetverbindung vorhanden ist."
                 End If
 
-                mCommon.SchreibeLogDatei("Versuch PSWindowsUpdate zu installieren" & ex.ToString, mCommon.ELogÜberschrift.Allgemein_Fehler)
+                mCommon.SchreibeLogDatei("Versuch PSWindowsUpdate zu installieren" & ex.ToString, mCommon.ELogÜberschrift.Fehler)
             End Try
             PowerShellRunSpace.Close()
         Catch ex As Exception
-            mCommon.SchreibeLogDatei("Versuch Powershell zu starten" & ex.ToString, mCommon.ELogÜberschrift.Allgemein_Fehler)
+            mCommon.SchreibeLogDatei("Versuch Powershell zu starten" & ex.ToString, mCommon.ELogÜberschrift.Fehler)
             Ergebnis.RückgabeText = "Fehler beim Installieren der Voraussetzungen am lokalen PC"
         End Try
         Try
@@ -1817,16 +1819,17 @@ Public Module meinManagement
                 ' The PC name is escaped for the single-quoted PowerShell string. The script text
                 ' goes in as a script block.
                 Dim psCommands As String = "Invoke-WUjob -ComputerName '" & System.Management.Automation.Language.CodeGeneration.EscapeSingleQuotedStringContent(If(PC, "")) & "' -Script " & Updateskript & " -RunNow -confirm:$false"
-                If MKlassen.gLogLevel = mCommon.eLoglevel.Debug Then LogEintraegeReloaded.Invoke("Befehl gesendet: " & psCommands, mCommon.ELogÜberschrift.Debug)
+                If MKlassen.gLogLevel = mCommon.eLoglevel.Ausführlich Then LogEintraegeReloaded.Invoke("Befehl gesendet: " & psCommands, mCommon.ELogÜberschrift.Info)
 
                 Dim PowerShellRunSpace As System.Management.Automation.Runspaces.Runspace
-                Dim commandsPipeline As System.Management.Automation.Runspaces.Pipeline
+                Dim commandsPipeline As System.Management.Automation.PowerShell
 
                 Try
                     PowerShellRunSpace = System.Management.Automation.Runspaces.RunspaceFactory.CreateRunspace
                     PowerShellRunSpace.Open()
 
-                    commandsPipeline = PowerShellRunSpace.CreatePipeline()
+                    commandsPipeline = System.Management.Automation.PowerShell.Create()
+                    commandsPipeline.Runspace = PowerShellRunSpace
                     Try
                         commandsPipeline.Commands.AddScript(psCommands)
                         Dim commandResults As Collections.ObjectModel.Collection(Of Management.Automation.PSObject) = commandsPipeline.Invoke
@@ -1836,7 +1839,7 @@ Public Module meinManagement
                         For Each actResult As Management.Automation.PSObject In commandResults
                             results.AppendLine(actResult.ToString)
                         Next
-                        If MKlassen.gLogLevel = mCommon.eLoglevel.Debug Then LogEintraegeReloaded.Invoke("Invoke-WUjob  Ergebnis auf PC " & PC & ": " & results.ToString, mCommon.ELogÜberschrift.Debug)
+                        If MKlassen.gLogLevel = mCommon.eLoglevel.Ausführlich Then LogEintraegeReloaded.Invoke("Invoke-WUjob  Ergebnis auf PC " & PC & ": " & results.ToString, mCommon.ELogÜberschrift.Info)
 
                         ' Gives the scheduled job time to create its working folder before the
                         ' check below.
@@ -1854,7 +1857,7 @@ Public Module meinManagement
                     Catch ex As Exception
 
                         ' Update ist als Fehlgeschlagen zu betrachten
-                        mCommon.SchreibeLogDatei("Fehler beim Versuch Updates zu Installieren:" & ex.ToString, mCommon.ELogÜberschrift.Allgemein_Fehler)
+                        mCommon.SchreibeLogDatei("Fehler beim Versuch Updates zu Installieren:" & ex.ToString, mCommon.ELogÜberschrift.Fehler)
                         RückgabeMedlung.MeldungProblem &= PC & vbNewLine
 
                     End Try
@@ -1862,7 +1865,7 @@ Public Module meinManagement
 
                     PowerShellRunSpace.Close()
                 Catch ex As Exception
-                    mCommon.SchreibeLogDatei("Fehler beim Versuch Updates zu Installieren: Powershell konnte nicht geöffnet: " & ex.ToString, mCommon.ELogÜberschrift.Allgemein_Fehler)
+                    mCommon.SchreibeLogDatei("Fehler beim Versuch Updates zu Installieren: Powershell konnte nicht geöffnet: " & ex.ToString, mCommon.ELogÜberschrift.Fehler)
                     RückgabeMedlung.MeldungProblem &= PC & vbNewLine
                 End Try
 
@@ -1889,9 +1892,9 @@ Public Module meinManagement
             If NUPGDatei.Exists Then
                 If Not My.Computer.FileSystem.FileExists("\\" & PC & "\C$\temp\" & meinManagement.GUIDRemoteUpdate & "\pswindowsupdate.2.2.0.2.nupkg") Then
                     My.Computer.FileSystem.CopyFile(My.Application.Info.DirectoryPath & "\pswindowsupdate.2.2.0.2.nupkg", "\\" & PC & "\C$\temp\" & meinManagement.GUIDRemoteUpdate & "\pswindowsupdate.2.2.0.2.nupkg", True)
-                    If MKlassen.gLogLevel = mCommon.eLoglevel.Debug Then LogEintraegeReloaded.Invoke("NUPG Datei auf " & PC & " kopiert", mCommon.ELogÜberschrift.Debug)
+                    If MKlassen.gLogLevel = mCommon.eLoglevel.Ausführlich Then LogEintraegeReloaded.Invoke("NUPG Datei auf " & PC & " kopiert", mCommon.ELogÜberschrift.Info)
                 Else
-                    If MKlassen.gLogLevel = mCommon.eLoglevel.Debug Then LogEintraegeReloaded.Invoke("NUPG Datei war auf " & PC & " vorhanden", mCommon.ELogÜberschrift.Debug)
+                    If MKlassen.gLogLevel = mCommon.eLoglevel.Ausführlich Then LogEintraegeReloaded.Invoke("NUPG Datei war auf " & PC & " vorhanden", mCommon.ELogÜberschrift.Info)
                 End If
             End If
         Catch
@@ -1912,13 +1915,13 @@ Public Module meinManagement
         Try
             If My.Computer.FileSystem.DirectoryExists("\\" & PC & "\c$\temp\cmWindowsUpdate") Then
                 My.Computer.FileSystem.DeleteDirectory("\\" & PC & "\c$\temp\cmWindowsUpdate", FileIO.DeleteDirectoryOption.DeleteAllContents)
-                If MKlassen.gLogLevel = mCommon.eLoglevel.Debug Then LogEintraegeReloaded.Invoke("Verzeichnis  \\" & PC & "\c$\temp\cmWindowsUpdate gelöscht", mCommon.ELogÜberschrift.Debug)
+                If MKlassen.gLogLevel = mCommon.eLoglevel.Ausführlich Then LogEintraegeReloaded.Invoke("Verzeichnis  \\" & PC & "\c$\temp\cmWindowsUpdate gelöscht", mCommon.ELogÜberschrift.Info)
             End If
         Catch exIO As IO.IOException
-            If MKlassen.gLogLevel = mCommon.eLoglevel.Debug Then LogEintraegeReloaded.Invoke("Verzeichnis in Verwendung:  \\" & PC & "\c$\temp\cmWindowsUpdate , es kann nicht gelöscht werden" & exIO.ToString, mCommon.ELogÜberschrift.Info)
+            If MKlassen.gLogLevel = mCommon.eLoglevel.Ausführlich Then LogEintraegeReloaded.Invoke("Verzeichnis in Verwendung:  \\" & PC & "\c$\temp\cmWindowsUpdate , es kann nicht gelöscht werden" & exIO.ToString, mCommon.ELogÜberschrift.Info)
             'Datei nicht löschen
         Catch ex As Exception
-            If MKlassen.gLogLevel = mCommon.eLoglevel.Debug Then LogEintraegeReloaded.Invoke("Löschen vom Verzeichnis  \\" & PC & "\c$\temp\cmWindowsUpdate :" & ex.ToString, mCommon.ELogÜberschrift.Allgemein_Fehler)
+            If MKlassen.gLogLevel = mCommon.eLoglevel.Ausführlich Then LogEintraegeReloaded.Invoke("Löschen vom Verzeichnis  \\" & PC & "\c$\temp\cmWindowsUpdate :" & ex.ToString, mCommon.ELogÜberschrift.Fehler)
             Return False
         End Try
         Return True
@@ -1980,15 +1983,68 @@ Public Module meinManagement
 
         Public Sub New()
             dSkript = New System.Collections.Generic.Dictionary(Of MKlassen.eUpdateTyps, String)
-            dSkript.Add(MKlassen.eUpdateTyps.Driver_Updates_Testen, SkriptStartTeil & "Get-WUInstall -AcceptAll" & SkriptEndTeil)
-            dSkript.Add(MKlassen.eUpdateTyps.Driver_Updates_Installieren, SkriptStartTeil & "Get-WUInstall -AcceptAll -install -AutoReboot" & SkriptEndTeil)
-            dSkript.Add(MKlassen.eUpdateTyps.Windows_Updates_Testen, SkriptStartTeil & "Get-WUInstall -AcceptAll -install" & SkriptEndTeil)
-            dSkript.Add(MKlassen.eUpdateTyps.Windows_Updates_MU_Testen, SkriptStartTeil & "Get-WUInstall -AcceptAll -install -MicrosoftUpdate" & SkriptEndTeil)
-            dSkript.Add(MKlassen.eUpdateTyps.Windows_Updates_MU_Installiert, SkriptStartTeil & "Get-WUInstall -AcceptAll -install -MicrosoftUpdate -AutoReboot" & SkriptEndTeil)
-            dSkript.Add(MKlassen.eUpdateTyps.Driver_Updates_WindowsManagerUpdate_Testen, SkriptStartTeil & "Get-WUInstall -AcceptAll -install -UpdateType Driver -MicrosoftUpdate" & SkriptEndTeil)
-            dSkript.Add(MKlassen.eUpdateTyps.Driver_Updates_WindowsManagerUpdate_Installieren, SkriptStartTeil & "Get-WUInstall -AcceptAll -install -UpdateType Driver -MicrosoftUpdate -AutoReboot" & SkriptEndTeil)
+            dSkript.Add(MKlassen.eUpdateTyps.QuelleEinstClient_Updates_NurSuchen, SkriptStartTeil & "Get-WUInstall -AcceptAll" & SkriptEndTeil)
+            dSkript.Add(MKlassen.eUpdateTyps.QuelleEinstClient_UpdatesInst_NeustartBeiBedarf, SkriptStartTeil & "Get-WUInstall -AcceptAll -install -AutoReboot" & SkriptEndTeil)
+            dSkript.Add(MKlassen.eUpdateTyps.QuelleEinstClient_UpdatesInst_keinNeustart, SkriptStartTeil & "Get-WUInstall -AcceptAll -install" & SkriptEndTeil)
+            dSkript.Add(MKlassen.eUpdateTyps.QuelleMicrosoftUpdate_UpdatesInst_keinNeustart, SkriptStartTeil & "Get-WUInstall -AcceptAll -install -MicrosoftUpdate" & SkriptEndTeil)
+            dSkript.Add(MKlassen.eUpdateTyps.QuelleMicrosoftUpdate_UpdatesInst_NeustartBeiBedarf, SkriptStartTeil & "Get-WUInstall -AcceptAll -install -MicrosoftUpdate -AutoReboot" & SkriptEndTeil)
+            dSkript.Add(MKlassen.eUpdateTyps.QuelleMicrosoftUpdate_TreiberInst_keinNeustart, SkriptStartTeil & "Get-WUInstall -AcceptAll -install -UpdateType Driver -MicrosoftUpdate" & SkriptEndTeil)
+            dSkript.Add(MKlassen.eUpdateTyps.QuelleMicrosoftUpdate_TreiberInst_NeustartBeiBedarf, SkriptStartTeil & "Get-WUInstall -AcceptAll -install -UpdateType Driver -MicrosoftUpdate -AutoReboot" & SkriptEndTeil)
 
         End Sub
     End Class
+
+    ''' <summary>
+    ''' PowerShell calls that run on threads of their own, one per computer.
+    ''' </summary>
+    Public Class FUeberMehrereThreads
+        ''' <summary>
+        ''' Runs befehl in a PowerShell process that WMI starts on computer, from a local runspace.
+        ''' The output of the call goes to ausgabe, its errors to fehler.
+        ''' </summary>
+        Public Shared Sub AufrufPowerShellGrafisch(befehl As String, ausgabe As StringBuilder, fehler As StringBuilder, computer As String)
+            Dim skript As String = "Invoke-WmiMethod -ComputerName '" & System.Management.Automation.Language.CodeGeneration.EscapeSingleQuotedStringContent(computer) &
+                "' -Class Win32_Process -Name Create -ArgumentList 'powershell.exe -NoProfile -NonInteractive -Command " &
+                System.Management.Automation.Language.CodeGeneration.EscapeSingleQuotedStringContent(befehl) & "'"
+            Try
+                Using PowerShellRunSpace As System.Management.Automation.Runspaces.Runspace = System.Management.Automation.Runspaces.RunspaceFactory.CreateRunspace
+                    PowerShellRunSpace.Open()
+                    Using aufruf As System.Management.Automation.PowerShell = System.Management.Automation.PowerShell.Create()
+                        aufruf.Runspace = PowerShellRunSpace
+                        aufruf.Commands.AddScript(skript)
+                        For Each ergebnis As Management.Automation.PSObject In aufruf.Invoke()
+                            ausgabe.AppendLine(ergebnis.ToString)
+                        Next
+                        For Each fehlerEintrag As Management.Automation.ErrorRecord In aufruf.Streams.Error
+                            fehler.AppendLine(fehlerEintrag.ToString)
+                        Next
+                    End Using
+                End Using
+            Catch ex As Exception
+                fehler.AppendLine(ex.Message)
+                SchreibeLogDatei("AufrufPowerShellGrafisch auf " & computer & ": " & ex.ToString, ELogÜberschrift.Fehler)
+            End Try
+        End Sub
+    End Class
+
+    ''' <summary>
+    ''' Makes neuerBesitzer the owner of the folder pfad and of every folder and file below it.
+    ''' The caller needs the right to take ownership.
+    ''' </summary>
+    Public Sub ChangeOwner(pfad As String, neuerBesitzer As String)
+        Dim besitzer As New NTAccount(neuerBesitzer)
+        Dim ordner As New DirectoryInfo(pfad)
+        Dim ordnerRechte As DirectorySecurity = ordner.GetAccessControl(AccessControlSections.Owner)
+        ordnerRechte.SetOwner(besitzer)
+        ordner.SetAccessControl(ordnerRechte)
+        For Each datei As FileInfo In ordner.GetFiles()
+            Dim dateiRechte As FileSecurity = datei.GetAccessControl(AccessControlSections.Owner)
+            dateiRechte.SetOwner(besitzer)
+            datei.SetAccessControl(dateiRechte)
+        Next
+        For Each unterordner As DirectoryInfo In ordner.GetDirectories()
+            ChangeOwner(unterordner.FullName, neuerBesitzer)
+        Next
+    End Sub
 
 End Module

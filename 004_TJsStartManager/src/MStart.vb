@@ -25,7 +25,7 @@ Module MStart
 
     Public Sub Main()
 
-        Dim aktion As eZeitAktion
+        Dim aktion As eZeitAktion = -1
         Dim Textfile As String = ""
         Dim args() As String
         Dim UebergabeParamter As String = ""
@@ -46,9 +46,9 @@ Module MStart
                     Console.WriteLine("Version: " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & vbCr & "(C) Max Mustermann")
                     End
                 Case "/shutdown"
-                    aktion = eZeitAktion.Herunterfahren
+                    aktion = eZeitAktion.Shutdown
                 Case "/wakeup"
-                    aktion = eZeitAktion.Aufwecken
+                    aktion = eZeitAktion.WakeUp
                 Case "/update"
                     aktion = eZeitAktion.Update
 
@@ -117,7 +117,7 @@ Module MStart
             ' the current directory.
             Dim ergebnis As eLeseTextFileErgebnis = LeseTextFile(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\VELMENEX Software\TJs Computermanager\" & UebergabeParamter, Textfile)
             Select Case ergebnis
-                Case eLeseTextFileErgebnis.ErfolgreichGeladen
+                Case eLeseTextFileErgebnis.AllesOK
                     SchreibeLogDatei("Version: " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & vbCrLf & vbCrLf & _
                                      "Eigenständiges Start/Shutdown Tool gestartet; MAC Filter: " & gMACAddressFilter & vbCrLf &
                                      "Datei: " & UebergabeParamter & " Computer: " & Textfile & "Aktion: " & aktion.ToString() & vbCrLf &
@@ -137,13 +137,13 @@ Module MStart
                             ImeineComputer.Add(pc)
                         Next
 
-                        If aktion = eZeitAktion.Herunterfahren Then
+                        If aktion = eZeitAktion.Shutdown Then
 
                             Try
 
                                 Dim ü(20) As CUebergabeParameterHerunterfahern
                                 For r = 0 To 19
-                                    ü(r) = New CUebergabeParameterHerunterfahern(gZeitKonstanteFuerShutdownZeitplan) With {.aktion = EComputerAktion.Herunterfahren, .Meldung = gStandardMelungHerunterfahernZeitplan}
+                                    ü(r) = New CUebergabeParameterHerunterfahern(gZeitKonstanteFuerShutdownZeitplan) With {.aktion = EComputerAktion.Shutdown, .Meldung = gStandardMelungHerunterfahernZeitplan}
                                 Next
 
                                 ' Computers are dealt round-robin, so computer i goes to batch i
@@ -218,19 +218,19 @@ Module MStart
                                 End If
 
                                 meinTimer.Stop()
-                                SchreibeLogDatei("Aktion 'Herunterfahren' beendet. Eigenständiges Start/Shutdown Tool beendet", ELogÜberschrift.DeteilierteInfo)
+                                SchreibeLogDatei("Aktion 'Herunterfahren' beendet. Eigenständiges Start/Shutdown Tool beendet", ELogÜberschrift.Info)
 
                             Catch ex As Exception
                                 SchreibeLogDatei("Aktion 'Herunterfahren': " & ex.ToString & vbCrLf & "Eigenständiges Start/Shutdown Tool beendet", ELogÜberschrift.Fehler)
                                 meinTimer.Stop()
                             End Try
 
-                        ElseIf aktion = eZeitAktion.Aufwecken Or aktion = eZeitAktion.Update Then
+                        ElseIf aktion = eZeitAktion.WakeUp Or aktion = eZeitAktion.Update Then
                             meinTimer.Start()
 
                             ' IIf returns Object, which is converted to String here.
-                            Dim account As String = IIf(aktion = eZeitAktion.Aufwecken, "Aufgeweckt", "Aufgeweckt für Updates")
-                            Dim accountText As String = IIf(aktion = eZeitAktion.Aufwecken, "aufgeweckt werden", "aufgeweckt werden um Updates zu installieren")
+                            Dim account As String = IIf(aktion = eZeitAktion.WakeUp, "Aufgeweckt", "Aufgeweckt für Updates")
+                            Dim accountText As String = IIf(aktion = eZeitAktion.WakeUp, "aufgeweckt werden", "aufgeweckt werden um Updates zu installieren")
 
                             ' A return of -1 means the database could not be reached. One retry
                             ' follows after 60 seconds, and then the run ends without writing to
@@ -310,12 +310,12 @@ Module MStart
 
                                 End If
 
-                                If aktion = eZeitAktion.Aufwecken Then
-                                    SchreibeLogDatei("Aktion 'Aufwecken' beendet. Eigenständiges Start/Shutdown Tool beendet", ELogÜberschrift.DeteilierteInfo)
+                                If aktion = eZeitAktion.WakeUp Then
+                                    SchreibeLogDatei("Aktion 'Aufwecken' beendet. Eigenständiges Start/Shutdown Tool beendet", ELogÜberschrift.Info)
                                     meinTimer.Stop()
                                 Else
-                                    SchreibeLogDatei("Aktion 'Aufwecken für Updates' beendet.", ELogÜberschrift.DeteilierteInfo)
-                                    SchreibeLogDatei("Warte " & gWarteZeitNachStartBisUpadteZeitplan & " Sekunden um den Start der Computer sicherzustellen", ELogÜberschrift.DeteilierteInfo)
+                                    SchreibeLogDatei("Aktion 'Aufwecken für Updates' beendet.", ELogÜberschrift.Info)
+                                    SchreibeLogDatei("Warte " & gWarteZeitNachStartBisUpadteZeitplan & " Sekunden um den Start der Computer sicherzustellen", ELogÜberschrift.Info)
                                     ' The setting is in seconds. The default of 120 gives a sleep
                                     ' of 120000 ms before updates begin.
                                     Thread.Sleep(1000 * gWarteZeitNachStartBisUpadteZeitplan)
@@ -325,7 +325,7 @@ Module MStart
                                     ' fails, no computer is updated, but the end of the action is
                                     ' still logged.
                                     If ÜberprüfeObModulWUnLokalInstallInstalliertIst() = False Then
-                                        SchreibeLogDatei("Voraussetzungen für Upadtes sind am lokalen Rechner nicht installiert.", ELogÜberschrift.DeteilierteInfo)
+                                        SchreibeLogDatei("Voraussetzungen für Upadtes sind am lokalen Rechner nicht installiert.", ELogÜberschrift.Info)
                                         If verbose Then
                                             Console.WriteLine(vbCrLf & "Voraussetzungen für Upadtes sind am lokalen Rechner nicht installiert.")
                                         End If
@@ -347,7 +347,7 @@ Module MStart
                                             ' that could not be woken are skipped silently here.
                                             If co.Status = EComputerStatus.Aufgeweckt Then
 
-                                                UpdateComputer(co.Name, eUpdateTyps.Apply_online_Updates_STRG_1, sammelUpdateErgebnis)
+                                                UpdateComputer(co.Name, eUpdateTyps.QuelleEinstClient_UpdatesInst_NeustartBeiBedarf, sammelUpdateErgebnis)
 
 
                                             End If
@@ -389,7 +389,7 @@ Module MStart
 
                                     End If
 
-                                    SchreibeLogDatei("Aktion 'Update' beendet. Eigenständiges Start/Shutdown Tool beendet", ELogÜberschrift.DeteilierteInfo)
+                                    SchreibeLogDatei("Aktion 'Update' beendet. Eigenständiges Start/Shutdown Tool beendet", ELogÜberschrift.Info)
                                     meinTimer.Stop()
                                 End If
 

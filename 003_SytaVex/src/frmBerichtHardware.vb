@@ -1,0 +1,4 @@
+' SKELETON - to be replaced
+Public Class frmBerichtHardware
+    Inherits Form
+End Class

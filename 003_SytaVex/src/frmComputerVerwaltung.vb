@@ -1,0 +1,4 @@
+' SKELETON - to be replaced
+Public Class frmComputerVerwaltung
+    Inherits Form
+End Class

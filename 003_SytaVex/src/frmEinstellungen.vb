@@ -1,0 +1,4 @@
+' SKELETON - to be replaced
+Public Class frmEinstellungen
+    Inherits Form
+End Class

@@ -1,0 +1,4 @@
+' SKELETON - to be replaced
+Public Class frmLogZeitplan
+    Inherits Form
+End Class

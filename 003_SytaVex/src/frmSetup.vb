@@ -1,0 +1,4 @@
+' SKELETON - to be replaced
+Public Class frmSetup
+    Inherits Form
+End Class

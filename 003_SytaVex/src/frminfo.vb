@@ -1,0 +1,4 @@
+' SKELETON - to be replaced
+Public Class frminfo
+    Inherits Form
+End Class
