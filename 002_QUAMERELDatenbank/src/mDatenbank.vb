@@ -861,6 +861,8 @@ Public Module mDatenbank
         Catch ex As Exception
             SchreibeLogDatei("Lesen aus der HardwareID aus der Datenbank " & ex.ToString, ELogÜberschrift.Fehler)
             Return -1
+        Finally
+            conn.Close()
         End Try
 
     End Function
