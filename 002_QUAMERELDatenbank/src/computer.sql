@@ -15,4 +15,4 @@ CREATE TABLE Software (ComputerName nvarchar(256), Anzeigename nvarchar(100), Ve
 
 CREATE TABLE SoftwareDatum (ComputerName nvarchar(256), Datum date);
 
-CREATE TABLE Notizen (ComputerName nvarchar(256), Notiz nvarchar(4000));
+CREATE TABLE Notizen (ComputerName nvarchar(256), Notiz nvarchar(max));
