@@ -1,0 +1,51 @@
+Imports System.IO
+Imports System.Reflection
+Imports Microsoft.Win32
+Imports SytaVex.MeineKlassenUNDGloableVariablen
+Imports Xunit
+
+''' <summary>
+''' Runs the built TJsStartManager.exe under Mono the way a scheduled task starts it.
+''' </summary>
+<Collection("Global")>
+Public Class StartManagerTests
+    Private ReadOnly exe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "TJsStartManager.exe")
+
+    ''' <summary>Starts the tool with the given arguments and returns what it writes to the console.</summary>
+    Private Function Starte(ParamArray argumente() As String) As String
+        Dim info As New ProcessStartInfo("mono", """" & exe & """ " & String.Join(" ", argumente)) With {
+            .UseShellExecute = False, .RedirectStandardOutput = True}
+        info.EnvironmentVariables("MONO_IOMAP") = "all"
+        Using prozess As Process = Process.Start(info)
+            Dim ausgabe As String = prozess.StandardOutput.ReadToEnd()
+            Assert.True(prozess.WaitForExit(60000), "TJsStartManager endet nicht")
+            Return ausgabe
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub HilfeZeigtVersion()
+        Dim version As Version = AssemblyName.GetAssemblyName(exe).Version
+        Assert.StartsWith("Version: " & version.Major & "." & version.Minor, Starte("/?"))
+    End Sub
+
+    <Fact>
+    Public Sub HerunterfahrenOhneLizenzWirdAbgelehnt()
+        ' No licence key may be stored; none is ever written by a test.
+        Using schlüssel As RegistryKey = Registry.LocalMachine.OpenSubKey(gRegistryPfad, True)
+            schlüssel?.DeleteValue("Lizenz", False)
+        End Using
+        Dim info As FileVersionInfo = FileVersionInfo.GetVersionInfo(exe)
+        Dim logOrdner As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), info.CompanyName, info.ProductName)
+        Dim logDatei As String = Path.Combine(logOrdner, "logComputermanager.txt")
+        Dim zeitplanLog As String = Path.Combine(logOrdner, "zeitplanLog.txt")
+        Dim logVorher As String = If(File.Exists(logDatei), File.ReadAllText(logDatei), "")
+        Dim zeitplanVorher As Long = If(File.Exists(zeitplanLog), New FileInfo(zeitplanLog).Length, 0)
+
+        Dim ausgabe As String = Starte("/shutdown", Guid.NewGuid().ToString() & ".txt")
+
+        Assert.Equal("Keine Lizenz vorhanden - Programm wird beendet", ausgabe.Trim())
+        Assert.Contains("Eigenständiges Start/Shutdown Tool nicht lizenziert", File.ReadAllText(logDatei).Substring(logVorher.Length))
+        Assert.Equal(zeitplanVorher, If(File.Exists(zeitplanLog), New FileInfo(zeitplanLog).Length, 0))
+    End Sub
+End Class
