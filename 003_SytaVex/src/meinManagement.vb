@@ -618,8 +618,8 @@ Public Module meinManagement
             End If
 
 
-            ' A reply always sets Eingeschltet, even over Eingeloggt. Without a reply, only
-            ' Eingeschltet and Eingeloggt fall back to Unbekannt; other states are kept.
+            ' A reply always sets Eingeschaltet, even over Eingeloggt. Without a reply, only
+            ' Eingeschaltet and Eingeloggt fall back to nochNieKontaktiert; other states are kept.
             If ComputerGepingt Then
                 gefunderComputer.Status = MKlassen.EComputerStatus.Eingeschaltet
             Else
