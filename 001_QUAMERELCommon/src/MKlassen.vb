@@ -1001,7 +1001,7 @@ Public Module MKlassen
             If Häufigkeit = EHäufigkeit.Täglich Then
                 text &= "Jeden " & Interval & "-ten Tag um:" & Uhrzeit.Hour.ToString("00") & ":" & Uhrzeit.Minute.ToString("00") & ":" & Uhrzeit.Second.ToString("00")
             ElseIf Häufigkeit = EHäufigkeit.Einmal Then
-                text &= "Einmalig am:" & Uhrzeit
+                text &= "Einmalig am:" & Datum.Date.Add(Uhrzeit.TimeOfDay)
             Else
                 text &= "Jede " & Interval & "-te Woche am "
                 ' Days are listed with Sunday first, then Saturday, then Monday to Friday, which
@@ -1139,7 +1139,7 @@ Public Module MKlassen
             ElseIf Häufigkeit = EHäufigkeit.Täglich Then
                 argumente &= "Täglich /MO " & Interval
             Else
-                argumente &= "Einmal "
+                argumente &= "Einmal /sd " & Datum.ToString("dd\/MM\/yyyy")
             End If
 
             ' Only hours and minutes go to /st, so seconds in Uhrzeit are dropped; for example,

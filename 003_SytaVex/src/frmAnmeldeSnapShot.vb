@@ -233,9 +233,8 @@ Public Class frmAnmeldeSnapShot
     End Sub
 
     Private Sub llStatus_Click(sender As Object, e As EventArgs) Handles llStatus.Click
-        ' Only the exact value "Aus" switches on. A missing or other value takes the switch-off
-        ' path, which writes "Aus" so the next click switches on.
-        If mCommon.LeseLokalenKeyHKLM(gRegistryPfad & "\Settings", "AnmeldeSnapShots") = "Aus" Then
+        ' As in Load, anything but "Ein" (a missing value too) counts as off, so a click switches on.
+        If mCommon.LeseLokalenKeyHKLM(gRegistryPfad & "\Settings", "AnmeldeSnapShots") <> "Ein" Then
             Dim meinCc As New MKlassen.CCredentials
             Dim bErgebnis As Boolean
 
@@ -287,9 +286,9 @@ Public Class frmAnmeldeSnapShot
         ' The whole /tr value is in outer quotes and the exe path in escaped \" quotes, so a path
         ' with spaces stays one argument for the task.
         Dim parameter = "/create /tn CMAnmeldeSnap /tr ""\""" & My.Application.Info.DirectoryPath & "\TJsAnmeldeSnapShot.exe\"""
-        ' The file name is appended inside the same /tr value, right after the closing \" of the
-        ' exe path.
-        parameter = parameter & Dateiname
+        ' The file name follows the exe path after a space inside the same /tr value, as an
+        ' argument of its own (as CZeittask passes TJsStartManager its list file).
+        parameter = parameter & " " & Dateiname
         ' The task repeats every 20 minutes.
         parameter = parameter & """ /sc MINUTE /mo 20 "
         ' The start time is the current time as HH:mm, e.g. 09:05 gives "/ST 09:05".

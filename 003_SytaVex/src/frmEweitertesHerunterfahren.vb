@@ -30,25 +30,17 @@ Public Class frmEweitertesHerunterfahren
     End Sub
 
     Private Sub cmdMinus_Click(sender As Object, e As EventArgs) Handles cmdMinus.Click
-        Dim clAnzeigeListe As New ArrayList
-        Dim zeigeComputer As frmComputerAuswahl
-        Dim ctmp As cComputer
+        Dim Zeiger As Integer
 
-        For Each ctmp In ImeineComputer
-            clAnzeigeListe.Add(ctmp.Name)
-        Next
-
-        For Each i As String In lstComputer.Items
-            clAnzeigeListe.Remove(i)
-        Next
-
-        zeigeComputer = New frmComputerAuswahl(clAnzeigeListe, True, "Computer auswählen")
-        clAnzeigeListe = zeigeComputer.showDialogMitErgebnis
-        If Not clAnzeigeListe Is Nothing Then
-            For Each s As String In clAnzeigeListe
-                lstComputer.Items.Add(s)
-            Next
-        End If
+        ' Takes the selected computers out of the list. Zeiger only advances past kept items,
+        ' because RemoveAt shifts the next item into the same index.
+        While Zeiger < lstComputer.Items.Count
+            If lstComputer.GetSelected(Zeiger) = True Then
+                lstComputer.Items.RemoveAt(Zeiger)
+            Else
+                Zeiger = Zeiger + 1
+            End If
+        End While
     End Sub
 
     Private Sub cmdOK_Click(sender As Object, e As EventArgs) Handles cmdOK.Click

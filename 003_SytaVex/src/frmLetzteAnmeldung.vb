@@ -68,98 +68,7 @@ Public Class frmLetzteAnmeldung
                     ' A parse failure only skips this one event. For example, a label that is not
                     ' found makes LastIndexOf return -1, and Substring(-1) then throws.
                     Try
-                        If (logVon_WMI.GetPropertyValue("EventCode") = 4624) Then
-                            Dim neue As New cAnmeldeeintrag
-                            Dim s As String = CType(logVon_WMI.GetPropertyValue("Message"), String)
-                            ' The message text is localized, so German labels are checked here and
-                            ' English ones below. Logon types 2, 10 and 11 are interactive, remote
-                            ' interactive and cached interactive.
-                            If s.Contains("Anmeldetyp:" & vbTab & vbTab & "2") Or s.Contains("Anmeldetyp:" & vbTab & vbTab & "10") Or s.Contains("Anmeldetyp:" & vbTab & vbTab & "11") Then
-                                ' A 4624 message has two account blocks, and the last "Kontoname"
-                                ' belongs to the new logon. The cut runs from that label to the
-                                ' following "Kontodomäne". For example,
-                                ' "Kontoname:\t\tmax\r\n\tKontodomäne:" gives "max" after both
-                                ' Replace calls.
-                                Dim pos As Integer = s.LastIndexOf("Kontoname:" & vbTab & vbTab)
-                                Dim sansBeafn As String = s.Substring(pos)
-                                pos = sansBeafn.LastIndexOf("Kontodomäne:" & vbTab & vbTab)
-                                sansBeafn = sansBeafn.Remove(pos)
-                                neue.Anmeldename = sansBeafn.Replace("Kontoname:" & vbTab & vbTab, "")
-                                neue.Anmeldename = neue.Anmeldename.Replace(vbCrLf + vbTab, "")
-                                neue.TimeGenerated = ErmittleDatum(CType(logVon_WMI.GetPropertyValue("TimeGenerated"), String))
-                                If s.Contains("Anmeldetyp:" & vbTab & vbTab & "2") Then
-                                    neue.Type = eAnmeldeEintragType.Anmeldung
-                                ElseIf s.Contains("Anmeldetyp:" & vbTab & vbTab & "10") Then
-                                    neue.Type = eAnmeldeEintragType.RemoteDesktop
-                                ElseIf s.Contains("Anmeldetyp:" & vbTab & vbTab & "11") Then
-                                    neue.Type = eAnmeldeEintragType.ChachedAnmeldung
-                                End If
-
-                                If gFilterFürLetzeAnmeldung.Contains(neue.Anmeldename) = False Then
-                                    Liste.Add(neue)
-                                End If
-                            End If
-
-                            ' English counterpart of the block above. The search for "Account
-                            ' Name:" is made without tabs, while the Replace strips the label with
-                            ' tabs.
-                            If s.Contains("Logon Type:" & vbTab & vbTab & "2") Or s.Contains("Logon Type:" & vbTab & vbTab & "10") Or s.Contains("Logon Type:" & vbTab & vbTab & "11") Then
-                                Dim pos As Integer = s.LastIndexOf("Account Name:")
-                                Dim sansBeafn As String = s.Substring(pos)
-                                pos = sansBeafn.LastIndexOf("Account Domain:" & vbTab & vbTab)
-                                sansBeafn = sansBeafn.Remove(pos)
-                                neue.Anmeldename = sansBeafn.Replace("Account Name:" & vbTab & vbTab, "")
-                                neue.Anmeldename = neue.Anmeldename.Replace(vbCrLf + vbTab, "")
-                                neue.TimeGenerated = ErmittleDatum(CType(logVon_WMI.GetPropertyValue("TimeGenerated"), String))
-                                If s.Contains("Logon Type:" & vbTab & vbTab & "2") Then
-                                    neue.Type = eAnmeldeEintragType.Anmeldung
-                                ElseIf s.Contains("Logon Type:" & vbTab & vbTab & "10") Then
-                                    neue.Type = eAnmeldeEintragType.RemoteDesktop
-                                ElseIf s.Contains("Logon Type:" & vbTab & vbTab & "11") Then
-                                    neue.Type = eAnmeldeEintragType.ChachedAnmeldung
-                                End If
-
-                                If gFilterFürLetzeAnmeldung.Contains(neue.Anmeldename) = False Then
-                                    Liste.Add(neue)
-                                End If
-                            End If
-
-                        End If
-                        ' 4647 is a user-initiated logoff. Both language variants are tried, and a
-                        ' message with neither label adds nothing.
-                        If (logVon_WMI.GetPropertyValue("EventCode") = 4647) Then
-                            Dim neue As New cAnmeldeeintrag
-                            Dim s As String = CType(logVon_WMI.GetPropertyValue("Message"), String)
-                            If s.Contains("Kontoname:") Then
-                                Dim pos As Integer = s.LastIndexOf("Kontoname:" & vbTab & vbTab)
-                                Dim sansBeafn As String = s.Substring(pos)
-                                pos = sansBeafn.LastIndexOf("Kontodomäne:" & vbTab & vbTab)
-                                sansBeafn = sansBeafn.Remove(pos)
-                                neue.Anmeldename = sansBeafn.Replace("Kontoname:" & vbTab & vbTab, "")
-                                neue.Anmeldename = neue.Anmeldename.Replace(vbCrLf + vbTab, "")
-                                neue.TimeGenerated = ErmittleDatum(CType(logVon_WMI.GetPropertyValue("TimeGenerated"), String))
-                                neue.Type = eAnmeldeEintragType.Abmeldung
-                                If gFilterFürLetzeAnmeldung.Contains(neue.Anmeldename) = False Then
-                                    Liste.Add(neue)
-                                End If
-                            End If
-
-                            If s.Contains("Account Name:") Then
-                                Dim pos As Integer = s.LastIndexOf("Account Name:" & vbTab & vbTab)
-                                Dim sansBeafn As String = s.Substring(pos)
-                                pos = sansBeafn.LastIndexOf("Account Domain:" & vbTab & vbTab)
-                                sansBeafn = sansBeafn.Remove(pos)
-                                neue.Anmeldename = sansBeafn.Replace("Account Name:" & vbTab & vbTab, "")
-                                neue.Anmeldename = neue.Anmeldename.Replace(vbCrLf + vbTab, "")
-                                neue.TimeGenerated = ErmittleDatum(CType(logVon_WMI.GetPropertyValue("TimeGenerated"), String))
-                                neue.Type = eAnmeldeEintragType.Abmeldung
-                                If gFilterFürLetzeAnmeldung.Contains(neue.Anmeldename) = False Then
-                                    Liste.Add(neue)
-                                End If
-                            End If
-
-                        End If
-
+                        WerteEreignisAus(CInt(logVon_WMI.GetPropertyValue("EventCode")), CType(logVon_WMI.GetPropertyValue("Message"), String), CType(logVon_WMI.GetPropertyValue("TimeGenerated"), String))
                     Catch ex_1 As Exception
                     End Try
                 Next
@@ -174,6 +83,100 @@ Public Class frmLetzteAnmeldung
         ' success. RunWorkerCompleted treats any value <= 0 as an error.
         Return 1
     End Function
+    ''' <summary>
+    ''' Adds one Security log event to Liste: a logon (4624, logon types 2, 10 and 11) or a logoff
+    ''' (4647), unless its account name is in gFilterFürLetzeAnmeldung. TimeGenerated is the CIM
+    ''' DATETIME text of the event.
+    ''' </summary>
+    Public Sub WerteEreignisAus(EventCode As Integer, s As String, TimeGenerated As String)
+        If EventCode = 4624 Then
+            Dim neue As New cAnmeldeeintrag
+            ' The message text is localized, so German labels are checked here and
+            ' English ones below. Logon types 2, 10 and 11 are interactive, remote
+            ' interactive and cached interactive.
+            If s.Contains("Anmeldetyp:" & vbTab & vbTab & "2") Or s.Contains("Anmeldetyp:" & vbTab & vbTab & "10") Or s.Contains("Anmeldetyp:" & vbTab & vbTab & "11") Then
+                ' A 4624 message has two account blocks, and the last "Kontoname"
+                ' belongs to the new logon. The cut runs from that label to the
+                ' following "Kontodomäne". For example,
+                ' "Kontoname:\t\tmax\r\n\tKontodomäne:" gives "max" after both
+                ' Replace calls.
+                Dim pos As Integer = s.LastIndexOf("Kontoname:" & vbTab & vbTab)
+                Dim sansBeafn As String = s.Substring(pos)
+                pos = sansBeafn.LastIndexOf("Kontodomäne:" & vbTab & vbTab)
+                sansBeafn = sansBeafn.Remove(pos)
+                neue.Anmeldename = sansBeafn.Replace("Kontoname:" & vbTab & vbTab, "")
+                neue.Anmeldename = neue.Anmeldename.Replace(vbCrLf + vbTab, "")
+                neue.TimeGenerated = ErmittleDatum(TimeGenerated)
+                If s.Contains("Anmeldetyp:" & vbTab & vbTab & "2") Then
+                    neue.Type = eAnmeldeEintragType.Anmeldung
+                ElseIf s.Contains("Anmeldetyp:" & vbTab & vbTab & "10") Then
+                    neue.Type = eAnmeldeEintragType.RemoteDesktop
+                ElseIf s.Contains("Anmeldetyp:" & vbTab & vbTab & "11") Then
+                    neue.Type = eAnmeldeEintragType.ChachedAnmeldung
+                End If
+
+                If gFilterFürLetzeAnmeldung.Contains(neue.Anmeldename) = False Then
+                    Liste.Add(neue)
+                End If
+            End If
+
+            ' English counterpart of the block above.
+            If s.Contains("Logon Type:" & vbTab & vbTab & "2") Or s.Contains("Logon Type:" & vbTab & vbTab & "10") Or s.Contains("Logon Type:" & vbTab & vbTab & "11") Then
+                Dim pos As Integer = s.LastIndexOf("Account Name:" & vbTab & vbTab)
+                Dim sansBeafn As String = s.Substring(pos)
+                pos = sansBeafn.LastIndexOf("Account Domain:" & vbTab & vbTab)
+                sansBeafn = sansBeafn.Remove(pos)
+                neue.Anmeldename = sansBeafn.Replace("Account Name:" & vbTab & vbTab, "")
+                neue.Anmeldename = neue.Anmeldename.Replace(vbCrLf + vbTab, "")
+                neue.TimeGenerated = ErmittleDatum(TimeGenerated)
+                If s.Contains("Logon Type:" & vbTab & vbTab & "2") Then
+                    neue.Type = eAnmeldeEintragType.Anmeldung
+                ElseIf s.Contains("Logon Type:" & vbTab & vbTab & "10") Then
+                    neue.Type = eAnmeldeEintragType.RemoteDesktop
+                ElseIf s.Contains("Logon Type:" & vbTab & vbTab & "11") Then
+                    neue.Type = eAnmeldeEintragType.ChachedAnmeldung
+                End If
+
+                If gFilterFürLetzeAnmeldung.Contains(neue.Anmeldename) = False Then
+                    Liste.Add(neue)
+                End If
+            End If
+
+        End If
+        ' 4647 is a user-initiated logoff. Both language variants are tried, and a
+        ' message with neither label adds nothing.
+        If EventCode = 4647 Then
+            Dim neue As New cAnmeldeeintrag
+            If s.Contains("Kontoname:") Then
+                Dim pos As Integer = s.LastIndexOf("Kontoname:" & vbTab & vbTab)
+                Dim sansBeafn As String = s.Substring(pos)
+                pos = sansBeafn.LastIndexOf("Kontodomäne:" & vbTab & vbTab)
+                sansBeafn = sansBeafn.Remove(pos)
+                neue.Anmeldename = sansBeafn.Replace("Kontoname:" & vbTab & vbTab, "")
+                neue.Anmeldename = neue.Anmeldename.Replace(vbCrLf + vbTab, "")
+                neue.TimeGenerated = ErmittleDatum(TimeGenerated)
+                neue.Type = eAnmeldeEintragType.Abmeldung
+                If gFilterFürLetzeAnmeldung.Contains(neue.Anmeldename) = False Then
+                    Liste.Add(neue)
+                End If
+            End If
+
+            If s.Contains("Account Name:") Then
+                Dim pos As Integer = s.LastIndexOf("Account Name:" & vbTab & vbTab)
+                Dim sansBeafn As String = s.Substring(pos)
+                pos = sansBeafn.LastIndexOf("Account Domain:" & vbTab & vbTab)
+                sansBeafn = sansBeafn.Remove(pos)
+                neue.Anmeldename = sansBeafn.Replace("Account Name:" & vbTab & vbTab, "")
+                neue.Anmeldename = neue.Anmeldename.Replace(vbCrLf + vbTab, "")
+                neue.TimeGenerated = ErmittleDatum(TimeGenerated)
+                neue.Type = eAnmeldeEintragType.Abmeldung
+                If gFilterFürLetzeAnmeldung.Contains(neue.Anmeldename) = False Then
+                    Liste.Add(neue)
+                End If
+            End If
+
+        End If
+    End Sub
     ''' <summary>
     ''' This parses a CIM DATETIME of the form yyyyMMddHHmmss.ffffff+zzz. Milliseconds come from the
     ''' first three fraction digits at positions 15-17. The UTC offset after the sign is ignored.

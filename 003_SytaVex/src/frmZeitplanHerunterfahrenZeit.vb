@@ -15,7 +15,7 @@ Public Class frmZeitplanHerunterfahrenZeit
 
     Private Sub cmOK_Click(sender As Object, e As EventArgs) Handles cmOK.Click
         gZeitKonstanteFuerShutdownZeitplan = scrBarShutdown.Value
-        SchreibeLokalenKeyHKCU(gRegistryPfad & "\Settings", "ZeitKonstanteFuerShutdownZeitplan", CStr(gZeitKonstanteFuerShutdownZeitplan))
+        SchreibeLokalenKeyHKLM(gRegistryPfad & "\Settings", "ZeitKonstanteFuerShutdownZeitplan", CStr(gZeitKonstanteFuerShutdownZeitplan))
         Close()
     End Sub
 End Class
