@@ -1,0 +1,112 @@
+Imports System.IO
+Imports Microsoft.Win32
+Imports QUAMERELCommon.MKlassen
+Imports QUAMERELCommon.mCommon
+Imports SytaVex
+Imports SytaVex.MeineKlassenUNDGloableVariablen
+Imports Xunit
+
+<Collection("Global")>
+Public Class DiagnoseTests
+
+    <Fact>
+    Public Sub RaeumeAusDemOKKommenAusDerRegistryZurueck()
+        Dim räumeVorher As CRaeume = ImeineRäume
+        ImeineRäume = New CRaeume
+        For Each raum In {"Labor:PC1;PC2", "Bibliothek:PC3"}
+            Dim r As New cRaum(raum.Split(":"c)(0))
+            r.LoadPCsFromCSV(raum.Split(":"c)(1))
+            ImeineRäume.Raeume.Add(r)
+        Next
+        Dim f As New frmRaumManagement
+        Try
+            f.Show()
+            CType(f.Controls.Find("cmdOK", True)(0), Button).PerformClick()
+
+            Dim gelesen As New CRaeume
+            gelesen.LoadRäumeFromCSV(CStr(LeseLokalenKeyHKCU(gRegistryPfad & "\Raeume", "Raumname")))
+            For Each r As cRaum In gelesen.Raeume
+                r.LoadPCsFromCSV(CStr(LeseLokalenKeyHKCU(gRegistryPfad & "\Raeume", "R:" & r.RaumName)))
+            Next
+            Assert.Equal({"Labor", "Bibliothek"}, gelesen.Raeume.Select(Function(r) r.RaumName))
+            Assert.Equal({"PC1;PC2", "PC3"}, gelesen.Raeume.Select(Function(r) r.SavePCsToCSV()))
+        Finally
+            f.Dispose()
+            ImeineRäume = räumeVorher
+            Registry.CurrentUser.DeleteSubKeyTree(gRegistryPfad & "\Raeume", False)
+        End Try
+    End Sub
+
+    Private Shared Function Anmeldung(deutsch As Boolean, typ As String, konto As String) As String
+        If deutsch Then
+            Return "Ein Konto wurde erfolgreich angemeldet." & vbCrLf & vbCrLf & "Antragsteller:" & vbCrLf & vbTab & "Kontoname:" & vbTab & vbTab & "PC1$" & vbCrLf &
+                   vbTab & "Kontodomäne:" & vbTab & vbTab & "FIRMA" & vbCrLf & vbCrLf & "Anmeldeinformationen:" & vbCrLf & vbTab & "Anmeldetyp:" & vbTab & vbTab & typ & vbCrLf & vbCrLf &
+                   "Neue Anmeldung:" & vbCrLf & vbTab & "Kontoname:" & vbTab & vbTab & konto & vbCrLf & vbTab & "Kontodomäne:" & vbTab & vbTab & "FIRMA" & vbCrLf &
+                   vbTab & "Netzwerk-Kontoname:" & vbTab & "-" & vbCrLf & vbTab & "Netzwerk-Kontodomäne:" & vbTab & "-" & vbCrLf
+        End If
+        Return "An account was successfully logged on." & vbCrLf & vbCrLf & "Subject:" & vbCrLf & vbTab & "Account Name:" & vbTab & vbTab & "PC1$" & vbCrLf &
+               vbTab & "Account Domain:" & vbTab & vbTab & "FIRMA" & vbCrLf & vbCrLf & "Logon Information:" & vbCrLf & vbTab & "Logon Type:" & vbTab & vbTab & typ & vbCrLf & vbCrLf &
+               "New Logon:" & vbCrLf & vbTab & "Account Name:" & vbTab & vbTab & konto & vbCrLf & vbTab & "Account Domain:" & vbTab & vbTab & "FIRMA" & vbCrLf &
+               vbTab & "Network Account Name:" & vbTab & "-" & vbCrLf & vbTab & "Network Account Domain:" & vbTab & "-" & vbCrLf
+    End Function
+
+    <Theory>
+    <InlineData(True)>
+    <InlineData(False)>
+    Public Sub AnmeldeereignisseWerdenGelesenUndSystemkontenGefiltert(deutsch As Boolean)
+        Dim f As New frmLetzteAnmeldung
+        Try
+            f.WerteEreignisAus(4624, Anmeldung(deutsch, "10", "max"), "20240305081530.123000+060")
+            f.WerteEreignisAus(4624, Anmeldung(deutsch, "2", "DWM-1"), "20240305081531.000000+060")
+            f.WerteEreignisAus(4624, Anmeldung(deutsch, "3", "netz"), "20240305081532.000000+060")
+
+            Dim e As frmLetzteAnmeldung.cAnmeldeeintrag = Assert.Single(f.Liste)
+            Assert.Equal("max", e.Anmeldename)
+            Assert.Equal(frmLetzteAnmeldung.eAnmeldeEintragType.RemoteDesktop, e.Type)
+            Assert.Equal(New Date(2024, 3, 5, 8, 15, 30, 123), e.TimeGenerated)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SnapShotLogZeigtZweiWochenOderAlles()
+        Dim logVorher As String = LogfilePfad
+        Dim ordner As String = Path.Combine(Path.GetTempPath(), "snap" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Path.Combine(ordner, "TJs AnmeldeSnapShot"))
+        File.WriteAllText(Path.Combine(ordner, "TJs AnmeldeSnapShot", "AnmeldeSnapShots.txt"),
+                          CStr(Now.AddDays(-3)) & ";PC1;max" & vbCrLf & CStr(Now.AddDays(-30)) & ";PC2;anna" & vbCrLf & "kaputt;PC3" & vbCrLf)
+        LogfilePfad = Path.Combine(ordner, "TJs Computermanager")
+        Dim f As New frmAnmeldeSnapShot
+        Try
+            f.LogAnzeigen()
+            Dim e As frmAnmeldeSnapShot.cAnmeldeSnapLogEintrag = Assert.Single(f.liste)
+            Assert.Equal("PC1", e.Computer)
+            Assert.Equal("max", e.Benutzer)
+
+            f.alleAnzeigen = True
+            f.LogAnzeigen()
+            Assert.Equal({"PC1", "PC2"}, f.liste.Select(Function(x) x.Computer).OrderBy(Function(x) x))
+        Finally
+            f.Dispose()
+            LogfilePfad = logVorher
+            Directory.Delete(ordner, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MinusNimmtDenGewaehltenComputerAusDerListe()
+        Dim f As New frmEweitertesHerunterfahren
+        Try
+            f.Show()
+            Dim liste As ListBox = CType(f.Controls.Find("lstComputer", True)(0), ListBox)
+            liste.Items.AddRange({"PC1", "PC2", "PC3"})
+            liste.SelectedIndex = 1
+            CType(f.Controls.Find("cmdMinus", True)(0), Button).PerformClick()
+
+            Assert.Equal({"PC1", "PC3"}, liste.Items.Cast(Of String)())
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+End Class

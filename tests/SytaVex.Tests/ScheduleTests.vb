@@ -1,0 +1,65 @@
+Imports Microsoft.Win32
+Imports QUAMERELCommon.MKlassen
+Imports QUAMERELCommon.mCommon
+Imports SytaVex
+Imports SytaVex.MeineKlassenUNDGloableVariablen
+Imports Xunit
+
+<Collection("Global")>
+Public Class ScheduleTests
+
+    <Fact>
+    Public Sub WoechentlicherZeitplanKommtUnveraendertAusDerRegistry()
+        Dim pfad As String = gRegistryPfad & "\Zeitplan"
+        Dim plan As New CZeittask With {.KlartextName = "Abends aus", .Aktion = eZeitAktion.Shutdown, .Häufigkeit = EHäufigkeit.Wöchentlich,
+                                        .Interval = 2, .Uhrzeit = New Date(2030, 1, 7, 18, 45, 0), .Status = EStatus.Aktiviert}
+        plan.AddComputer("pc1")
+        plan.AddComputer("PC2")
+        plan.AddWochentag(EWochentag.Montag)
+        plan.AddWochentag(EWochentag.Freitag)
+        Try
+            plan.SaveToRegistry(pfad)
+            Dim geladen As New CZeittask(plan.UID)
+
+            Assert.Equal(1, geladen.LoadFromRegistry(pfad))
+            Assert.Equal(plan.Display(), geladen.Display())
+            Assert.Equal("PC1;PC2", geladen.ComputerToCSV())
+            Assert.Equal(CByte(17), geladen.WochenTagToByte())
+            Assert.Equal(plan.Uhrzeit, geladen.Uhrzeit)
+        Finally
+            plan.DeleteRegistry(pfad)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub EinmaligerZeitplanZeigtSeinDatumNichtDasDerUhrzeit()
+        ' The wizard's time picker carries the day it was opened; the chosen day is in Datum.
+        Dim plan As New CZeittask With {.Häufigkeit = EHäufigkeit.Einmal, .Datum = New Date(2031, 5, 4), .Uhrzeit = New Date(2030, 1, 1, 7, 30, 0)}
+
+        Assert.Contains("Einmalig am:" & CStr(New Date(2031, 5, 4, 7, 30, 0)), CStr(plan.Display()))
+    End Sub
+
+    <Fact>
+    Public Sub VorlaufzeitLandetWoTJsStartManagerSieLiest()
+        Dim settings As String = gRegistryPfad & "\Settings"
+        Dim vorher As Object = LeseLokalenKeyHKLM(settings, "ZeitKonstanteFuerShutdownZeitplan")
+        Dim globalVorher As Integer = gZeitKonstanteFuerShutdownZeitplan
+        Dim f As New frmZeitplanHerunterfahrenZeit
+        Try
+            f.Show()
+            CType(f.Controls.Find("scrBarShutdown", True)(0), TrackBar).Value = 123
+            CType(f.Controls.Find("cmOK", True)(0), Button).PerformClick()
+
+            ' The same read as TJsStartManager's start (MStart.Main).
+            Assert.Equal("123", LeseLokalenKeyHKLM(gRegistryPfad & "\Settings", "ZeitKonstanteFuerShutdownZeitplan"))
+        Finally
+            f.Dispose()
+            gZeitKonstanteFuerShutdownZeitplan = globalVorher
+            If vorher Is Nothing Then
+                Registry.LocalMachine.OpenSubKey(settings, True)?.DeleteValue("ZeitKonstanteFuerShutdownZeitplan", False)
+            Else
+                SchreibeLokalenKeyHKLM(settings, "ZeitKonstanteFuerShutdownZeitplan", CStr(vorher))
+            End If
+        End Try
+    End Sub
+End Class
