@@ -41,7 +41,7 @@ Public Class frmBerichtsAuswahl
         Bericht.sofernNichtÄlterAls = Me.chkDatum.Checked
         Bericht.Berichtsart = Berichtsart
         Dim txt As String
-        ' Any type other than Software or Versionsbericht is worded as Hardware.
+        ' Any type other than Software or Version is worded as Hardware.
         If Berichtsart = EBerichtsart.Software Then
             txt = "Software"
         ElseIf Berichtsart = EBerichtsart.Version Then

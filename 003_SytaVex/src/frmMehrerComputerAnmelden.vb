@@ -121,7 +121,7 @@ Public Class frmMehrerComputerAnmelden
             ' Progress runs from 2 to 12 while waking. With 5 entries and z = 2 it shows 2 +
             ' CInt(0.4 * 10) = 6.
             pgB1.BeginInvoke(zeigeAn, 2 + CInt(z / computerAktionen.Count * 10))
-            ' Computers whose status is AnmeldungAktiv are not woken.
+            ' Computers whose status is Eingeloggt are not woken.
             If clsAnmelden.Computer.Status <> EComputerStatus.Eingeloggt Then
                 meinManagement.wakeUpComupter(clsAnmelden.Computer)
                 anzahlWakeOnLAN = True
