@@ -5,15 +5,23 @@ Public Class frmBerichtSoftware
 
         Me.SoftwareTableAdapter.Fill(Me.dsSoftware.Software)
 
+        LöscheNichtAusgewählte(dsSoftware.Software, frmMain.pcReportListe)
+
+        Me.ReportViewer1.RefreshReport()
+    End Sub
+
+    ''' <summary>
+    ''' Deletes the rows whose ComputerName is not in pcListe (frmMain.pcReportListe). The rows must
+    ''' be unchanged, as Fill leaves them.
+    ''' </summary>
+    Public Shared Sub LöscheNichtAusgewählte(tabelle As DataTable, pcListe As ArrayList)
         'Löscht alle Einträge die nicht ausgewählt sind
-        For Each Dr As DataRow In dsSoftware.Software.Rows
-            If Not frmMain.pcReportListe.Contains(Dr("ComputerName")) Then
+        For Each Dr As DataRow In tabelle.Rows
+            If Not pcListe.Contains(Dr("ComputerName")) Then
                 ' Rows loaded by Fill are unchanged, so Delete only marks them and this loop keeps
                 ' running.
                 Dr.Delete()
             End If
         Next
-
-        Me.ReportViewer1.RefreshReport()
     End Sub
 End Class

@@ -2,10 +2,21 @@ Imports QUAMERELCommon.MKlassen
 
 Public Class frmBerichtVersion
     Private Sub frmBerichtVersion_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Dim versionen As New cWindows10und11Version
         Me.BetriebssystemTableAdapter.Fill(Me.dsBSVersionen.Betriebssystem)
-        For Each eBS As DataRow In Me.dsBSVersionen.Betriebssystem.Rows
-            If frmMain.pcReportListe.Contains(eBS("Computername")) Then
+        SchreibeVersionen(Me.dsBSVersionen.Betriebssystem, frmMain.pcReportListe)
+        Me.rptVwVersionen.RefreshReport()
+
+    End Sub
+
+    ''' <summary>
+    ''' Writes Klartextname and the readable release of the build into Version for the computers in
+    ''' pcListe (frmMain.pcReportListe) and deletes the rows of all other computers. The rows must be
+    ''' unchanged, as Fill leaves them.
+    ''' </summary>
+    Public Shared Sub SchreibeVersionen(tabelle As DataTable, pcListe As ArrayList)
+        Dim versionen As New cWindows10und11Version
+        For Each eBS As DataRow In tabelle.Rows
+            If pcListe.Contains(eBS("Computername")) Then
                 Dim VersionNR As String = versionen.KlartextVersion(eBS("Version"))
                 ' An empty readable version leaves just Klartextname.
                 If Not VersionNR = "" Then
@@ -20,7 +31,5 @@ Public Class frmBerichtVersion
                 eBS.Delete()
             End If
         Next
-        Me.rptVwVersionen.RefreshReport()
-
     End Sub
 End Class
