@@ -79,17 +79,17 @@ Partial Class frmLogZeitplan
         'colZeit
         '
         Me.colZeit.Text = "Zeitpunkt"
-        Me.colZeit.Width = 130
+        Me.colZeit.Width = 145
         '
         'colAktion
         '
         Me.colAktion.Text = "Aktion"
-        Me.colAktion.Width = 250
+        Me.colAktion.Width = 240
         '
         'colComputer
         '
         Me.colComputer.Text = "Computer"
-        Me.colComputer.Width = 280
+        Me.colComputer.Width = 265
         '
         'cmdSchließen
         '
