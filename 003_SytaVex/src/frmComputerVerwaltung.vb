@@ -17,7 +17,7 @@ Public Class frmComputerVerwaltung
         If MsgBox(dgvComputer.SelectedRows.Count & " Computer aus der Datenbank löschen?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, MKlassen.gtxtÜberschriftMsgBox) <> MsgBoxResult.Yes Then Exit Sub
         For Each zeile As DataGridViewRow In dgvComputer.SelectedRows
             LöscheComputerAusAllenDatenBanken(zeile.Cells(0).Value.ToString.Trim)
-            dgvComputer.Rows.Remove(zeile)
+            CType(zeile.DataBoundItem, DataRowView).Delete()
         Next
     End Sub
 
