@@ -19,6 +19,8 @@ Public Class frmSetup
         IdnsSuffix = gdomäne.PuntkSchreibweise
         IsetupMussgezeigtWerden = False
         My.Application.LeseDNSundDatenbank()
+        ' frmMain has filled its grid before this dialog, still without computers.
+        frmMain.FügeComputerZuDatagrid()
 
         QUAMERELDatenbank.mDatenbank.SchreibeBerechtigungenFürDatenbank()
         frmMeldungErststart.ShowDialog()
