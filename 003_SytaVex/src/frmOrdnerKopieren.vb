@@ -429,8 +429,8 @@ Public Class frmOrdnerKopieren
         Sub New()
             Me.Anzahl = 0
         End Sub
-        Public Property ErfolgreichComputerText As String
-        Public Property FehlerComputerText As String
+        Public Property ErfolgreichComputerText As String = ""
+        Public Property FehlerComputerText As String = ""
         Public Property Anzahl As Integer
     End Class
     Friend backgroundWorkers(gMaximaleBackgroundKopierJobs - 1) As BackgroundWorker

@@ -1131,10 +1131,10 @@ Public Module meinManagement
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Function ErmittleServiceStatus(Computer As String, meinService As String) As ServiceProcess.ServiceControllerStatus
-        Dim service As New System.ServiceProcess.ServiceController()
-        service.MachineName = Computer
-        service.ServiceName = meinService
         Try
+            Dim service As New System.ServiceProcess.ServiceController()
+            service.MachineName = Computer
+            service.ServiceName = meinService
             service.Refresh()
             Return service.Status
         Catch ex As Exception
