@@ -369,9 +369,7 @@ Public Class frmSoftware
             dataG1.Columns("Quelle").MinimumWidth = 50
             dataG1.Columns("Quelle").FillWeight = 210
             dataG1.Columns("ErmittlungsMethoe").Visible = False
-            dataG1.Columns("ErmittlungsMethoe").Width = 0
             dataG1.Columns("UninstallString").Visible = False
-            dataG1.Columns("UninstallString").Width = 0
 
             dataG1.AutoResizeColumn(0)
             dataG1.AllowUserToResizeColumns = True
@@ -673,7 +671,7 @@ Public Class frmSoftware
 
     ''' <summary>
     ''' The filter is a case-insensitive substring match on Anzeigename. FindAll binds a new list,
-    ''' and an empty filter rebinds SoftwareListe itself.
+    ''' and an empty filter rebinds SoftwareListe itself; the new columns are formatted again.
     ''' </summary>
     Private Sub txtFilter_TextChanged(sender As Object, e As EventArgs) Handles txtFilter.TextChanged
 
@@ -684,7 +682,7 @@ Public Class frmSoftware
             Else
                 dataG1.DataSource = SoftwareListe
             End If
-            dataG1.Refresh()
+            formatiereTabelle()
         Catch ex As Exception
             SchreibeLogDatei("Filteren der Software:  " & ex.ToString, eLogÜberschrift.Fehler)
         End Try
