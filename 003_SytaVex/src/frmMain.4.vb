@@ -423,18 +423,18 @@ Partial Public Class frmMain
 
                 pinf = CType(dataG1.SelectedRows(0).Cells("Computer").Value, cComputer)
 
-                ' With one computer selected, status decides the first three items.
-                ' WakeOnLANGesendet enables only item 1, PingOK enables items 0 and 2, and any
-                ' other status leaves all three disabled.
+                ' With one computer selected, status decides the first three items: a running
+                ' computer enables items 0 and 2 (shut down, restart), any other status only
+                ' item 1 (start).
                 contMenDataGrid.Items(0).Enabled = False
                 contMenDataGrid.Items(1).Enabled = False
                 contMenDataGrid.Items(2).Enabled = False
 
-                If pinf.Status = EComputerStatus.Aufgeweckt Then
-                    contMenDataGrid.Items(1).Enabled = True
-                ElseIf pinf.Status = EComputerStatus.Eingeschaltet Then
+                If pinf.Status = EComputerStatus.Eingeschaltet Then
                     contMenDataGrid.Items(0).Enabled = True
                     contMenDataGrid.Items(2).Enabled = True
+                Else
+                    contMenDataGrid.Items(1).Enabled = True
                 End If
             Else
                 ' With several computers the statuses can differ, so all three items are enabled.
@@ -596,12 +596,12 @@ Partial Public Class frmMain
         Dim pcinf As cComputer = CType(dataG1.SelectedRows(0).Cells("Computer").Value, cComputer)
 
         frm = New frmRichtextEditor(pcinf.Notiz.NotizText, pcinf.Name)
-        ' An empty string from the editor means no change. Nothing is displayed or saved in that
-        ' case.
+        ' Cancel returns the old note, so only a changed note (an emptied one is "") is displayed
+        ' and saved.
         RüdckNotiz = frm.ShowDialog
 
         'Wenn true die Datenübernehmen
-        If RüdckNotiz <> "" Then
+        If RüdckNotiz <> pcinf.Notiz.NotizText Then
             rtxBoxNotiz.SuspendLayout()
             rtxBoxNotiz.Rtf = RüdckNotiz
             ToolTip1.SetToolTip(rtxBoxNotiz, rtxBoxNotiz.Text)
