@@ -194,7 +194,9 @@ Partial Public Class frmMain
 
         Dim xx As Integer
         dataG1.SuspendLayout()
-        Dim liste As String = ""
+        ' Starts with the empty name, which no computer has, because an empty IN list is a
+        ' syntax error (a room without computers).
+        Dim liste As String = "'', "
         For Each item As String In sucheListe
             liste &= "'" & Replace(item, "'", "''") & "', "
         Next

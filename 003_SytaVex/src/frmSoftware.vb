@@ -701,6 +701,8 @@ Public Class frmSoftware
             For Each software In SoftwareListe
                 Ergebnis &= software.Anzeigename & ";" & software.Version & ";" & software.InstDatum & ";" & software.Quelle & vbNewLine
             Next
+            ' speicherTextDatei appends, so a file the user chose to overwrite is removed first.
+            File.Delete(sfDlG.FileName)
             speicherTextDatei(sfDlG.FileName, Ergebnis, mCommon.ELogÜberschrift.Keine)
         End If
 
