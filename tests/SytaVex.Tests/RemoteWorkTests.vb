@@ -1,0 +1,133 @@
+Imports System.ComponentModel
+Imports System.IO
+Imports System.Reflection
+Imports QUAMERELCommon
+Imports QUAMERELCommon.MKlassen
+Imports Xunit
+
+''' <summary>
+''' The rules of the remote-work dialogs that run without the remote host. No test reaches
+''' another machine.
+''' </summary>
+Public Class RemoteWorkTests
+    Private Const Alle As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    Private Shared Function Lies(o As Object, name As String) As Object
+        Dim p = o.GetType().GetProperty(name, Alle)
+        If p IsNot Nothing Then Return p.GetValue(o)
+        Return o.GetType().GetField(name, Alle).GetValue(o)
+    End Function
+
+    Private Shared Function Rufe(o As Object, name As String, ParamArray argumente As Object()) As Object
+        Return o.GetType().GetMethod(name, Alle).Invoke(o, argumente)
+    End Function
+
+    Private Shared Function Softwareformular() As SytaVex.frmSoftware
+        Dim frm As New SytaVex.frmSoftware
+        Dim liste = DirectCast(Lies(frm, "SoftwareListe"), List(Of cSoftware))
+        liste.Add(New cSoftware(eSoftwareErmittlungsMethode.Registry) With {.Anzeigename = "Zeta", .InstDatum = #3/1/2020#})
+        liste.Add(New cSoftware(eSoftwareErmittlungsMethode.Registry) With {.Anzeigename = "alpha", .InstDatum = #1/1/2021#})
+        liste.Add(New cSoftware(eSoftwareErmittlungsMethode.Registry) With {.Anzeigename = "Beta", .InstDatum = #1/1/2019#})
+        Return frm
+    End Function
+
+    <Fact>
+    Public Sub SoftwareFilterZeigtNurPassendeNamen()
+        Using frm = Softwareformular()
+            DirectCast(Lies(frm, "txtFilter"), TextBox).Text = "TA"
+            Dim gezeigt = DirectCast(DirectCast(Lies(frm, "dataG1"), DataGridView).DataSource, List(Of cSoftware))
+            Assert.Equal("Zeta,Beta", String.Join(",", gezeigt.Select(Function(s) s.Anzeigename)))
+        End Using
+    End Sub
+
+    <Theory>
+    <InlineData(SytaVex.frmSoftware.eSoftawerSortierung.Anzeigename, "alpha,Beta,Zeta")>
+    <InlineData(SytaVex.frmSoftware.eSoftawerSortierung.AnzeigenameUp, "Zeta,Beta,alpha")>
+    <InlineData(SytaVex.frmSoftware.eSoftawerSortierung.InstDatum, "Beta,Zeta,alpha")>
+    Public Sub SoftwareSortierung(richtung As SytaVex.frmSoftware.eSoftawerSortierung, erwartet As String)
+        Using frm = Softwareformular()
+            Rufe(frm, "sortiere", richtung)
+            Dim liste = DirectCast(Lies(frm, "SoftwareListe"), List(Of cSoftware))
+            Assert.Equal(erwartet, String.Join(",", liste.Select(Function(s) s.Anzeigename)))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' "Softwareliste speichern" writes its CSV through speicherTextDatei with the heading Keine,
+    ''' so the file holds the list and nothing else.
+    ''' </summary>
+    <Fact>
+    Public Sub SoftwarelisteWirdOhneKopfzeileGespeichert()
+        Dim datei = Path.GetTempFileName()
+        Try
+            Dim csv As String = "Software auf PC1" & vbNewLine & "Name;Version;Installations Datum;Installations Quelle" & vbNewLine & "alpha;1.0;01.01.2021;" & vbNewLine
+            File.Delete(datei)
+            Assert.Equal(1, mCommon.speicherTextDatei(datei, csv, mCommon.ELogÜberschrift.Keine))
+            Assert.Equal(csv & Environment.NewLine, File.ReadAllText(datei))
+        Finally
+            File.Delete(datei)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The target chosen on the first computer, e.g. \\PC1\D$\Daten\Neu, keeps only the part
+    ''' below the drive; cmdOK_Click puts each computer and the drive share in front of it.
+    ''' </summary>
+    <Theory>
+    <InlineData("\\PC1\D$\Daten\Neu", "Daten\Neu")>
+    <InlineData("\\PC1\C$", "")>
+    <InlineData("C:\Daten", "Daten")>
+    Public Sub KopierzielOhneComputerUndLaufwerk(pfad As String, erwartet As String)
+        Using frm As New SytaVex.frmOrdnerKopieren
+            Assert.Equal(erwartet, frm.EleminiereComputerUndLaufwerkAusPfad(pfad))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ProfilgroesseZaehltAlleDateienDesOrdners()
+        Dim ordner = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString)
+        Try
+            Directory.CreateDirectory(Path.Combine(ordner, "AppData"))
+            File.WriteAllBytes(Path.Combine(ordner, "NTUSER.DAT"), New Byte(99) {})
+            File.WriteAllBytes(Path.Combine(ordner, "AppData", "a.log"), New Byte(49) {})
+            Using frm As New SytaVex.frmProfilVerkleinernvb
+                Assert.Equal(150.0F, frm.ErmittleOrdnerGröße(ordner))
+                Assert.Equal(0.0F, frm.ErmittleOrdnerGröße(Path.Combine(ordner, "fehlt")))
+            End Using
+        Finally
+            Directory.Delete(ordner, True)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' ZeigeProfileAn returns Nothing for a computer it cannot reach.
+    ''' </summary>
+    <Fact>
+    Public Sub ProfilLoeschenMeldetNichtErreichbarenComputer()
+        Using frm As New SytaVex.frmProfilLöschen
+            Rufe(frm, "bgWSuche_RunWorkerCompleted", Nothing, New RunWorkerCompletedEventArgs(Nothing, Nothing, False))
+            Assert.Equal("Fehler beim Ermittelen der löschbaren Profile", DirectCast(Lies(frm, "StatusLabel1"), ToolStripStatusLabel).Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MehrereProfileNenntNichtErreichbareComputer()
+        Using frm As New SytaVex.frmMehrereProfileLöschen
+            DirectCast(Lies(frm, "ComputerMitFehler"), List(Of String)).AddRange({"PC1", "PC2"})
+            Rufe(frm, "bgWSuche_RunWorkerCompleted", Nothing, New RunWorkerCompletedEventArgs(Nothing, Nothing, False))
+            Assert.EndsWith("Fehler auf: PC1, PC2", DirectCast(Lies(frm, "lblInfo"), Label).Text)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' User name, password and computer go into double-quoted PowerShell strings.
+    ''' </summary>
+    <Theory>
+    <InlineData("a""b$c", "a`""b`$c")>
+    <InlineData("x`y", "x``y")>
+    Public Sub KennwortWirdFuerPowerShellMaskiert(wert As String, erwartet As String)
+        Using frm As New SytaVex.frmKennwortSetzen
+            Assert.Equal(erwartet, Rufe(frm, "PsText", wert))
+        End Using
+    End Sub
+End Class
