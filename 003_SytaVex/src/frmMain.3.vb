@@ -371,7 +371,7 @@ Partial Public Class frmMain
                         If Hardware Is Nothing Then Throw New ArgumentException("HardwareKannNichtErmitteltwerden")
                         c.Hardware = Hardware
 
-                        If varDatenbankhalt = True Then
+                        If dtHardware.Select("Computername = '" & Replace(Computer, "'", "''") & "'").Length > 0 Then
                             QUAMERELDatenbank.mDatenbank.UpdateHardwareInDatenbank(c)
                         Else
                             QUAMERELDatenbank.mDatenbank.SchreibeHardwareInDatenbank(c)
@@ -494,7 +494,7 @@ Partial Public Class frmMain
                         c.Betriebssystem = Betriebssystem
                         KlartextName = Betriebssystem.KlartextName
 
-                        If varDatenbankhalt = True Then
+                        If dtBetriebssystemDB.Select("Computername = '" & Replace(Computer, "'", "''") & "'").Length > 0 Then
                             QUAMERELDatenbank.mDatenbank.UpdateBetriebssystemInDB(c.Name, Betriebssystem)
                         Else
                             QUAMERELDatenbank.mDatenbank.SchreibeBetriebssystemInDB(c.Name, Betriebssystem)
@@ -614,7 +614,7 @@ Partial Public Class frmMain
                 Else
                     Try
                         varDatenbankDatum = QUAMERELDatenbank.mDatenbank.FrageInDatenbankNachSoftwareDatum(Computer)
-                        varDatenbankhalt = False
+                        varDatenbankhalt = True
                     Catch
                         varDatenbankhalt = False
                     End Try

@@ -192,6 +192,7 @@ Partial Public Class frmMain
         'IP-Adressen ermitteln
         BGWorkerIPAdresse.RunWorkerAsync(False)
         BGWorkerMACAddress.RunWorkerAsync()
+        tmrFuerNeuelichesIPAdressenErmitteln.Start()
 
 
         ' And (not AndAlso) evaluates both operands, so the Count is read even when the warning is
