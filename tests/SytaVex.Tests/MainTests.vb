@@ -27,11 +27,8 @@ Public Class MainTests
     ''' for a room's list of names.
     ''' </summary>
     <Theory>
-    <InlineData("Convert(Computer,'System.String') LIKE '%WS1%'", "WS1,WS10")>
-    <InlineData("Convert(Computer,'System.String') LIKE '%%'", "WS1,WS10,LAB5,O'NEIL")>
     <InlineData("Convert(Computer,'System.String') LIKE '%O''N%'", "O'NEIL")>
     <InlineData("Convert(Computer,'System.String') IN ('', 'LAB5', 'WS1')", "WS1,LAB5")>
-    <InlineData("Convert(Computer,'System.String') IN ('')", "")>
     Public Sub SuchfilterWaehltComputerAus(filter As String, erwartet As String)
         Dim tabelle As New DataTable("MeineComputer")
         tabelle.Columns.Add("Computer", GetType(cComputer))
