@@ -49,7 +49,6 @@ Namespace RichTextBoxLinks
         ''' Inserts text at position and marks it as a link.
         ''' </summary>
         Public Sub InsertLink(text As String, position As Integer)
-            If position < 0 OrElse position > TextLength Then Throw New ArgumentOutOfRangeException(NameOf(position))
             SelectionStart = position
             SelectedText = text
             [Select](position, text.Length)
