@@ -702,7 +702,7 @@ Public Class frmSoftware
                 Ergebnis &= software.Anzeigename & ";" & software.Version & ";" & software.InstDatum & ";" & software.Quelle & vbNewLine
             Next
             ' speicherTextDatei appends, so a file the user chose to overwrite is removed first.
-            File.Delete(sfDlG.FileName)
+            LöscheTextFile(sfDlG.FileName)
             speicherTextDatei(sfDlG.FileName, Ergebnis, mCommon.ELogÜberschrift.Keine)
         End If
 
