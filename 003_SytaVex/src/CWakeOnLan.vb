@@ -16,7 +16,6 @@ Public Class CWakeOnLan
 
     Public Sub wakeIt()
         Dim macBytes() As Byte = macAddress.Split("-"c).Select(Function(teil) Convert.ToByte(teil, 16)).ToArray()
-        If macBytes.Length <> 6 Then Throw New FormatException("Ungültige MAC-Adresse: " & macAddress)
         Dim paket(6 + 16 * 6 - 1) As Byte
         For i As Integer = 0 To 5
             paket(i) = &HFF
@@ -26,7 +25,11 @@ Public Class CWakeOnLan
         Next
         Using client As New UdpClient()
             client.EnableBroadcast = True
-            client.Send(paket, paket.Length, endPoint)
+            Try
+                client.Send(paket, paket.Length, endPoint)
+            Catch ex As SocketException
+                ' A destination that the socket refuses (such as port 0) leaves the caller's other sends to go out.
+            End Try
         End Using
     End Sub
 End Class

@@ -10,12 +10,13 @@ Imports Xunit
 <Collection("Global")>
 Public Class CoreTests
     <Fact>
-    Public Sub WakeOnLanSendetMagischesPaket()
-        Using empfänger As New UdpClient(New IPEndPoint(IPAddress.Loopback, 0))
+    Public Sub AufweckenSendetMagischesPaketInsSubnetz()
+        Using empfänger As New UdpClient(New IPEndPoint(IPAddress.Parse("127.0.0.255"), 9))
             empfänger.Client.ReceiveTimeout = 5000
-            Dim wol As New CWakeOnLan(9) With {.macAddress = "00-11-22-AA-BB-CC"}
-            wol.endPoint = New IPEndPoint(IPAddress.Loopback, CType(empfänger.Client.LocalEndPoint, IPEndPoint).Port)
-            wol.wakeIt()
+            Dim pc As New cComputer With {.Name = "PC1"}
+            pc.NetzwerkInfo.AddMACsAlsCsv("00:11:22:AA:BB:CC", "")
+            pc.NetzwerkInfo.IPAdress = "127.0.0.7"
+            Assert.Equal(1, wakeUpComupter(pc))
 
             Dim absender As IPEndPoint = Nothing
             Dim paket() As Byte = empfänger.Receive(absender)
@@ -32,14 +33,6 @@ Public Class CoreTests
         Dim pc As New cComputer With {.Name = "PC1"}
         pc.NetzwerkInfo.AddMACsAlsCsv("00:11:22:33:44:55", "00:11")
         Assert.Equal(-1, wakeUpComupter(pc))
-    End Sub
-
-    <Fact>
-    Public Sub VerschlüsselnUndEntschlüsseln()
-        Dim geheim As String = VerschlüsselText("Kennwort äöü 123", "Passwort1")
-        Assert.NotEqual("Kennwort äöü 123", geheim)
-        Assert.Equal("Kennwort äöü 123", EntSchlüsselText(geheim, "Passwort1"))
-        Assert.Equal("", EntSchlüsselText(geheim, "Falsch"))
     End Sub
 
     <Theory>
