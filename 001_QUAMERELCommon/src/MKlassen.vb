@@ -928,6 +928,10 @@ Public Module MKlassen
             _ComputerName.Clear()
         End Sub
 
+        Public Sub ClearWochentag()
+            _Wochentag.Clear()
+        End Sub
+
         Public Function ComputerToCSV() As String
             Dim csv As String = ""
             For Each computer As String In _ComputerName
@@ -1076,6 +1080,7 @@ Public Module MKlassen
                 Häufigkeit = CType(CInt(mCommon.LeseLokalenKeyHKLM(pfad & "\" & _UID, "Häufigkeit")), EHäufigkeit)
                 ' A missing or empty weekday value makes CByte throw. It is caught here so that
                 ' daily and one-time tasks still load, with no weekdays.
+                ClearWochentag()
                 Try
                     For Each tag As String In Split(CStr(mCommon.LeseLokalenKeyHKLM(pfad & "\" & _UID, "Wochentag")), ";")
                         _Wochentag.Add(CType(CByte(tag), EWochentag))
@@ -1156,8 +1161,9 @@ Public Module MKlassen
             End If
 
             ' The computer list is written before the task is created, so the file named in /tr
-            ' exists when the task first runs.
+            ' exists when the task first runs. speicherTextDatei appends, so an older list goes first.
             Dim datei As String = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\VELMENEX Software\TJs Computermanager\" & _UID & ".txt"
+            mCommon.LöscheTextFile(datei)
             mCommon.speicherTextDatei(datei, ComputerToCSV(), mCommon.ELogÜberschrift.Keine)
 
             startInfo.Arguments = argumente

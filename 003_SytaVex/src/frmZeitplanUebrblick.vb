@@ -482,6 +482,7 @@ Public Class frmZeitplanUebrblick
                 CPlan.Häufigkeit = EHäufigkeit.Wöchentlich
                 CPlan.Interval = CInt(WZeitH.cmbxTen.Value)
 
+                CPlan.ClearWochentag()
                 If WZeitH.chkMo.Checked = True Then
                     CPlan.AddWochentag(EWochentag.Montag)
                 End If

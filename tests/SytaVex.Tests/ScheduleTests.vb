@@ -26,8 +26,32 @@ Public Class ScheduleTests
             Assert.Equal("PC1;PC2", geladen.ComputerToCSV())
             Assert.Equal(CByte(17), geladen.WochenTagToByte())
             Assert.Equal(plan.Uhrzeit, geladen.Uhrzeit)
+            ' A cancelled edit reloads the plan into the same object.
+            geladen.AddWochentag(EWochentag.Mittwoch)
+            geladen.LoadFromRegistry(pfad)
+            Assert.Equal("1;16", geladen.WochentagToCsv())
         Finally
             plan.DeleteRegistry(pfad)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ComputerlisteDesZeitplansWirdNeuGeschrieben()
+        Dim plan As New CZeittask With {.Aktion = eZeitAktion.Shutdown, .Häufigkeit = EHäufigkeit.Täglich, .Interval = 1}
+        plan.AddComputer("PC-A")
+        plan.AddComputer("PC-B")
+        Dim datei As String = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\VELMENEX Software\TJs Computermanager\" & plan.UID & ".txt"
+        Try
+            ' The second write is "Aktivieren" after a failed task creation (no schtasks.exe here).
+            For i = 1 To 2
+                Try
+                    plan.ZeittaskInComputerSchreiben(Nothing)
+                Catch ex As ComponentModel.Win32Exception
+                End Try
+            Next
+            Assert.Equal("PC-A;PC-B", IO.File.ReadAllText(datei).Trim())
+        Finally
+            IO.File.Delete(datei)
         End Try
     End Sub
 
