@@ -328,10 +328,12 @@ Public Class frmOrdnerKopieren
                     ergebnisSingleJob.FehlerComputerText = ergebnisSingleJob.FehlerComputerText & compName & vbNewLine
                 End Try
             Else
+                Dim fehlerfrei As Boolean = True
                 For i = 0 To OpenFileDialogQuelle.FileNames.Count - 1
                     Try
                         My.Computer.FileSystem.CopyFile(OpenFileDialogQuelle.FileNames(i), compName & "\" & OpenFileDialogQuelle.SafeFileNames(i), chkÜberschreiben.Checked)
                     Catch ex As Exception
+                        fehlerfrei = False
                         ' The already-exists case is recognised only by the word "vorhanden" in
                         ' the exception text, so it depends on German runtime messages. Such files
                         ' are listed one by one; any other failure lists the computer once.
@@ -344,6 +346,7 @@ Public Class frmOrdnerKopieren
                         End If
                     End Try
                 Next
+                If fehlerfrei Then ergebnisSingleJob.ErfolgreichComputerText = ergebnisSingleJob.ErfolgreichComputerText & compName & vbNewLine
             End If
         Next
         e.Result = ergebnisSingleJob

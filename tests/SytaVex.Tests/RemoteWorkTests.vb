@@ -84,6 +84,25 @@ Public Class RemoteWorkTests
     End Sub
 
     <Fact>
+    Public Sub DateienKopierenNenntDieComputer()
+        Dim quelle = Path.GetTempFileName()
+        Dim ziel = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString)
+        Try
+            Directory.CreateDirectory(ziel)
+            Using frm As New SytaVex.frmOrdnerKopieren
+                DirectCast(Lies(frm, "OpenFileDialogQuelle"), OpenFileDialog).FileName = quelle
+                Dim arbeit As New DoWorkEventArgs(New List(Of String) From {ziel})
+                Rufe(frm, "BackgroundWorkers_DoWork", Nothing, arbeit)
+                Assert.True(File.Exists(Path.Combine(ziel, Path.GetFileName(quelle))))
+                Assert.Equal(ziel & vbNewLine, Lies(arbeit.Result, "ErfolgreichComputerText"))
+            End Using
+        Finally
+            File.Delete(quelle)
+            Directory.Delete(ziel, True)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ProfilgroesseZaehltAlleDateienDesOrdners()
         Dim ordner = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString)
         Try
