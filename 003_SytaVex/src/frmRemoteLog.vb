@@ -177,6 +177,10 @@ Public Class frmRemoteLog
 			Me.DataGridView1.DataSource = Me.Liste.FindAll(Function(c) c.Type = eEventlogEintragType.Fehler Or c.Type = eEventlogEintragType.Informationen)
 		ElseIf Not Me.chkFehler.Checked And Not Me.chkWarnung.Checked And Me.chkInformationen.Checked Then
 			Me.DataGridView1.DataSource = Me.Liste.FindAll(Function(c) c.Type = eEventlogEintragType.Informationen)
+		ElseIf Not Me.chkFehler.Checked And Me.chkWarnung.Checked And Not Me.chkInformationen.Checked Then
+			Me.DataGridView1.DataSource = Me.Liste.FindAll(Function(c) c.Type = eEventlogEintragType.Warnung)
+		ElseIf Not Me.chkFehler.Checked And Me.chkWarnung.Checked And Me.chkInformationen.Checked Then
+			Me.DataGridView1.DataSource = Me.Liste.FindAll(Function(c) c.Type = eEventlogEintragType.Warnung Or c.Type = eEventlogEintragType.Informationen)
 		ElseIf Not Me.chkFehler.Checked And Not Me.chkWarnung.Checked And Not Me.chkInformationen.Checked Then
 			Me.DataGridView1.DataSource = Nothing
 		Else

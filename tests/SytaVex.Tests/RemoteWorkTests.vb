@@ -102,6 +102,23 @@ Public Class RemoteWorkTests
         End Try
     End Sub
 
+    <Theory>
+    <InlineData(False, "Warnung")>
+    <InlineData(True, "Warnung,Informationen")>
+    Public Sub EreignisseOhneFehlerWerdenGefiltert(informationen As Boolean, erwartet As String)
+        Using frm As New SytaVex.frmRemoteLog
+            For Each typ In {SytaVex.frmRemoteLog.eEventlogEintragType.Fehler, SytaVex.frmRemoteLog.eEventlogEintragType.Warnung, SytaVex.frmRemoteLog.eEventlogEintragType.Informationen}
+                frm.Liste.Add(New SytaVex.frmRemoteLog.EreignissEintrag With {.Type = typ})
+            Next
+            DirectCast(Lies(frm, "chkFehler"), CheckBox).Checked = False
+            DirectCast(Lies(frm, "chkWarnung"), CheckBox).Checked = True
+            DirectCast(Lies(frm, "chkInformationen"), CheckBox).Checked = informationen
+            Rufe(frm, "WeiseDatenGridZu")
+            Dim gezeigt = DirectCast(DirectCast(Lies(frm, "DataGridView1"), DataGridView).DataSource, List(Of SytaVex.frmRemoteLog.EreignissEintrag))
+            Assert.Equal(erwartet, String.Join(",", gezeigt.Select(Function(c) c.Type.ToString)))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub ProfilgroesseZaehltAlleDateienDesOrdners()
         Dim ordner = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString)
