@@ -29,7 +29,7 @@ Public Class frmAnmeldeSnapShot
 
         ' If the file cannot be read, the list stays empty and the label shows "-".
         If LeseTextFile(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\VELMENEX Software\TJs Computermanager\" & Dateiname, Inhalt) = eLeseTextFileErgebnis.AllesOK Then
-            ÜberwachungsComputer.FromCSV(Inhalt)
+            ÜberwachungsComputer.FromCSV(Inhalt.Trim())
             lblPC.Text = ÜberwachungsComputer.SaveToCSVMitDoppelUndLeerBereinigung.Replace(";", " ")
         Else
             lblPC.Text = "-"

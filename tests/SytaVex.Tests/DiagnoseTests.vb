@@ -95,6 +95,30 @@ Public Class DiagnoseTests
     End Sub
 
     <Fact>
+    Public Sub UeberwachteComputerKommenOhneZeilenumbruchZurueck()
+        Dim logVorher As String = LogfilePfad
+        Dim ordner As String = Path.Combine(Path.GetTempPath(), "snap" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Path.Combine(ordner, "TJs AnmeldeSnapShot"))
+        File.WriteAllText(Path.Combine(ordner, "TJs AnmeldeSnapShot", "AnmeldeSnapShots.txt"), "")
+        LogfilePfad = Path.Combine(ordner, "TJs Computermanager")
+        Dim datei As String = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\VELMENEX Software\TJs Computermanager\AnmeldSnapComputer.txt"
+        Dim vorher As String = If(File.Exists(datei), File.ReadAllText(datei), Nothing)
+        ' The list as llUeberwachtePC_Click saves it.
+        File.Delete(datei)
+        speicherTextDatei(datei, "PC-A;PC-B", ELogÜberschrift.Keine)
+        Dim f As New frmAnmeldeSnapShot
+        Try
+            f.Show()
+            Assert.Equal({"PC-A", "PC-B"}, f.ÜberwachungsComputer.Cast(Of String)())
+        Finally
+            f.Dispose()
+            LogfilePfad = logVorher
+            Directory.Delete(ordner, True)
+            If vorher Is Nothing Then File.Delete(datei) Else File.WriteAllText(datei, vorher)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub MinusNimmtDenGewaehltenComputerAusDerListe()
         Dim f As New frmEweitertesHerunterfahren
         Try
