@@ -43,7 +43,7 @@ Module MStart
             Select Case args(i).ToLower()
                 Case "/?", "/info", "/help"
                     ' End terminates the process at once, so no other argument is processed.
-                    Console.WriteLine("Version: " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & vbCr & "(C) Max Mustermann")
+                    Console.WriteLine("Version: " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & vbCrLf & "(C) Max Mustermann")
                     End
                 Case "/shutdown"
                     aktion = eZeitAktion.Shutdown
@@ -414,7 +414,7 @@ Module MStart
                 Case Else
                     Console.WriteLine("Textfile kann nicht geladen werden: " & ergebnis)
 
-                    SchreibeLogDatei("Start/Shutdown Tool gestartet - Textfile kann nicht gelesen werden: '" & My.Application.Info.DirectoryPath & "\" & UebergabeParamter & "' " & ergebnis, ELogÜberschrift.Fehler)
+                    SchreibeLogDatei("Start/Shutdown Tool gestartet - Textfile kann nicht gelesen werden: '" & Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\VELMENEX Software\TJs Computermanager\" & UebergabeParamter & "' " & ergebnis, ELogÜberschrift.Fehler)
                     Exit Sub
             End Select
         Else

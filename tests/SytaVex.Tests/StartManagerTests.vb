@@ -26,26 +26,34 @@ Public Class StartManagerTests
     <Fact>
     Public Sub HilfeZeigtVersion()
         Dim version As Version = AssemblyName.GetAssemblyName(exe).Version
-        Assert.StartsWith("Version: " & version.Major & "." & version.Minor, Starte("/?"))
+        Dim zeilen() As String = Starte("/?").Split({vbCrLf, vbLf}, StringSplitOptions.None)
+        Assert.Equal("Version: " & version.Major & "." & version.Minor, zeilen(0))
+        Assert.StartsWith("(C) ", zeilen(1))
     End Sub
 
     <Fact>
     Public Sub HerunterfahrenOhneLizenzWirdAbgelehnt()
-        ' No licence key may be stored; none is ever written by a test.
-        Using schlüssel As RegistryKey = Registry.LocalMachine.OpenSubKey(gRegistryPfad, True)
-            schlüssel?.DeleteValue("Lizenz", False)
-        End Using
-        Dim info As FileVersionInfo = FileVersionInfo.GetVersionInfo(exe)
-        Dim logOrdner As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), info.CompanyName, info.ProductName)
-        Dim logDatei As String = Path.Combine(logOrdner, "logComputermanager.txt")
-        Dim zeitplanLog As String = Path.Combine(logOrdner, "zeitplanLog.txt")
-        Dim logVorher As String = If(File.Exists(logDatei), File.ReadAllText(logDatei), "")
-        Dim zeitplanVorher As Long = If(File.Exists(zeitplanLog), New FileInfo(zeitplanLog).Length, 0)
+        ' No licence key may be stored; a test writes back only the one that was there.
+        Dim schlüssel As RegistryKey = Registry.LocalMachine.OpenSubKey(gRegistryPfad, True)
+        Dim lizenz As Object = schlüssel?.GetValue("Lizenz")
+        Dim art As RegistryValueKind = If(lizenz Is Nothing, RegistryValueKind.String, schlüssel.GetValueKind("Lizenz"))
+        schlüssel?.DeleteValue("Lizenz", False)
+        Try
+            Dim info As FileVersionInfo = FileVersionInfo.GetVersionInfo(exe)
+            Dim logOrdner As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), info.CompanyName, info.ProductName)
+            Dim logDatei As String = Path.Combine(logOrdner, "logComputermanager.txt")
+            Dim zeitplanLog As String = Path.Combine(logOrdner, "zeitplanLog.txt")
+            Dim logVorher As String = If(File.Exists(logDatei), File.ReadAllText(logDatei), "")
+            Dim zeitplanVorher As Long = If(File.Exists(zeitplanLog), New FileInfo(zeitplanLog).Length, 0)
 
-        Dim ausgabe As String = Starte("/shutdown", Guid.NewGuid().ToString() & ".txt")
+            Dim ausgabe As String = Starte("/shutdown", Guid.NewGuid().ToString() & ".txt")
 
-        Assert.Equal("Keine Lizenz vorhanden - Programm wird beendet", ausgabe.Trim())
-        Assert.Contains("Eigenständiges Start/Shutdown Tool nicht lizenziert", File.ReadAllText(logDatei).Substring(logVorher.Length))
-        Assert.Equal(zeitplanVorher, If(File.Exists(zeitplanLog), New FileInfo(zeitplanLog).Length, 0))
+            Assert.Equal("Keine Lizenz vorhanden - Programm wird beendet", ausgabe.Trim())
+            Assert.Contains("Eigenständiges Start/Shutdown Tool nicht lizenziert", File.ReadAllText(logDatei).Substring(logVorher.Length))
+            Assert.Equal(zeitplanVorher, If(File.Exists(zeitplanLog), New FileInfo(zeitplanLog).Length, 0))
+        Finally
+            If lizenz IsNot Nothing Then schlüssel.SetValue("Lizenz", lizenz, art)
+            schlüssel?.Dispose()
+        End Try
     End Sub
 End Class
