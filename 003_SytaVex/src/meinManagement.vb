@@ -2043,7 +2043,7 @@ Public Module meinManagement
             datei.SetAccessControl(dateiRechte)
         Next
         For Each unterordner As DirectoryInfo In ordner.GetDirectories()
-            ChangeOwner(unterordner.FullName, neuerBesitzer)
+            If (unterordner.Attributes And FileAttributes.ReparsePoint) <> FileAttributes.ReparsePoint Then ChangeOwner(unterordner.FullName, neuerBesitzer)
         Next
     End Sub
 
