@@ -64,14 +64,6 @@ Public Module MEinstellungen
         Return If(TypeOf wert Is [Enum], Convert.ToInt32(wert).ToString, wert.ToString)
     End Function
 
-    ''' <summary>
-    ''' The numbers and names an enum setting takes, "" for any other setting.
-    ''' </summary>
-    Public Function MöglicheWerte(name As String) As String
-        If name = "Domaene" OrElse Not Feld(name).FieldType.IsEnum Then Return ""
-        Return String.Join(", ", [Enum].GetValues(Feld(name).FieldType).Cast(Of Object).Select(Function(w) Convert.ToInt32(w) & " = " & w.ToString))
-    End Function
-
     Private Sub SetzeEinstellung(name As String, wert As String)
         Try
             If name = "Domaene" Then

@@ -27,6 +27,7 @@ Partial Class frmAngebmeldeterBenutzer
         Me.colComputer = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
         Me.colBenutzer = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
         Me.cmdSchließen = New System.Windows.Forms.Button()
+        Me.bgWorker = New System.ComponentModel.BackgroundWorker()
         Me.TableLayoutPanel1.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -82,6 +83,10 @@ Partial Class frmAngebmeldeterBenutzer
         Me.cmdSchließen.Text = "&Schließen"
         Me.cmdSchließen.UseVisualStyleBackColor = True
         '
+        'bgWorker
+        '
+        Me.bgWorker.WorkerReportsProgress = True
+        '
         'frmAngebmeldeterBenutzer
         '
         Me.AcceptButton = Me.cmdSchließen
@@ -108,4 +113,5 @@ Partial Class frmAngebmeldeterBenutzer
     Friend WithEvents colComputer As ColumnHeader
     Friend WithEvents colBenutzer As ColumnHeader
     Friend WithEvents cmdSchließen As Button
+    Friend WithEvents bgWorker As System.ComponentModel.BackgroundWorker
 End Class

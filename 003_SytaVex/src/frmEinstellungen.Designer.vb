@@ -25,7 +25,6 @@ Partial Class frmEinstellungen
         Me.dgvEinstellungen = New System.Windows.Forms.DataGridView()
         Me.colName = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.colWert = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.colMöglicheWerte = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.cmdOK = New System.Windows.Forms.Button()
         Me.cmdAbbrechen = New System.Windows.Forms.Button()
         CType(Me.dgvEinstellungen, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -39,7 +38,7 @@ Partial Class frmEinstellungen
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.dgvEinstellungen.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
-        Me.dgvEinstellungen.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.colName, Me.colWert, Me.colMöglicheWerte})
+        Me.dgvEinstellungen.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.colName, Me.colWert})
         Me.dgvEinstellungen.Location = New System.Drawing.Point(12, 12)
         Me.dgvEinstellungen.Name = "dgvEinstellungen"
         Me.dgvEinstellungen.RowHeadersVisible = False
@@ -56,12 +55,6 @@ Partial Class frmEinstellungen
         '
         Me.colWert.HeaderText = "Wert"
         Me.colWert.Name = "colWert"
-        '
-        'colMöglicheWerte
-        '
-        Me.colMöglicheWerte.HeaderText = "Mögliche Werte"
-        Me.colMöglicheWerte.Name = "colMöglicheWerte"
-        Me.colMöglicheWerte.ReadOnly = True
         '
         'cmdOK
         '
@@ -106,7 +99,6 @@ Partial Class frmEinstellungen
     Friend WithEvents dgvEinstellungen As DataGridView
     Friend WithEvents colName As DataGridViewTextBoxColumn
     Friend WithEvents colWert As DataGridViewTextBoxColumn
-    Friend WithEvents colMöglicheWerte As DataGridViewTextBoxColumn
     Friend WithEvents cmdOK As Button
     Friend WithEvents cmdAbbrechen As Button
 End Class

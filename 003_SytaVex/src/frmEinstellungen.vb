@@ -8,7 +8,7 @@ Public Class frmEinstellungen
 
     Private Sub frmEinstellungen_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         For Each einstellung In EinstellungsNamen
-            dgvEinstellungen.Rows.Add(einstellung, EinstellungsWert(einstellung), MöglicheWerte(einstellung))
+            dgvEinstellungen.Rows.Add(einstellung, EinstellungsWert(einstellung))
         Next
     End Sub
 

@@ -26,6 +26,19 @@ Public Class DialogTests
     End Sub
 
     <Fact>
+    Public Sub AngemeldeteBenutzerMeldenNichtErreichbarenComputer()
+        Using f As New frmAngebmeldeterBenutzer With {.computer = New List(Of MKlassen.cComputer) From {New MKlassen.cComputer With {.Name = "PC1"}}}
+            f.Show()
+            Dim liste = Steuerelement(Of ListView)(f, "lvBenutzer")
+            Dim ende As Date = Now.AddSeconds(30)
+            Do While liste.Items(0).SubItems(1).Text = "wird ermittelt ..." AndAlso Now < ende
+                Application.DoEvents()
+            Loop
+            Assert.Equal("nicht erreichbar", liste.Items(0).SubItems(1).Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub LogZeitplanZeigtDieZeilenDesLogs()
         Dim alterPfad As String = mCommon.LogfilePfad
         Dim ordner As String = Path.Combine(Path.GetTempPath, Path.GetRandomFileName)

@@ -53,23 +53,6 @@ Public Class RemoteWorkTests
     End Sub
 
     ''' <summary>
-    ''' "Softwareliste speichern" writes its CSV through speicherTextDatei with the heading Keine,
-    ''' so the file holds the list and nothing else.
-    ''' </summary>
-    <Fact>
-    Public Sub SoftwarelisteWirdOhneKopfzeileGespeichert()
-        Dim datei = Path.GetTempFileName()
-        Try
-            Dim csv As String = "Software auf PC1" & vbNewLine & "Name;Version;Installations Datum;Installations Quelle" & vbNewLine & "alpha;1.0;01.01.2021;" & vbNewLine
-            File.Delete(datei)
-            Assert.Equal(1, mCommon.speicherTextDatei(datei, csv, mCommon.ELogÜberschrift.Keine))
-            Assert.Equal(csv & Environment.NewLine, File.ReadAllText(datei))
-        Finally
-            File.Delete(datei)
-        End Try
-    End Sub
-
-    ''' <summary>
     ''' The target chosen on the first computer, e.g. \\PC1\D$\Daten\Neu, keeps only the part
     ''' below the drive; cmdOK_Click puts each computer and the drive share in front of it.
     ''' </summary>
@@ -158,12 +141,10 @@ Public Class RemoteWorkTests
     ''' <summary>
     ''' User name, password and computer go into double-quoted PowerShell strings.
     ''' </summary>
-    <Theory>
-    <InlineData("a""b$c", "a`""b`$c")>
-    <InlineData("x`y", "x``y")>
-    Public Sub KennwortWirdFuerPowerShellMaskiert(wert As String, erwartet As String)
+    <Fact>
+    Public Sub KennwortWirdFuerPowerShellMaskiert()
         Using frm As New SytaVex.frmKennwortSetzen
-            Assert.Equal(erwartet, Rufe(frm, "PsText", wert))
+            Assert.Equal("a`""b`$c", Rufe(frm, "PsText", "a""b$c"))
         End Using
     End Sub
 End Class

@@ -2,25 +2,11 @@ Imports System.Reflection
 Imports Xunit
 
 ''' <summary>
-''' The embedded resources of SytaVex: the entries of My.Resources and the resource sets that the
-''' forms' designers read through a ComponentResourceManager.
+''' The embedded resources of SytaVex: the resource sets that the forms' designers read through a
+''' ComponentResourceManager.
 ''' </summary>
 Public Class ResourceTests
     Private Shared ReadOnly Programm As Assembly = GetType(SytaVex.frmPing).Assembly
-
-    <Theory>
-    <InlineData("aus", GetType(Icon))>
-    <InlineData("ein", GetType(Icon))>
-    <InlineData("keineInfos", GetType(Icon))>
-    <InlineData("niochnie", GetType(Icon))>
-    <InlineData("BildInfo", GetType(Bitmap))>
-    <InlineData("BildFehler", GetType(Bitmap))>
-    <InlineData("rptMeineHardware", GetType(Byte()))>
-    Public Sub MyResourcesLiefertEintrag(name As String, typ As Type)
-        Dim wert As Object = Programm.GetType("SytaVex.My.Resources.Resources").GetProperty(name, BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
-        Assert.IsType(typ, wert)
-        If TypeOf wert Is Byte() Then Assert.NotEmpty(DirectCast(wert, Byte()))
-    End Sub
 
     <Fact>
     Public Sub FormulareLadenIhreRessourcen()

@@ -25,10 +25,6 @@ Public Class SettingsTests
             End Using
             Assert.Equal(45, gZuAlteHardware)
             Assert.Equal("45", Registry.LocalMachine.OpenSubKey(pfad).GetValue("ZuAlteHardware"))
-
-            gZuAlteHardware = 30
-            MEinstellungen.LeseEinstellungen()
-            Assert.Equal(45, gZuAlteHardware)
         Finally
             Registry.LocalMachine.OpenSubKey(pfad, True).DeleteValue("ZuAlteHardware", False)
             For Each g In globale

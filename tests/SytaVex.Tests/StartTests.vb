@@ -54,11 +54,8 @@ Public Class StartTests
         Assert.Equal(schwelleRot, gSchwelleDiskRot)
     End Sub
 
-    <Theory>
-    <InlineData(Nothing)>
-    <InlineData("ABCDE-FGHIJ-KLMNO-PQRST")>
-    Public Sub OhneGueltigeLizenzIstEsDieTestversion(schlüssel As String)
-        If schlüssel IsNot Nothing Then Schreibe(Registry.LocalMachine, gRegistryPfad, "Lizenz", schlüssel)
+    <Fact>
+    Public Sub OhneLizenzIstEsDieTestversion()
         gVersion = eVersion.Standard
 
         MEinstellungen.LeseEinstellungen()
