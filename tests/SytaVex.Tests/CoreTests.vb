@@ -14,7 +14,8 @@ Public Class CoreTests
         Using empfänger As New UdpClient(New IPEndPoint(IPAddress.Parse("127.0.0.255"), 9))
             empfänger.Client.ReceiveTimeout = 5000
             Dim pc As New cComputer With {.Name = "PC1"}
-            pc.NetzwerkInfo.AddMACsAlsCsv("00:11:22:AA:BB:CC", "")
+            ' A MAC from the range kept for documentation (RFC 7042), which no machine carries.
+            pc.NetzwerkInfo.AddMACsAlsCsv("00:00:5E:00:53:01", "")
             pc.NetzwerkInfo.IPAdress = "127.0.0.7"
             Assert.Equal(1, wakeUpComupter(pc))
 
@@ -22,7 +23,7 @@ Public Class CoreTests
             Dim paket() As Byte = empfänger.Receive(absender)
             Dim erwartet As New List(Of Byte)(Enumerable.Repeat(CByte(&HFF), 6))
             For i = 1 To 16
-                erwartet.AddRange(New Byte() {&H0, &H11, &H22, &HAA, &HBB, &HCC})
+                erwartet.AddRange(New Byte() {&H0, &H0, &H5E, &H0, &H53, &H1})
             Next
             Assert.Equal(erwartet.ToArray(), paket)
         End Using
