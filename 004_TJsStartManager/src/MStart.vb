@@ -115,7 +115,8 @@ Module MStart
         If UebergabeParamter <> "" Then
             ' The file name is resolved inside the common application data folder, not relative to
             ' the current directory.
-            Dim ergebnis As eLeseTextFileErgebnis = LeseTextFile(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\VELMENEX Software\TJs Computermanager\" & UebergabeParamter, Textfile)
+            Dim listenDatei As String = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\VELMENEX Software\TJs Computermanager\" & UebergabeParamter
+            Dim ergebnis As eLeseTextFileErgebnis = LeseTextFile(listenDatei, Textfile)
             Select Case ergebnis
                 Case eLeseTextFileErgebnis.AllesOK
                     SchreibeLogDatei("Version: " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & vbCrLf & vbCrLf & _
@@ -414,7 +415,7 @@ Module MStart
                 Case Else
                     Console.WriteLine("Textfile kann nicht geladen werden: " & ergebnis)
 
-                    SchreibeLogDatei("Start/Shutdown Tool gestartet - Textfile kann nicht gelesen werden: '" & Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\VELMENEX Software\TJs Computermanager\" & UebergabeParamter & "' " & ergebnis, ELogÜberschrift.Fehler)
+                    SchreibeLogDatei("Start/Shutdown Tool gestartet - Textfile kann nicht gelesen werden: '" & listenDatei & "' " & ergebnis, ELogÜberschrift.Fehler)
                     Exit Sub
             End Select
         Else
