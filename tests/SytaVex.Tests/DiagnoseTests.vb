@@ -69,14 +69,19 @@ Public Class DiagnoseTests
         End Try
     End Sub
 
+    ''' <summary>Points LogfilePfad at a new folder whose snapshot log holds the given text; returns the folder.</summary>
+    Private Shared Function SnapShotOrdner(log As String) As String
+        Dim ordner As String = Path.Combine(Path.GetTempPath(), "snap" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Path.Combine(ordner, "TJs AnmeldeSnapShot"))
+        File.WriteAllText(Path.Combine(ordner, "TJs AnmeldeSnapShot", "AnmeldeSnapShots.txt"), log)
+        LogfilePfad = Path.Combine(ordner, "TJs Computermanager")
+        Return ordner
+    End Function
+
     <Fact>
     Public Sub SnapShotLogZeigtZweiWochenOderAlles()
         Dim logVorher As String = LogfilePfad
-        Dim ordner As String = Path.Combine(Path.GetTempPath(), "snap" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(Path.Combine(ordner, "TJs AnmeldeSnapShot"))
-        File.WriteAllText(Path.Combine(ordner, "TJs AnmeldeSnapShot", "AnmeldeSnapShots.txt"),
-                          CStr(Now.AddDays(-3)) & ";PC1;max" & vbCrLf & CStr(Now.AddDays(-30)) & ";PC2;anna" & vbCrLf & "kaputt;PC3" & vbCrLf)
-        LogfilePfad = Path.Combine(ordner, "TJs Computermanager")
+        Dim ordner As String = SnapShotOrdner(CStr(Now.AddDays(-3)) & ";PC1;max" & vbCrLf & CStr(Now.AddDays(-30)) & ";PC2;anna" & vbCrLf & "kaputt;PC3" & vbCrLf)
         Dim f As New frmAnmeldeSnapShot
         Try
             f.LogAnzeigen()
@@ -97,10 +102,7 @@ Public Class DiagnoseTests
     <Fact>
     Public Sub UeberwachteComputerKommenOhneZeilenumbruchZurueck()
         Dim logVorher As String = LogfilePfad
-        Dim ordner As String = Path.Combine(Path.GetTempPath(), "snap" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(Path.Combine(ordner, "TJs AnmeldeSnapShot"))
-        File.WriteAllText(Path.Combine(ordner, "TJs AnmeldeSnapShot", "AnmeldeSnapShots.txt"), "")
-        LogfilePfad = Path.Combine(ordner, "TJs Computermanager")
+        Dim ordner As String = SnapShotOrdner("")
         Dim datei As String = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\VELMENEX Software\TJs Computermanager\AnmeldSnapComputer.txt"
         Dim vorher As String = If(File.Exists(datei), File.ReadAllText(datei), Nothing)
         ' The list as llUeberwachtePC_Click saves it.
