@@ -120,7 +120,7 @@ Public Module MKlassen
             If basis1 = basis2 And basis1 <> name1 And basis1 <> name2 Then
                 ' Here x is the other computer, so the result is 1 when the other number is
                 ' larger. The negation below turns this into ascending order.
-                ergebnis = CInt(IIf(CInt(name1.Replace(basis1, "")) > CInt(name2.Replace(basis1, "")), 1, -1))
+                ergebnis = CInt(name1.Replace(basis1, "")).CompareTo(CInt(name2.Replace(basis1, "")))
             Else
                 ergebnis = String.Compare(name1, name2)
             End If
@@ -438,7 +438,7 @@ Public Module MKlassen
                 Dim ergebnis As String = ""
                 ' Produces the "dc=" parts in order, so "schule.intern" gives
                 ' "dc=schule,dc=intern". A name without a dot after its first character gives "".
-                If vDomaenInPktSchreibweise.LastIndexOf(".") > 0 Then
+                If vDomaenInPktSchreibweise IsNot Nothing AndAlso vDomaenInPktSchreibweise.LastIndexOf(".") > 0 Then
                     teile = Split(vDomaenInPktSchreibweise, ".")
                     For i As Integer = 0 To teile.GetUpperBound(0) - 1
                         ergebnis &= "dc=" & teile(i) & ","
@@ -1173,42 +1173,44 @@ Public Module MKlassen
             startInfo.UseShellExecute = False
             startInfo.CreateNoWindow = True
 
-            Dim prozess As Process = Process.Start(startInfo)
-            Dim start As Date = Now
-            ' Polls every 50 ms for about two seconds. If schtasks is still running afterwards, it
-            ' is left running and False is returned, so the task may still be created.
-            Do
-                Threading.Thread.Sleep(50)
-            Loop While Not prozess.HasExited And DateDiff(DateInterval.Second, start, Now) < 2
+            Using prozess As Process = Process.Start(startInfo)
+                Dim start As Date = Now
+                ' Polls every 50 ms for about two seconds. If schtasks is still running afterwards, it
+                ' is left running and False is returned, so the task may still be created.
+                Do
+                    Threading.Thread.Sleep(50)
+                Loop While Not prozess.HasExited And DateDiff(DateInterval.Second, start, Now) < 2
 
-            If prozess.HasExited Then
-                If prozess.ExitCode = 0 Then
-                    mCommon.SchreibeLogDatei("Zeitplan mit der ID:" & UID & " angelegt.", mCommon.ELogÜberschrift.Info)
-                    Return True
+                If prozess.HasExited Then
+                    If prozess.ExitCode = 0 Then
+                        mCommon.SchreibeLogDatei("Zeitplan mit der ID:" & UID & " angelegt.", mCommon.ELogÜberschrift.Info)
+                        Return True
+                    Else
+                        mCommon.SchreibeLogDatei("Zeitplan mit der ID:" & UID & " konnte nicht angelegt werden. Fehler: " & prozess.ExitCode, mCommon.ELogÜberschrift.Fehler)
+                        Try
+                            Dim fehler As String = prozess.StandardError.ReadToEnd
+                            mCommon.SchreibeLogDatei("Detail des Fehlers: " & fehler, mCommon.ELogÜberschrift.Fehler)
+                            mCommon.SchreibeLogDatei("Argrumente: " & argumente.Replace(kennwortArgument, "*****"), mCommon.ELogÜberschrift.Fehler)
+                        Catch ex As Exception
+                        End Try
+                        Return False
+                    End If
                 Else
-                    mCommon.SchreibeLogDatei("Zeitplan mit der ID:" & UID & " konnte nicht angelegt werden. Fehler: " & prozess.ExitCode, mCommon.ELogÜberschrift.Fehler)
-                    Try
-                        Dim fehler As String = prozess.StandardError.ReadToEnd
-                        mCommon.SchreibeLogDatei("Detail des Fehlers: " & fehler, mCommon.ELogÜberschrift.Fehler)
-                        mCommon.SchreibeLogDatei("Argrumente: " & argumente.Replace(kennwortArgument, "*****"), mCommon.ELogÜberschrift.Fehler)
-                    Catch ex As Exception
-                    End Try
+                    mCommon.SchreibeLogDatei("Das Anlegen des Zeitplan mit der ID:" & UID & " hat zu lange gedauert.", mCommon.ELogÜberschrift.Fehler)
                     Return False
                 End If
-            Else
-                mCommon.SchreibeLogDatei("Das Anlegen des Zeitplan mit der ID:" & UID & " hat zu lange gedauert.", mCommon.ELogÜberschrift.Fehler)
-                Return False
-            End If
+            End Using
         End Function
 
         Public Sub ZeittaskVonComputerLöschen()
             ' Does not wait for schtasks, so the log entry and the file removal happen whether or
             ' not the deletion succeeded. /f skips the confirmation prompt.
-            Process.Start(New ProcessStartInfo With {
+            Using Process.Start(New ProcessStartInfo With {
                 .FileName = Environment.ExpandEnvironmentVariables("%windir%") & "\System32\schtasks.exe",
                 .Arguments = "/delete /tn " & _UID & " /f ",
                 .WindowStyle = ProcessWindowStyle.Hidden
             })
+            End Using
             mCommon.SchreibeLogDatei("Zeitplan mit der ID:" & UID & " gelöscht.", mCommon.ELogÜberschrift.Info)
             mCommon.LöscheTextFile(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\VELMENEX Software\TJs Computermanager\" & _UID & ".txt")
         End Sub
