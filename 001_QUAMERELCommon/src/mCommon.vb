@@ -48,7 +48,7 @@ Public Module mCommon
                 ' CreateSubKey creates any missing part of the path, so the OpenSubKey that
                 ' follows finds the key. Writing under HKLM usually needs elevated rights; a
                 ' failure is logged and returns -1.
-                Microsoft.Win32.Registry.LocalMachine.CreateSubKey(Eintrag.Pfad)
+                Microsoft.Win32.Registry.LocalMachine.CreateSubKey(Eintrag.Pfad).Close()
                 HKLM = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(Eintrag.Pfad, True)
                 HKLM.SetValue(Eintrag.Schlüssel, Eintrag.Wert, Eintrag.Typ)
                 HKLM.Close()
@@ -69,7 +69,7 @@ Public Module mCommon
         If Wert IsNot Nothing Then
             Try
                 Dim HKLM As Microsoft.Win32.RegistryKey
-                Microsoft.Win32.Registry.LocalMachine.CreateSubKey(RegistryPfad)
+                Microsoft.Win32.Registry.LocalMachine.CreateSubKey(RegistryPfad).Close()
                 HKLM = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(RegistryPfad, True)
                 HKLM.SetValue(Schlüssel, Wert, Microsoft.Win32.RegistryValueKind.String)
                 HKLM.Close()
@@ -88,7 +88,7 @@ Public Module mCommon
         If Eintrag IsNot Nothing Then
             Try
                 Dim HKLM As Microsoft.Win32.RegistryKey
-                Microsoft.Win32.Registry.CurrentUser.CreateSubKey(Eintrag.Pfad)
+                Microsoft.Win32.Registry.CurrentUser.CreateSubKey(Eintrag.Pfad).Close()
                 HKLM = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(Eintrag.Pfad, True)
                 HKLM.SetValue(Eintrag.Schlüssel, Eintrag.Wert, Eintrag.Typ)
                 HKLM.Close()
@@ -108,7 +108,7 @@ Public Module mCommon
         If wert IsNot Nothing Then
             Try
                 Dim HKLM As Microsoft.Win32.RegistryKey
-                Microsoft.Win32.Registry.CurrentUser.CreateSubKey(RegistryPfad)
+                Microsoft.Win32.Registry.CurrentUser.CreateSubKey(RegistryPfad).Close()
                 HKLM = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(RegistryPfad, True)
                 HKLM.SetValue(Schlüssel, wert, Microsoft.Win32.RegistryValueKind.String)
                 HKLM.Close()
@@ -147,8 +147,8 @@ Public Module mCommon
 
     Public Function LöscheLokalenSchlüsselHKLM(pfad As String, zuLöschenderSchlüssel As String) As Integer
         If pfad <> "" Then
+            Dim rKey As Microsoft.Win32.RegistryKey = Nothing
             Try
-                Dim rKey As Microsoft.Win32.RegistryKey
                 rKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(pfad, True)
                 ' DeleteSubKeyTree removes the subkey with all its children; a missing subkey
                 ' throws and returns -1.
@@ -156,6 +156,7 @@ Public Module mCommon
                 rKey.Close()
                 Return 1
             Catch ex As Exception
+                If rKey IsNot Nothing Then rKey.Close()
                 If gLogLevel > eLoglevel.Normal Then
                     SchreibeLogDatei("Löschen des Registry Keys:" & pfad & "\" & zuLöschenderSchlüssel & " " & ex.ToString, ELogÜberschrift.Fehler)
                 End If
@@ -168,8 +169,8 @@ Public Module mCommon
 
     Public Function LöscheLokalenWertHKCU(pfad As String, zuLöschenderWert As String) As Integer
         If pfad <> "" Then
+            Dim rKey As Microsoft.Win32.RegistryKey = Nothing
             Try
-                Dim rKey As Microsoft.Win32.RegistryKey
                 rKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(pfad, True)
                 ' A value that does not exist throws here and returns -1.
                 rKey.DeleteValue(zuLöschenderWert)
@@ -177,6 +178,7 @@ Public Module mCommon
                 LöscheLokalenWertHKCU = 1
                 Exit Function
             Catch ex As Exception
+                If rKey IsNot Nothing Then rKey.Close()
                 If gLogLevel > eLoglevel.Normal Then
                     SchreibeLogDatei("Löschen des Registry Keys:" & pfad & "\" & zuLöschenderWert & " " & ex.ToString, ELogÜberschrift.Fehler)
                 End If
