@@ -70,7 +70,7 @@ Public Class MeinRowComparer
         If (vg = vgx) And (vg <> vgl) And (vg <> vglx) Then
             ' Both names share the prefix and both end in digits: "WS5" against "WS10" compares 5
             ' with 10 and gives -1, where plain text order would put "WS10" first.
-            compareResult = CInt(IIf(CInt(vgl.Replace(vg, "")) > CInt(vglx.Replace(vg, "")), 1, -1))
+            compareResult = CInt(vgl.Replace(vg, "")).CompareTo(CInt(vglx.Replace(vg, "")))
         Else
             compareResult = System.String.Compare(
                 DataGridViewRow1.Cells(0).Value.ToString(),
