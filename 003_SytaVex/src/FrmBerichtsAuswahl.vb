@@ -80,9 +80,9 @@ Public Class frmBerichtsAuswahl
         Do While n < lstComputer.Items.Count
             If lstComputer.GetSelected(n) Then
                 lstComputer.Items.RemoveAt(n)
-
+            Else
+                n = n + 1
             End If
-            n = n + 1
         Loop
         konsitenzprüfung()
     End Sub
