@@ -136,11 +136,11 @@ Namespace HardwareDataSetTableAdapters
             Me._adapter.TableMappings.Add(tableMapping)
             Me._adapter.DeleteCommand = New Global.System.Data.SqlClient.SqlCommand()
             Me._adapter.DeleteCommand.Connection = Me.Connection
-            Me._adapter.DeleteCommand.CommandText = "DELETE FROM `Processors` WHERE ((`ID` = ?) AND ((? = 1 AND `ComputerID` IS NULL)"& _ 
-                " OR (`ComputerID` = ?)) AND ((? = 1 AND `ProcessorName` IS NULL) OR (`Processor"& _ 
-                "Name` = ?)) AND ((? = 1 AND `ProcessorCore` IS NULL) OR (`ProcessorCore` = ?)) "& _ 
-                "AND ((? = 1 AND `ProcessorSpeed` IS NULL) OR (`ProcessorSpeed` = ?)) AND ((? = "& _ 
-                "1 AND `AddressWidth` IS NULL) OR (`AddressWidth` = ?)))"
+            Me._adapter.DeleteCommand.CommandText = "DELETE FROM [Processors] WHERE (([ID] = @Original_ID) AND ((@IsNull_ComputerID = 1 AND [ComputerID] IS NULL)"& _ 
+                " OR ([ComputerID] = @Original_ComputerID)) AND ((@IsNull_ProcessorName = 1 AND [ProcessorName] IS NULL) OR ([Processor"& _ 
+                "Name] = @Original_ProcessorName)) AND ((@IsNull_ProcessorCore = 1 AND [ProcessorCore] IS NULL) OR ([ProcessorCore] = @Original_ProcessorCore)) "& _ 
+                "AND ((@IsNull_ProcessorSpeed = 1 AND [ProcessorSpeed] IS NULL) OR ([ProcessorSpeed] = @Original_ProcessorSpeed)) AND ((@IsNull_AddressWidth = "& _ 
+                "1 AND [AddressWidth] IS NULL) OR ([AddressWidth] = @Original_AddressWidth)))"
             Me._adapter.DeleteCommand.CommandType = Global.System.Data.CommandType.Text
             Me._adapter.DeleteCommand.Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("Original_ID", Global.System.Data.SqlDbType.Int, 0, Global.System.Data.ParameterDirection.Input, 0, 0, "ID", Global.System.Data.DataRowVersion.Original, false, Nothing, "", "", ""))
             Me._adapter.DeleteCommand.Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("IsNull_ComputerID", Global.System.Data.SqlDbType.Int, 0, Global.System.Data.ParameterDirection.Input, 0, 0, "ComputerID", Global.System.Data.DataRowVersion.Original, true, Nothing, "", "", ""))
@@ -155,8 +155,8 @@ Namespace HardwareDataSetTableAdapters
             Me._adapter.DeleteCommand.Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("Original_AddressWidth", Global.System.Data.SqlDbType.NChar, 0, Global.System.Data.ParameterDirection.Input, 0, 0, "AddressWidth", Global.System.Data.DataRowVersion.Original, false, Nothing, "", "", ""))
             Me._adapter.InsertCommand = New Global.System.Data.SqlClient.SqlCommand()
             Me._adapter.InsertCommand.Connection = Me.Connection
-            Me._adapter.InsertCommand.CommandText = "INSERT INTO `Processors` (`ComputerID`, `ProcessorName`, `ProcessorCore`, `Proce"& _ 
-                "ssorSpeed`, `AddressWidth`) VALUES (?, ?, ?, ?, ?)"
+            Me._adapter.InsertCommand.CommandText = "INSERT INTO [Processors] ([ComputerID], [ProcessorName], [ProcessorCore], [Proce"& _ 
+                "ssorSpeed], [AddressWidth]) VALUES (@ComputerID, @ProcessorName, @ProcessorCore, @ProcessorSpeed, @AddressWidth)"
             Me._adapter.InsertCommand.CommandType = Global.System.Data.CommandType.Text
             Me._adapter.InsertCommand.Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("ComputerID", Global.System.Data.SqlDbType.Int, 0, Global.System.Data.ParameterDirection.Input, 0, 0, "ComputerID", Global.System.Data.DataRowVersion.Current, false, Nothing, "", "", ""))
             Me._adapter.InsertCommand.Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("ProcessorName", Global.System.Data.SqlDbType.NVarChar, 0, Global.System.Data.ParameterDirection.Input, 0, 0, "ProcessorName", Global.System.Data.DataRowVersion.Current, false, Nothing, "", "", ""))
@@ -165,12 +165,12 @@ Namespace HardwareDataSetTableAdapters
             Me._adapter.InsertCommand.Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("AddressWidth", Global.System.Data.SqlDbType.NChar, 0, Global.System.Data.ParameterDirection.Input, 0, 0, "AddressWidth", Global.System.Data.DataRowVersion.Current, false, Nothing, "", "", ""))
             Me._adapter.UpdateCommand = New Global.System.Data.SqlClient.SqlCommand()
             Me._adapter.UpdateCommand.Connection = Me.Connection
-            Me._adapter.UpdateCommand.CommandText = "UPDATE `Processors` SET `ComputerID` = ?, `ProcessorName` = ?, `ProcessorCore` ="& _ 
-                " ?, `ProcessorSpeed` = ?, `AddressWidth` = ? WHERE ((`ID` = ?) AND ((? = 1 AND "& _ 
-                "`ComputerID` IS NULL) OR (`ComputerID` = ?)) AND ((? = 1 AND `ProcessorName` IS"& _ 
-                " NULL) OR (`ProcessorName` = ?)) AND ((? = 1 AND `ProcessorCore` IS NULL) OR (`"& _ 
-                "ProcessorCore` = ?)) AND ((? = 1 AND `ProcessorSpeed` IS NULL) OR (`ProcessorSp"& _ 
-                "eed` = ?)) AND ((? = 1 AND `AddressWidth` IS NULL) OR (`AddressWidth` = ?)))"
+            Me._adapter.UpdateCommand.CommandText = "UPDATE [Processors] SET [ComputerID] = @ComputerID, [ProcessorName] = @ProcessorName, [ProcessorCore] ="& _ 
+                " @ProcessorCore, [ProcessorSpeed] = @ProcessorSpeed, [AddressWidth] = @AddressWidth WHERE (([ID] = @Original_ID) AND ((@IsNull_ComputerID = 1 AND "& _ 
+                "[ComputerID] IS NULL) OR ([ComputerID] = @Original_ComputerID)) AND ((@IsNull_ProcessorName = 1 AND [ProcessorName] IS"& _ 
+                " NULL) OR ([ProcessorName] = @Original_ProcessorName)) AND ((@IsNull_ProcessorCore = 1 AND [ProcessorCore] IS NULL) OR (["& _ 
+                "ProcessorCore] = @Original_ProcessorCore)) AND ((@IsNull_ProcessorSpeed = 1 AND [ProcessorSpeed] IS NULL) OR ([ProcessorSp"& _ 
+                "eed] = @Original_ProcessorSpeed)) AND ((@IsNull_AddressWidth = 1 AND [AddressWidth] IS NULL) OR ([AddressWidth] = @Original_AddressWidth)))"
             Me._adapter.UpdateCommand.CommandType = Global.System.Data.CommandType.Text
             Me._adapter.UpdateCommand.Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("ComputerID", Global.System.Data.SqlDbType.Int, 0, Global.System.Data.ParameterDirection.Input, 0, 0, "ComputerID", Global.System.Data.DataRowVersion.Current, false, Nothing, "", "", ""))
             Me._adapter.UpdateCommand.Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("ProcessorName", Global.System.Data.SqlDbType.NVarChar, 0, Global.System.Data.ParameterDirection.Input, 0, 0, "ProcessorName", Global.System.Data.DataRowVersion.Current, false, Nothing, "", "", ""))
