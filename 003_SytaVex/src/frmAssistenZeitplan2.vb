@@ -75,12 +75,12 @@ Public Class frmAssistenZeitplan2
 
     Public Sub Konsistenzprüfung()
         Dim boWochenTagChecked As Boolean = False
-        ' Daily and weekly always show Weiter, whatever the weekday boxes hold.
-        If cmbXHaufigkeit.SelectedItem = "Wöchentlich" Or cmbXHaufigkeit.SelectedItem = "Täglich" Then
+        ' Every mode but weekly always shows Weiter, whatever the weekday boxes hold.
+        If cmbXHaufigkeit.SelectedItem <> "Wöchentlich" Then
             cmdWeiter.Visible = True
             Exit Sub
         End If
-        For Each C As Control In Me.Controls
+        For Each C As Control In flwPan2.Controls
             If TypeOf (C) Is CheckBox Then
                 If CType(C, CheckBox).Checked = True Then
                     boWochenTagChecked = True
