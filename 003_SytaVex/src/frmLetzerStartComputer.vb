@@ -55,70 +55,75 @@ Public Class frmLetzerStartComputer
             For Each DcName In dcnamen
 
                 BeginInvoke(statusAnzeige, "Ermittle Einträge auf " & DcName)
-                Dim DE As New DirectoryEntry
-                ' Binding to one DC by name reads that DC's own lastLogon value and not a value
-                ' from some other server.
-                DE.Path = "LDAP://" & DcName
-                Dim DE2 As New DirectoryEntry
+                Using DE As New DirectoryEntry
+                    ' Binding to one DC by name reads that DC's own lastLogon value and not a value
+                    ' from some other server.
+                    DE.Path = "LDAP://" & DcName
+                    Using DE2 As New DirectoryEntry
 
-                DE.AuthenticationType = AuthenticationTypes.Delegation
+                        DE.AuthenticationType = AuthenticationTypes.Delegation
 
-                Try
-                    Dim search As New DirectorySearcher(DE)
-                    search.PropertiesToLoad.Clear()
-
-                    search.PropertiesToLoad.Add("Name")
-                    search.PropertiesToLoad.Add("distinguishedName")
-                    search.PropertiesToLoad.Add("subtree")
-                    search.PropertiesToLoad.Add("lastLogon")
-
-                    ' A nonzero PageSize makes FindAll page through all results instead of
-                    ' stopping at the server size limit.
-                    search.PageSize = gmaxAnzahlDerComputer
-                    sFilter = "(cn=*)"
-
-                    search.Filter = "(&(objectClass=computer)(" & sFilter & "))"
-                    For Each result As SearchResult In search.FindAll()
-                        Dim prop = result.Properties
-                        Dim eintrag As New cLetzterStartEintrag() With {.Computer = result.Properties("Name")(0).ToString().ToUpper(),
-                                                                        .Ou = result.Properties("distinguishedName")(0).ToString().ToUpper()}
                         Try
-                            ' lastLogon is kept separately on each DC and is not replicated, so
-                            ' every DC must be asked. FromFileTime turns the stored file time into
-                            ' local time. If a computer has no value, the index (0) throws and
-                            ' Zeit becomes Date.MinValue, so any real time from another DC
-                            ' replaces it.
-                            eintrag.Zeit = Date.FromFileTime(CLng(result.Properties("lastLogon")(0)))
-                        Catch
-                            eintrag.Zeit = Date.MinValue
+                            Using search As New DirectorySearcher(DE)
+                                search.PropertiesToLoad.Clear()
+
+                                search.PropertiesToLoad.Add("Name")
+                                search.PropertiesToLoad.Add("distinguishedName")
+                                search.PropertiesToLoad.Add("subtree")
+                                search.PropertiesToLoad.Add("lastLogon")
+
+                                ' A nonzero PageSize makes FindAll page through all results instead of
+                                ' stopping at the server size limit.
+                                search.PageSize = gmaxAnzahlDerComputer
+                                sFilter = "(cn=*)"
+
+                                search.Filter = "(&(objectClass=computer)(" & sFilter & "))"
+                                Using ergebnisse As SearchResultCollection = search.FindAll()
+                                    For Each result As SearchResult In ergebnisse
+                                        Dim prop = result.Properties
+                                        Dim eintrag As New cLetzterStartEintrag() With {.Computer = result.Properties("Name")(0).ToString().ToUpper(),
+                                                                                        .Ou = result.Properties("distinguishedName")(0).ToString().ToUpper()}
+                                        Try
+                                            ' lastLogon is kept separately on each DC and is not replicated, so
+                                            ' every DC must be asked. FromFileTime turns the stored file time into
+                                            ' local time. If a computer has no value, the index (0) throws and
+                                            ' Zeit becomes Date.MinValue, so any real time from another DC
+                                            ' replaces it.
+                                            eintrag.Zeit = Date.FromFileTime(CLng(result.Properties("lastLogon")(0)))
+                                        Catch
+                                            eintrag.Zeit = Date.MinValue
+                                        End Try
+                                        eintrag.DC = DcName
+
+                                        ' Names are already upper-cased, so this matches the same computer
+                                        ' reported by several DCs. The list holds at most one entry per computer.
+                                        Dim vorhandenEintrag = Liste.Find(Function(c) c.Computer.ToUpper.Equals(eintrag.Computer.ToUpper))
+
+                                        If vorhandenEintrag IsNot Nothing Then
+                                            ' The comparison is strict, so on equal times the entry from the DC
+                                            ' queried first stays.
+                                            If vorhandenEintrag.Zeit < eintrag.Zeit Then
+                                                ' Remove plus Add moves the entry to the end, so list order means
+                                                ' nothing until sortiere runs.
+                                                Liste.Remove(vorhandenEintrag)
+                                                Liste.Add(eintrag)
+                                            End If
+                                        Else
+                                            Liste.Add(eintrag)
+                                        End If
+
+                                    Next
+                                End Using
+                            End Using
+
+                        Catch ex As Exception
+                            SchreibeLogDatei("'findeLetztesStartenFuerComputer': " & ex.Message, ELogÜberschrift.Fehler)
+                            ' A failure on a single DC ends the whole run with 0. The partly filled list
+                            ' is then never bound to the grid.
+                            Return 0
                         End Try
-                        eintrag.DC = DcName
-
-                        ' Names are already upper-cased, so this matches the same computer
-                        ' reported by several DCs. The list holds at most one entry per computer.
-                        Dim vorhandenEintrag = Liste.Find(Function(c) c.Computer.ToUpper.Equals(eintrag.Computer.ToUpper))
-
-                        If vorhandenEintrag IsNot Nothing Then
-                            ' The comparison is strict, so on equal times the entry from the DC
-                            ' queried first stays.
-                            If vorhandenEintrag.Zeit < eintrag.Zeit Then
-                                ' Remove plus Add moves the entry to the end, so list order means
-                                ' nothing until sortiere runs.
-                                Liste.Remove(vorhandenEintrag)
-                                Liste.Add(eintrag)
-                            End If
-                        Else
-                            Liste.Add(eintrag)
-                        End If
-
-                    Next
-
-                Catch ex As Exception
-                    SchreibeLogDatei("'findeLetztesStartenFuerComputer': " & ex.Message, ELogÜberschrift.Fehler)
-                    ' A failure on a single DC ends the whole run with 0. The partly filled list
-                    ' is then never bound to the grid.
-                    Return 0
-                End Try
+                    End Using
+                End Using
             Next
 
         Catch ex As Exception
@@ -228,17 +233,17 @@ Public Class frmLetzerStartComputer
             Case eEreignisSortierung.ComputerUp
                 liste.Sort(Function(x, y) x.Computer.CompareTo(y.Computer))
             Case eEreignisSortierung.Zeit
-                liste.Sort(Function(x, y) x.Zeit.CompareTo(y.Zeit))
-            Case eEreignisSortierung.ZeitUp
                 liste.Sort(Function(x, y) 0 - x.Zeit.CompareTo(y.Zeit))
+            Case eEreignisSortierung.ZeitUp
+                liste.Sort(Function(x, y) x.Zeit.CompareTo(y.Zeit))
             Case eEreignisSortierung.OU
-                liste.Sort(Function(x, y) x.Ou.CompareTo(y.Ou))
-            Case eEreignisSortierung.OUUp
                 liste.Sort(Function(x, y) 0 - x.Ou.CompareTo(y.Ou))
+            Case eEreignisSortierung.OUUp
+                liste.Sort(Function(x, y) x.Ou.CompareTo(y.Ou))
             Case eEreignisSortierung.DC
-                liste.Sort(Function(x, y) x.DC.CompareTo(y.DC))
-            Case eEreignisSortierung.DCUP
                 liste.Sort(Function(x, y) 0 - x.DC.CompareTo(y.DC))
+            Case eEreignisSortierung.DCUP
+                liste.Sort(Function(x, y) x.DC.CompareTo(y.DC))
         End Select
 
     End Sub
