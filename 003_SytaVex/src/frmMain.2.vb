@@ -172,10 +172,10 @@ Partial Public Class frmMain
         ' While the filter changes, the grid raises SelectionChanged. The flag makes that handler
         ' only clear the info boxes instead of loading a computer.
         AnzeigeÄndernungRichtextBoxGesperrt = True
-        ' Single quotes are doubled so the text stays one filter literal. % and * typed by the
-        ' user still act as LIKE wildcards. The Computer column is compared by its string form,
+        ' Single quotes are doubled so the text stays one filter literal. %, * and brackets typed
+        ' by the user are matched literally. The Computer column is compared by its string form,
         ' and DataTable comparisons ignore case by default.
-        ComputerTabelle.DefaultView.RowFilter = "Convert(Computer,'System.String') LIKE '%" & Replace(suche, "'", "''") & "%'"
+        ComputerTabelle.DefaultView.RowFilter = "Convert(Computer,'System.String') LIKE '%" & MaskiereLikeText(suche) & "%'"
 
         dataG1.Columns(0).HeaderCell.SortGlyphDirection = SortOrder.Ascending
 
@@ -188,6 +188,20 @@ Partial Public Class frmMain
         ' Counts only rows left by the filter against all known computers.
         ZeigeInStatusleisteBereich2An(dataG1.Rows.Count & " Computer von " & ImeineComputer.Count & " angezeigt")
     End Sub
+    Private Shared Function MaskiereLikeText(text As String) As String
+        Dim sb As New System.Text.StringBuilder
+        For Each c As Char In text
+            Select Case c
+                Case "["c, "]"c, "*"c, "%"c
+                    sb.Append("["c).Append(c).Append("]"c)
+                Case "'"c
+                    sb.Append("''")
+                Case Else
+                    sb.Append(c)
+            End Select
+        Next
+        Return sb.ToString
+    End Function
     Public Sub ZeigeComputerInListeAn(sucheListe As List(Of String))
         '' Liste kommt vom TextBox suche
         'Prüfe ob der Computer als Txtname enthalten ist.
