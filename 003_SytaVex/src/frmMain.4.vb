@@ -101,12 +101,12 @@ Partial Public Class frmMain
 
         ' 1. Nur wenn genau ein Computer ausgewählt ist
 
-        If dataG1.SelectedRows.Count = 1 Then
+        Dim gewaehlt As cComputer = CType(Me.Invoke(New Func(Of cComputer)(AddressOf GewaehlterComputer)), cComputer)
+
+        If gewaehlt IsNot Nothing Then
             '2. Computer bestimmen der abgefragt werden soll 
 
-            Dim x As DataGridViewRow = dataG1.SelectedRows(0)
-
-            PCInfos = CType(x.Cells("Computer").Value, cComputer)
+            PCInfos = gewaehlt
             '3.Prüfen ob Hardwareinfos des Computers in der DB vorhanden sind
 
             Try
@@ -247,11 +247,9 @@ Partial Public Class frmMain
                 ' The selection is checked again because the user can pick another row while the
                 ' worker runs. The display is refreshed only if the same computer name is still
                 ' the single selection.
-                If dataG1.SelectedRows.Count = 1 Then
+                Dim tmpComputer As cComputer = CType(Me.Invoke(New Func(Of cComputer)(AddressOf GewaehlterComputer)), cComputer)
 
-                    x = dataG1.SelectedRows(0)
-
-                    Dim tmpComputer As cComputer = CType(x.Cells("Computer").Value, cComputer)
+                If tmpComputer IsNot Nothing Then
 
                     If PCInfos.Name = tmpComputer.Name Then
                         Dim meineadresse As New Action(Of cComputer)(AddressOf ZeigeInfosZuPCAn)
@@ -266,6 +264,13 @@ Partial Public Class frmMain
         End If
 
     End Sub
+
+    Private Function GewaehlterComputer() As cComputer
+        If dataG1.SelectedRows.Count = 1 Then
+            Return CType(dataG1.SelectedRows(0).Cells("Computer").Value, cComputer)
+        End If
+        Return Nothing
+    End Function
 #End Region
 
 #Region "Hintergrundworker Zungenschläge"
@@ -651,8 +656,6 @@ Partial Public Class frmMain
                 End If
             Next
 
-            MsgBox(anzahlCr)
-
             richTextBoxNew.SuspendLayout()
             ' ReadOnly is lifted for the edit and restored to its earlier value afterwards.
             richTextBoxNew.ReadOnly = False
@@ -660,7 +663,7 @@ Partial Public Class frmMain
             ' Each surplus line is located with Find and removed together with one following
             ' character. A match at position 0 is not removed.
             For l As Integer = zeilen To wo.Count - 1
-                found = richTextBoxNew.Find(wo(l))
+                found = richTextBoxNew.Find(wo(l), Math.Max(0, richTextBoxNew.GetFirstCharIndexFromLine(zeilen)), RichTextBoxFinds.None)
                 If found > 0 Then
                     Try
                         richTextBoxNew.Select(found, wo(l).Length + 1)
