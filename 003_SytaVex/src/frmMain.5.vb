@@ -512,6 +512,10 @@ Partial Public Class frmMain
 
     Private Sub bgWorkerFürNotizAnzeigen_RunWorkerCompleted(sender As System.Object, e As RunWorkerCompletedEventArgs) Handles bgWorkerFürNotizAnzeigen.RunWorkerCompleted
         'Automatische Funktion wenn der Hintergrundjob fertig ist
+        If e.Error IsNot Nothing Then
+            SchreibeLogDatei("Notiz:" & e.Error.Message & " ", ELogÜberschrift.Fehler)
+            Exit Sub
+        End If
         If dataG1.SelectedRows.Count = 1 Then 'nur wenn ein Computer angezeigt wird, hier auch nur Notizen der ausgewählten Zeile anzeigen
             Dim Com As cComputer = CType(dataG1.SelectedRows(0).Cells("Computer").Value, cComputer)
             If Not Com Is Nothing Then
