@@ -221,6 +221,7 @@ Partial Public Class frmMain
                 ' choice applies only to the current Windows user.
                 mCommon.SchreibeLokalenKeyHKCU(MeineKlassenUNDGloableVariablen.gRegistryPfad & "\Settings", "KeineWarnungMehrBeiMehrerenIPAdressen", MeineKlassenUNDGloableVariablen.gKeineWarnungMehrBeiMehrerenIPAdressen.ToString)
             End If
+            frmM.Dispose()
         End If
 
     End Sub
