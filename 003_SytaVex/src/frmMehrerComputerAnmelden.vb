@@ -16,9 +16,9 @@ Public Class frmMehrerComputerAnmelden
         Dim iNR As Integer = 0
         Dim txtÜber As String = ""
 
-        liste.Clear()
-
         If ofDlg.ShowDialog = Windows.Forms.DialogResult.OK Then
+            liste.Clear()
+            cmdNeu.Enabled = False
             Dim codierung As Text.Encoding = QUAMERELCommon.mCommon.BestimmeCodierungDerDatei(ofDlg.FileName)
             Dim _sr As New IO.StreamReader(ofDlg.FileName, codierung)
             While Not _sr.EndOfStream
