@@ -53,7 +53,13 @@ Public Class frmMehrereProfileLöschen
             End If
             Refresh()
 
-            bgWLöschen.RunWorkerAsync()
+            ' Copy the selection into a plain list so the delete worker never reads the ListBox.
+            Dim auswahl As New List(Of CProfilMitComputerNamen)
+            For Each Item As CProfilMitComputerNamen In lstProfile.SelectedItems
+                auswahl.Add(Item)
+            Next
+
+            bgWLöschen.RunWorkerAsync(auswahl)
         End If
     End Sub
     '----------------Backgrounworker-------------
@@ -117,9 +123,12 @@ Public Class frmMehrereProfileLöschen
     '------------------------Löschung -----------------
     Private Sub bgWLöschen_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles bgWLöschen.DoWork
         Dim meldung As New mCommon.CMeldungen
-        For Each Item As CProfilMitComputerNamen In lstProfile.SelectedItems
-            Cursor = Cursors.WaitCursor
-            Refresh()
+        Dim zuLöschendeProfile As List(Of CProfilMitComputerNamen) = e.Argument
+        For Each Item As CProfilMitComputerNamen In zuLöschendeProfile
+            BeginInvoke(New MethodInvoker(Sub()
+                                              Cursor = Cursors.WaitCursor
+                                              Refresh()
+                                          End Sub))
             If meinManagement.LöscheProfil(Item, Item.Computer) Then
                 meldung.Positiv &= "Profil von " & Item.UserName & " erfolgreich gelöscht." & vbNewLine
             Else
@@ -155,7 +164,13 @@ Public Class frmMehrereProfileLöschen
 
     End Sub
     Private Sub bgWLöschen_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgWLöschen.RunWorkerCompleted
-        Dim λMeldungen As mCommon.CMeldungen = e.Result
+        Dim λMeldungen As mCommon.CMeldungen
+        If e.Error IsNot Nothing Then
+            λMeldungen = New mCommon.CMeldungen
+            λMeldungen.Critical = e.Error.Message
+        Else
+            λMeldungen = e.Result
+        End If
         Cursor = Cursors.Default
         Dim LMIDungstext As String = λMeldungen.Positiv & vbNewLine & λMeldungen.Critical
         cmdAbbrechen.Enabled = True
