@@ -113,9 +113,9 @@ Public Class frmMeldungErststart
                         & "Set-GPRegistryValue -name " & txtGPOName & "  -Key ""HKEY_LOCAL_MACHINE\Software\Policies\Microsoft\WindowsFirewall\domainProfile\IcmpSettings"" -ValueName AllowOutboundSourceQuench -Value 0 -Type DWord" & Chr(13) & Chr(10) _
                         & "Set-GPRegistryValue -name " & txtGPOName & "  -Key ""HKEY_LOCAL_MACHINE\Software\Policies\Microsoft\WindowsFirewall\domainProfile\IcmpSettings"" -ValueName AllowOutboundDestinationUnreachable -Value 0 -Type DWord" & Chr(13) & Chr(10) _
                         & "Set-GPRegistryValue -name " & txtGPOName & "  -Key ""HKEY_LOCAL_MACHINE\Software\Policies\Microsoft\WindowsFirewall\domainProfile\Remoteadminsettings"" -ValueName Enabled -Value 1 -Type DWord" & Chr(13) & Chr(10) _
-                        & "Set-GPRegistryValue -name " & txtGPOName & "  -Key ""HKEY_LOCAL_MACHINE\Software\Policies\Microsoft\WindowsFirewall\domainProfile\Remoteadminsettings"" -ValueName RemoteAddresses -Value ""10.0.0.0/8,172.16.0.0/16,192.168.0.0/16"" -Type String" & Chr(13) & Chr(10) _
+                        & "Set-GPRegistryValue -name " & txtGPOName & "  -Key ""HKEY_LOCAL_MACHINE\Software\Policies\Microsoft\WindowsFirewall\domainProfile\Remoteadminsettings"" -ValueName RemoteAddresses -Value ""10.0.0.0/8,172.16.0.0/12,192.168.0.0/16"" -Type String" & Chr(13) & Chr(10) _
                         & "Set-GPRegistryValue -name " & txtGPOName & "  -Key ""HKEY_LOCAL_MACHINE\Software\Policies\Microsoft\WindowsFirewall\domainProfile\Services\Remotedesktop"" -ValueName Enabled -Value 1 -Type DWord" & Chr(13) & Chr(10) _
-                        & "Set-GPRegistryValue -name " & txtGPOName & "  -Key ""HKEY_LOCAL_MACHINE\Software\Policies\Microsoft\WindowsFirewall\domainProfile\Services\Remotedesktop"" -ValueName RemoteAddresses -Value ""10.0.0.0/8,172.16.0.0/16,192.168.0.0/16"" -Type String"
+                        & "Set-GPRegistryValue -name " & txtGPOName & "  -Key ""HKEY_LOCAL_MACHINE\Software\Policies\Microsoft\WindowsFirewall\domainProfile\Services\Remotedesktop"" -ValueName RemoteAddresses -Value ""10.0.0.0/8,172.16.0.0/12,192.168.0.0/16"" -Type String"
 
 
                         Pipeline2.Commands.Clear()
@@ -143,8 +143,10 @@ Public Class frmMeldungErststart
             Catch ex As Exception
                 mCommon.SchreibeLogDatei("Versuch die Gruppenrichtlinie zu zu erstellen  (Powershell Befehl):" & ex.ToString, mCommon.ELogÜberschrift.Fehler)
                 Return -2
+            Finally
+                RunSpace.Close()
+                RunSpace.Dispose()
             End Try
-            RunSpace.Close()
 
         Catch ex As Exception
             mCommon.SchreibeLogDatei("Versuch die Gruppenrichtlinie zu erstellen (Powershell öffnen):" & ex.ToString, mCommon.ELogÜberschrift.Fehler)
@@ -212,6 +214,9 @@ Public Class frmMeldungErststart
             Me.Close()
         ElseIf ergebnis = -2 Or ergebnis = -3 Then
             MsgBox("Die Befehle zum Erstellen der Gruppenrichtlinie konnte nicht aufgerufen werden werden. Stellen Sie sicher, dass dies eine Domänencontroler ist, oder die enrtsprechenden Verwaltungskonsolen installiert sind.", MsgBoxStyle.Critical, gtxtÜberschriftMsgBox)
+            cmdBeenden.Enabled = True
+            cmdComputermanagerGP.Enabled = True
+            cmdSelbst.Enabled = True
         End If
 
     End Sub
