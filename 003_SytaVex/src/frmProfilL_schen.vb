@@ -61,7 +61,7 @@ Public Class frmProfilLöschen
                 pgB1.Visible = True
             End If
             Refresh()
-            bgWLöschen.RunWorkerAsync()
+            bgWLöschen.RunWorkerAsync(New System.Collections.ArrayList(lstProfile.SelectedItems))
         End If
     End Sub
 
@@ -105,9 +105,11 @@ Public Class frmProfilLöschen
     Private Sub bgWLöschen_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles bgWLöschen.DoWork
         Dim gesamtMeldung As New CMeldungen
 
-        For Each Profil As CProfil In lstProfile.SelectedItems
-            Cursor = Cursors.WaitCursor
-            Refresh()
+        For Each Profil As CProfil In CType(e.Argument, System.Collections.ArrayList)
+            Me.BeginInvoke(New Action(Sub()
+                                          Cursor = Cursors.WaitCursor
+                                          Refresh()
+                                      End Sub))
 
             If LöscheProfil(Profil, GewaehlterPC) Then
                 gesamtMeldung.Positiv &= "Profil von " & Profil.UserName & " erfolgreich gelöscht." & vbCrLf
@@ -138,7 +140,13 @@ Public Class frmProfilLöschen
     End Sub
 
     Private Sub bgWLöschen_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgWLöschen.RunWorkerCompleted
-        Dim gesamtmeldung As CMeldungen = CType(e.Result, CMeldungen)
+        Dim gesamtmeldung As CMeldungen
+        If e.Error IsNot Nothing Then
+            gesamtmeldung = New CMeldungen
+            gesamtmeldung.Critical = e.Error.Message
+        Else
+            gesamtmeldung = CType(e.Result, CMeldungen)
+        End If
         Cursor = Cursors.Default
         Dim msgText As String = gesamtmeldung.Positiv & vbCrLf & gesamtmeldung.Critical
         cmdAbbrechen.Enabled = True
