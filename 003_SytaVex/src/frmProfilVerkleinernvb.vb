@@ -214,7 +214,7 @@ Public Class frmProfilVerkleinernvb
                         Directory.Delete(dName, True)
                     Catch ex As Exception
                         If gLogLevel = eLoglevel.mittel Then
-                            SchreibeLogDatei("Löschen von Default-Profil: Fehler bei Löschen: " & daten & vbNewLine & ex.Message, ELogÜberschrift.Fehler)
+                            SchreibeLogDatei("Löschen von Default-Profil: Fehler bei Löschen: " & dName & vbNewLine & ex.Message, ELogÜberschrift.Fehler)
                         End If
                     End Try
                 End If
@@ -229,7 +229,7 @@ Public Class frmProfilVerkleinernvb
                         Directory.Delete(dName, True)
                     Catch ex As Exception
                         If gLogLevel = eLoglevel.mittel Then
-                            SchreibeLogDatei("Löschen von Default-Profil: Fehler bei Löschen: " & daten & vbNewLine & ex.Message, ELogÜberschrift.Fehler)
+                            SchreibeLogDatei("Löschen von Default-Profil: Fehler bei Löschen: " & dName & vbNewLine & ex.Message, ELogÜberschrift.Fehler)
                         End If
                     End Try
                 End If
@@ -243,7 +243,7 @@ Public Class frmProfilVerkleinernvb
                         Directory.Delete(dName, True)
                     Catch ex As Exception
                         If gLogLevel = eLoglevel.mittel Then
-                            SchreibeLogDatei("Löschen von Default-Profil: Fehler bei Löschen: " & daten & vbNewLine & ex.Message, ELogÜberschrift.Fehler)
+                            SchreibeLogDatei("Löschen von Default-Profil: Fehler bei Löschen: " & dName & vbNewLine & ex.Message, ELogÜberschrift.Fehler)
                         End If
                     End Try
                 End If
@@ -256,7 +256,7 @@ Public Class frmProfilVerkleinernvb
                         Directory.Delete(dName, True)
                     Catch ex As Exception
                         If gLogLevel = eLoglevel.mittel Then
-                            SchreibeLogDatei("Löschen von Default-Profil: Fehler bei Löschen: " & daten & vbNewLine & ex.Message, ELogÜberschrift.Fehler)
+                            SchreibeLogDatei("Löschen von Default-Profil: Fehler bei Löschen: " & dName & vbNewLine & ex.Message, ELogÜberschrift.Fehler)
                         End If
                     End Try
                 End If
@@ -266,7 +266,7 @@ Public Class frmProfilVerkleinernvb
             daten = "\\" & GewaehlterPC & "\c$\" & Pfad & "\"
             ' The trailing * also matches files such as NTUSER.DAT.LOG1 and searches the whole
             ' profile tree.
-            For Each dName As String In IO.Directory.GetFiles(daten, "*.log*", SearchOption.AllDirectories)
+            For Each dName As String In SucheDateien(daten, "*.log*")
                 Try
                     File.Delete(dName)
                 Catch ex As Exception
@@ -275,7 +275,7 @@ Public Class frmProfilVerkleinernvb
                     End If
                 End Try
             Next
-            For Each dName As String In IO.Directory.GetFiles(daten, "*.blf*", SearchOption.AllDirectories)
+            For Each dName As String In SucheDateien(daten, "*.blf*")
                 Try
                     File.Delete(dName)
                 Catch ex As Exception
@@ -284,7 +284,7 @@ Public Class frmProfilVerkleinernvb
                     End If
                 End Try
             Next
-            For Each dName As String In IO.Directory.GetFiles(daten, "*.REGTRANS-MS", SearchOption.AllDirectories)
+            For Each dName As String In SucheDateien(daten, "*.REGTRANS-MS")
                 Try
                     File.Delete(dName)
                 Catch ex As Exception
@@ -300,13 +300,30 @@ Public Class frmProfilVerkleinernvb
         StatusLabel1.Text = meinText
     End Sub
 
+    Private Function SucheDateien(ordner As String, muster As String) As List(Of String)
+        Dim liste As New List(Of String)
+        Try
+            liste.AddRange(Directory.GetFiles(ordner, muster))
+            For Each unterOrdner As String In Directory.GetDirectories(ordner)
+                liste.AddRange(SucheDateien(unterOrdner, muster))
+            Next
+        Catch ex As Exception
+        End Try
+        Return liste
+    End Function
+
     Private Sub bgWorkerVerkleirn_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgWorkerVerkleirn.RunWorkerCompleted
         TimerPunkte.Stop()
         Me.Cursor = Cursors.Default
         llProfilVerkleinern.Enabled = True
-        ' Shown in every case, even if deletions failed or an exception ended DoWork; failures
-        ' only show up in the log file.
-        StatusLabel1.Text = "Dateien wurden gelöscht"
+        ' Failed single deletions only show up in the log file; an exception that ended DoWork
+        ' is logged and shown here.
+        If e.Error IsNot Nothing Then
+            SchreibeLogDatei("Löschen von Default-Profil: Fehler: " & vbNewLine & e.Error.Message, ELogÜberschrift.Fehler)
+            StatusLabel1.Text = "Fehler beim Löschen"
+        Else
+            StatusLabel1.Text = "Dateien wurden gelöscht"
+        End If
         Me.Refresh()
     End Sub
 
