@@ -93,8 +93,9 @@ Public Class frmSoftwareInstallieren
         While i < lstComputer.Items.Count
             If lstComputer.GetSelected(i) Then
                 lstComputer.Items.RemoveAt(i)
+            Else
+                i += 1
             End If
-            i += 1
         End While
 
     End Sub
@@ -155,11 +156,11 @@ Public Class frmSoftwareInstallieren
                     My.Computer.FileSystem.CopyDirectory(QuellOrdner, "\\" & MeinComputer & "\c$\temp\" & OrdnerName, True)
 
                 End If
-                My.Computer.FileSystem.CopyFile(Dateiname, "\\" & MeinComputer & "\c$\temp\" & OrdnerName & "\" & ofDLG1.SafeFileName, True)
+                My.Computer.FileSystem.CopyFile(Dateiname, "\\" & MeinComputer & "\c$\temp\" & OrdnerName & "\" & DateiSafeName, True)
                 ' An .msu is first unpacked with expand.exe into the same run folder, and the
                 ' extracted cab is then installed with dism. Switches are never passed for .msu or
                 ' .cab.
-                If ofDLG1.FileName.EndsWith(".msu") Then 'Extrahieren
+                If Dateiname.EndsWith(".msu", StringComparison.OrdinalIgnoreCase) Then 'Extrahieren
 
                     MRemoteStart.RemoteStart("expand.exe -f:* """ & "C:\temp\" & OrdnerName & "\" & DateiSafeName & """ C:\temp\" & OrdnerName & "\", MeinComputer, -1)
                     Dim Inf As New System.IO.DirectoryInfo("\\" & MeinComputer & "\C$\temp\" & OrdnerName)
@@ -187,10 +188,10 @@ Public Class frmSoftwareInstallieren
 
                     MRemoteStart.RemoteStart("dism /online /add-package /PackagePath:" & DateiMitpfad & "", MeinComputer, -1)
                 Else
-                    If ofDLG1.FileName.EndsWith(".msi") Then 'Msi Installer
+                    If Dateiname.EndsWith(".msi", StringComparison.OrdinalIgnoreCase) Then 'Msi Installer
                         MRemoteStart.RemoteStart("msiexec /i ""C:\temp\" & OrdnerName & "\" & DateiSafeName & """" & " " & SchalterAnDieDatei, MeinComputer, -1)
 
-                    ElseIf ofDLG1.FileName.EndsWith(".cab") Then
+                    ElseIf Dateiname.EndsWith(".cab", StringComparison.OrdinalIgnoreCase) Then
                         MRemoteStart.RemoteStart("dism /online /add-package /PackagePath:""C:\temp\" & OrdnerName & "\" & DateiSafeName & "", MeinComputer, -1)
 
                     Else
