@@ -32,6 +32,7 @@ Public Class frmTasks
           ' pskill's -t also ends the process's child processes.
           Pinfo.Arguments = "-t ""\\" + Computer + """ " + p
           Pinfo.WindowStyle = ProcessWindowStyle.Hidden
+          If TaskPsKill IsNot Nothing Then TaskPsKill.Dispose()
           TaskPsKill = New Process
           TaskPsKill.StartInfo = Pinfo
           TaskPsKill.Start()
@@ -92,10 +93,14 @@ Public Class frmTasks
       e = Process.GetProcesses(Computer)
 
       ' Clear and AddRange keep the same list instance that is bound to the grid. The list raises
-      ' no change events, so callers must Invalidate the grid.
+      ' no change events, so its CurrencyManager is refreshed to rebuild the grid rows.
+      For Each alterProzess As Process In ProzessListe
+        alterProzess.Dispose()
+      Next
       ProzessListe.Clear()
       ProzessListe.AddRange(e)
       Sortiere(True)
+      CType(Me.BindingContext(ProzessListe), CurrencyManager).Refresh()
       Me.Cursor = Cursors.Default
       Return True
     Catch ex As System.Exception
