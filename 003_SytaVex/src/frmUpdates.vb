@@ -83,6 +83,7 @@ Public Class frmUpdates
     ''' update links and the Close button stay disabled until the last worker completes.
     ''' </summary>
     Private Sub StarteBackgroundTask(updateTyp As eUpdateTyps)
+        If lstComputer.Items.Count = 0 Then Exit Sub
 
         'gesammelteMeldung clearen
         gesammelteMeldung.clear()
