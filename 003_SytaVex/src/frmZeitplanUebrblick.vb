@@ -236,6 +236,7 @@ Public Class frmZeitplanUebrblick
             startInfo.CreateNoWindow = True
             Dim proc As Process = Process.Start(startInfo)
             Dim strOutput As String = proc.StandardOutput.ReadToEnd
+            proc.Dispose()
             If strOutput.Length > 0 Then
 
                 If gLogLevel = eLoglevel.Ausführlich Then
@@ -296,6 +297,7 @@ Public Class frmZeitplanUebrblick
                         startInfo.Arguments = "/delete /tn """ & Task1.Replace("""", "") & """ /f "
                         startInfo.WindowStyle = ProcessWindowStyle.Hidden
                         proc = Process.Start(startInfo)
+                        If proc IsNot Nothing Then proc.Dispose()
                     Next
                 End If
             Else
@@ -516,13 +518,16 @@ Public Class frmZeitplanUebrblick
         If WZeitF.ShowDialog = DialogResult.OK Then
             Dim credis As New CCredentials
             If FrageBenutzerNamenUndKennwortAb("Bitte geben Sie einen Benutzernamen an, unter dem der Zeitplan ausgeführt wird.", credis) = True Then
-                ' The old computer task and registry entry are removed first. Then the plan is
-                ' stored and written again under a fresh UID.
+                ' The old computer task and registry entry are removed first. Then an active plan
+                ' is written again under a fresh UID, and the plan is stored.
                 CPlan.ZeittaskVonComputerLöschen()
                 CPlan.DeleteRegistry(gRegistryPfad & "\Zeitplan")
                 CPlan.NewUID() 'Um das erstellen Fehler zu umgehen, wird eine neue UID gebildet
+                If CPlan.Status = EStatus.Aktiviert AndAlso CPlan.ZeittaskInComputerSchreiben(credis) = False Then
+                    CPlan.Status = EStatus.Deaktiviert
+                    MsgBox("Beim Erstellen des Zeitplans ist ein Fehler aufgetreten", MsgBoxStyle.Critical, gtxtÜberschriftMsgBox)
+                End If
                 CPlan.SaveToRegistry(gRegistryPfad & "\Zeitplan")
-                CPlan.ZeittaskInComputerSchreiben(credis)
             Else
                 ' The registry and the computer task keep the old state here.
                 Exit Sub
