@@ -15,6 +15,7 @@ Module MStart
     ''' </summary>
     Friend BgArrayWorkerShutDownRestart(20) As BackgroundWorker
     Friend gesammelteMeldung As cRückgabeMedlung = New cRückgabeMedlung()
+    Private ReadOnly gesammelteMeldungSperre As New Object()
     Friend verbose As Boolean = False
 
     ''' <summary>
@@ -472,14 +473,18 @@ Module MStart
         If r.MeldungOK <> "" Then
             ' Each batch list already ends with a comma, so prepending keeps the combined list
             ' comma-separated. Names appear in reverse order of batch completion.
-            gesammelteMeldung.MeldungOK = r.MeldungOK & gesammelteMeldung.MeldungOK
+            SyncLock gesammelteMeldungSperre
+                gesammelteMeldung.MeldungOK = r.MeldungOK & gesammelteMeldung.MeldungOK
+            End SyncLock
             If verbose Then
                 Console.WriteLine(vbCrLf & "Heruntergefahren: " & r.MeldungOK)
             End If
         End If
 
         If r.MeldungProblem <> "" Then
-            gesammelteMeldung.MeldungProblem = r.MeldungProblem & gesammelteMeldung.MeldungProblem
+            SyncLock gesammelteMeldungSperre
+                gesammelteMeldung.MeldungProblem = r.MeldungProblem & gesammelteMeldung.MeldungProblem
+            End SyncLock
             If verbose Then
                 Console.WriteLine(vbCrLf & "Nicht erreichbar: " & r.MeldungProblem)
             End If
