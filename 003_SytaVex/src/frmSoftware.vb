@@ -584,8 +584,9 @@ Public Class frmSoftware
         While counter < lstAndereComputer.Items.Count
             If lstAndereComputer.GetSelected(counter) Then
                 lstAndereComputer.Items.RemoveAt(counter)
+            Else
+                counter += 1
             End If
-            counter += 1
         End While
 
     End Sub
