@@ -174,10 +174,10 @@ Public Class frmAnmeldeSnapShot
             ' Computer soll sortiert werden
             If aktuelleSortierreienfolge = eEreignisSortierung.Computer Then
                 sortiere(eEreignisSortierung.ComputerUP)
-                dgV1.Columns("Computer").HeaderCell.SortGlyphDirection = SortOrder.Ascending
+                dgV1.Columns("Computer").HeaderCell.SortGlyphDirection = SortOrder.Descending
             Else
                 sortiere(eEreignisSortierung.Computer)
-                dgV1.Columns("Computer").HeaderCell.SortGlyphDirection = SortOrder.Descending
+                dgV1.Columns("Computer").HeaderCell.SortGlyphDirection = SortOrder.Ascending
             End If
         End If
 
@@ -198,10 +198,10 @@ Public Class frmAnmeldeSnapShot
             ' Benutzer soll sortiert werden
             If aktuelleSortierreienfolge = eEreignisSortierung.Benutzer Then
                 sortiere(eEreignisSortierung.BenutzerUP)
-                dgV1.Columns("Benutzer").HeaderCell.SortGlyphDirection = SortOrder.Ascending
+                dgV1.Columns("Benutzer").HeaderCell.SortGlyphDirection = SortOrder.Descending
             Else
                 sortiere(eEreignisSortierung.Benutzer)
-                dgV1.Columns("Benutzer").HeaderCell.SortGlyphDirection = SortOrder.Descending
+                dgV1.Columns("Benutzer").HeaderCell.SortGlyphDirection = SortOrder.Ascending
             End If
         End If
 

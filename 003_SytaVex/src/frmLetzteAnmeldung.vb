@@ -320,22 +320,22 @@ Public Class frmLetzteAnmeldung
         If e.ColumnIndex = 0 Then
             If aktuelleSortierreienfolge = eEreignisSortierung.Anmeldename Then
                 sortiere(eEreignisSortierung.AnmeldenameUp)
-                DataGridView1.Columns("Anmeldename").HeaderCell.SortGlyphDirection = SortOrder.Ascending
+                DataGridView1.Columns("Anmeldename").HeaderCell.SortGlyphDirection = SortOrder.Descending
 
             Else
                 sortiere(eEreignisSortierung.Anmeldename)
-                DataGridView1.Columns("Anmeldename").HeaderCell.SortGlyphDirection = SortOrder.Descending
+                DataGridView1.Columns("Anmeldename").HeaderCell.SortGlyphDirection = SortOrder.Ascending
             End If
         End If
 
         If e.ColumnIndex = 2 Then
             If aktuelleSortierreienfolge = eEreignisSortierung.Type Then
                 sortiere(eEreignisSortierung.TypeUp)
-                DataGridView1.Columns("Type").HeaderCell.SortGlyphDirection = SortOrder.Ascending
+                DataGridView1.Columns("Type").HeaderCell.SortGlyphDirection = SortOrder.Descending
 
             Else
                 sortiere(eEreignisSortierung.Type)
-                DataGridView1.Columns("Type").HeaderCell.SortGlyphDirection = SortOrder.Descending
+                DataGridView1.Columns("Type").HeaderCell.SortGlyphDirection = SortOrder.Ascending
             End If
         End If
 

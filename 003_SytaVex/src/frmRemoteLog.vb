@@ -373,39 +373,39 @@ Public Class frmRemoteLog
 		If e.ColumnIndex = 1 Then
 			If Me.aktuelleSortierreienfolge = eEreignisSortierung.EventCode Then
 				sortiere(eEreignisSortierung.EventCodeUP)
-				Me.DataGridView1.Columns("EventCode").HeaderCell.SortGlyphDirection = SortOrder.Ascending
+				Me.DataGridView1.Columns("EventCode").HeaderCell.SortGlyphDirection = SortOrder.Descending
 			Else
 				sortiere(eEreignisSortierung.EventCode)
-				Me.DataGridView1.Columns("EventCode").HeaderCell.SortGlyphDirection = SortOrder.Descending
+				Me.DataGridView1.Columns("EventCode").HeaderCell.SortGlyphDirection = SortOrder.Ascending
 			End If
 		End If
 
 		If e.ColumnIndex = 8 Then
 			If Me.aktuelleSortierreienfolge = eEreignisSortierung.LogFile Then
 				sortiere(eEreignisSortierung.LogfileUP)
-				Me.DataGridView1.Columns("LogFile").HeaderCell.SortGlyphDirection = SortOrder.Ascending
+				Me.DataGridView1.Columns("LogFile").HeaderCell.SortGlyphDirection = SortOrder.Descending
 			Else
 				sortiere(eEreignisSortierung.LogFile)
-				Me.DataGridView1.Columns("LogFile").HeaderCell.SortGlyphDirection = SortOrder.Descending
+				Me.DataGridView1.Columns("LogFile").HeaderCell.SortGlyphDirection = SortOrder.Ascending
 			End If
 		End If
 
 		If e.ColumnIndex = 6 Then
 			If Me.aktuelleSortierreienfolge = eEreignisSortierung.Type Then
 				sortiere(eEreignisSortierung.TypeUp)
-				Me.DataGridView1.Columns("Type").HeaderCell.SortGlyphDirection = SortOrder.Ascending
+				Me.DataGridView1.Columns("Type").HeaderCell.SortGlyphDirection = SortOrder.Descending
 			Else
 				sortiere(eEreignisSortierung.Type)
-				Me.DataGridView1.Columns("Type").HeaderCell.SortGlyphDirection = SortOrder.Descending
+				Me.DataGridView1.Columns("Type").HeaderCell.SortGlyphDirection = SortOrder.Ascending
 			End If
 		End If
 		If e.ColumnIndex = 4 Then
 			If Me.aktuelleSortierreienfolge = eEreignisSortierung.SourceName Then
 				sortiere(eEreignisSortierung.SourceNameUp)
-				Me.DataGridView1.Columns("SourceName").HeaderCell.SortGlyphDirection = SortOrder.Ascending
+				Me.DataGridView1.Columns("SourceName").HeaderCell.SortGlyphDirection = SortOrder.Descending
 			Else
 				sortiere(eEreignisSortierung.SourceName)
-				Me.DataGridView1.Columns("SourceName").HeaderCell.SortGlyphDirection = SortOrder.Descending
+				Me.DataGridView1.Columns("SourceName").HeaderCell.SortGlyphDirection = SortOrder.Ascending
 			End If
 		End If
 

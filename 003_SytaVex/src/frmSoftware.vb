@@ -745,38 +745,38 @@ Public Class frmSoftware
         If e.ColumnIndex = 0 Then
             If aktuelleSortierreienfolge = eSoftawerSortierung.Anzeigename Then
                 sortiere(eSoftawerSortierung.AnzeigenameUp)
-                dataG1.Columns("Anzeigename").HeaderCell.SortGlyphDirection = SortOrder.Ascending
+                dataG1.Columns("Anzeigename").HeaderCell.SortGlyphDirection = SortOrder.Descending
             Else
                 sortiere()
-                dataG1.Columns("Anzeigename").HeaderCell.SortGlyphDirection = SortOrder.Descending
+                dataG1.Columns("Anzeigename").HeaderCell.SortGlyphDirection = SortOrder.Ascending
             End If
         End If
         If e.ColumnIndex = 2 Then
             If aktuelleSortierreienfolge = eSoftawerSortierung.InstDatum Then
                 sortiere(eSoftawerSortierung.InstDatumUp)
-                dataG1.Columns("InstDatum").HeaderCell.SortGlyphDirection = SortOrder.Ascending
+                dataG1.Columns("InstDatum").HeaderCell.SortGlyphDirection = SortOrder.Descending
             Else
                 sortiere(eSoftawerSortierung.InstDatum)
-                dataG1.Columns("InstDatum").HeaderCell.SortGlyphDirection = SortOrder.Descending
+                dataG1.Columns("InstDatum").HeaderCell.SortGlyphDirection = SortOrder.Ascending
             End If
         End If
         If e.ColumnIndex = 1 Then
             If aktuelleSortierreienfolge = eSoftawerSortierung.Version Then
                 sortiere(eSoftawerSortierung.VersionUp)
-                dataG1.Columns("Version").HeaderCell.SortGlyphDirection = SortOrder.Ascending
+                dataG1.Columns("Version").HeaderCell.SortGlyphDirection = SortOrder.Descending
             Else
                 sortiere(eSoftawerSortierung.Version)
-                dataG1.Columns("Version").HeaderCell.SortGlyphDirection = SortOrder.Descending
+                dataG1.Columns("Version").HeaderCell.SortGlyphDirection = SortOrder.Ascending
             End If
         End If
 
         If e.ColumnIndex = 3 Then
             If aktuelleSortierreienfolge = eSoftawerSortierung.Quelle Then
                 sortiere(eSoftawerSortierung.QuelleUp)
-                dataG1.Columns("Quelle").HeaderCell.SortGlyphDirection = SortOrder.Ascending
+                dataG1.Columns("Quelle").HeaderCell.SortGlyphDirection = SortOrder.Descending
             Else
                 sortiere(eSoftawerSortierung.Quelle)
-                dataG1.Columns("Quelle").HeaderCell.SortGlyphDirection = SortOrder.Descending
+                dataG1.Columns("Quelle").HeaderCell.SortGlyphDirection = SortOrder.Ascending
             End If
         End If
         dataG1.Refresh()
