@@ -15,6 +15,7 @@ Public Class CommonTests
             New cComputer With {.Name = "PC2"}, New cComputer With {.Name = "PC1"}}
         liste.Sort()
         Assert.Equal({"Lab", "PC1", "PC2", "PC10"}, liste.Select(Function(c) c.Name).ToArray)
+        Assert.Equal(0, liste(1).CompareTo(liste(1)))
 
         Dim pc As New cComputer With {.Name = "pc1"}
         Assert.True(pc.Equals(New cComputer With {.Name = "PC1"}))

@@ -18,6 +18,7 @@ Public Class MainTests
     Public Sub RowComparerSortiertNachDerZahlAmEnde(richtung As SortOrder, erwartet As Integer)
         Dim vergleich As New SytaVex.MeinRowComparer(richtung)
         Assert.Equal(erwartet, Math.Sign(vergleich.Compare(Zeile("WS5"), Zeile("WS10"))))
+        Assert.Equal(0, vergleich.Compare(Zeile("WS5"), Zeile("WS5")))
     End Sub
 
 End Class

@@ -118,6 +118,22 @@ Public Class RemoteWorkTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub VerkleinernMeldetAbgebrochenesLoeschen()
+        Using frm As New SytaVex.frmProfilVerkleinernvb
+            Rufe(frm, "bgWorkerVerkleirn_RunWorkerCompleted", Nothing, New RunWorkerCompletedEventArgs(Nothing, New DirectoryNotFoundException(), False))
+            Assert.Equal("Fehler beim Löschen", DirectCast(Lies(frm, "StatusLabel1"), ToolStripStatusLabel).Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UpdatesOhneComputerLassenDasFensterBedienbar()
+        Using frm As New SytaVex.frmUpdates
+            Rufe(frm, "StarteBackgroundTask", eUpdateTyps.QuelleEinstClient_Updates_NurSuchen)
+            Assert.True(DirectCast(Lies(frm, "cmdSchießen"), Button).Enabled)
+        End Using
+    End Sub
+
     ''' <summary>
     ''' ZeigeProfileAn returns Nothing for a computer it cannot reach.
     ''' </summary>

@@ -64,6 +64,21 @@ Public Class ScheduleTests
     End Sub
 
     <Fact>
+    Public Sub WoechentlichOhneWochentagGehtNichtWeiter()
+        Dim f As New frmAssistenZeitplan2
+        Try
+            f.Show()
+            CType(f.Controls.Find("cmbXHaufigkeit", True)(0), ComboBox).SelectedItem = "Wöchentlich"
+            Dim montag = CType(f.Controls.Find("chkMo", True)(0), CheckBox)
+            montag.Checked = True
+            montag.Checked = False
+            Assert.False(f.Controls.Find("cmdWeiter", True)(0).Visible)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub VorlaufzeitLandetWoTJsStartManagerSieLiest()
         Dim settings As String = gRegistryPfad & "\Settings"
         Dim vorher As Object = LeseLokalenKeyHKLM(settings, "ZeitKonstanteFuerShutdownZeitplan")
