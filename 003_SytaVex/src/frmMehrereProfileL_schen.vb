@@ -164,15 +164,15 @@ Public Class frmMehrereProfileLöschen
 
     End Sub
     Private Sub bgWLöschen_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgWLöschen.RunWorkerCompleted
-        Dim λMeldungen As mCommon.CMeldungen
+        Dim gesamtmeldung As mCommon.CMeldungen
         If e.Error IsNot Nothing Then
-            λMeldungen = New mCommon.CMeldungen
-            λMeldungen.Critical = e.Error.Message
+            gesamtmeldung = New mCommon.CMeldungen
+            gesamtmeldung.Critical = e.Error.Message
         Else
-            λMeldungen = e.Result
+            gesamtmeldung = e.Result
         End If
         Cursor = Cursors.Default
-        Dim LMIDungstext As String = λMeldungen.Positiv & vbNewLine & λMeldungen.Critical
+        Dim msgText As String = gesamtmeldung.Positiv & vbNewLine & gesamtmeldung.Critical
         cmdAbbrechen.Enabled = True
         cmdLöschen.Enabled = False
         TimerPunkte.Enabled = False
@@ -181,7 +181,7 @@ Public Class frmMehrereProfileLöschen
         ' Afterwards the list is empty and the delete button stays disabled, so another run means
         ' reopening the form.
         lstProfile.Items.Clear()
-        Dim meldung As New frmMeldungAnzeigen(QUAMERELCommon.MKlassen.gtxtÜberschriftMsgBox, "Löschen von Profilen", LMIDungstext,
+        Dim meldung As New frmMeldungAnzeigen(QUAMERELCommon.MKlassen.gtxtÜberschriftMsgBox, "Löschen von Profilen", msgText,
                            frmMeldungAnzeigen.eWarnbild.Info, 100, False)
         meldung.Show()
     End Sub
