@@ -59,70 +59,67 @@ Public Class frmLetzerStartComputer
                     ' Binding to one DC by name reads that DC's own lastLogon value and not a value
                     ' from some other server.
                     DE.Path = "LDAP://" & DcName
-                    Using DE2 As New DirectoryEntry
 
-                        DE.AuthenticationType = AuthenticationTypes.Delegation
+                    DE.AuthenticationType = AuthenticationTypes.Delegation
 
-                        Try
-                            Using search As New DirectorySearcher(DE)
-                                search.PropertiesToLoad.Clear()
+                    Try
+                        Using search As New DirectorySearcher(DE)
+                            search.PropertiesToLoad.Clear()
 
-                                search.PropertiesToLoad.Add("Name")
-                                search.PropertiesToLoad.Add("distinguishedName")
-                                search.PropertiesToLoad.Add("subtree")
-                                search.PropertiesToLoad.Add("lastLogon")
+                            search.PropertiesToLoad.Add("Name")
+                            search.PropertiesToLoad.Add("distinguishedName")
+                            search.PropertiesToLoad.Add("subtree")
+                            search.PropertiesToLoad.Add("lastLogon")
 
-                                ' A nonzero PageSize makes FindAll page through all results instead of
-                                ' stopping at the server size limit.
-                                search.PageSize = gmaxAnzahlDerComputer
-                                sFilter = "(cn=*)"
+                            ' A nonzero PageSize makes FindAll page through all results instead of
+                            ' stopping at the server size limit.
+                            search.PageSize = gmaxAnzahlDerComputer
+                            sFilter = "(cn=*)"
 
-                                search.Filter = "(&(objectClass=computer)(" & sFilter & "))"
-                                Using ergebnisse As SearchResultCollection = search.FindAll()
-                                    For Each result As SearchResult In ergebnisse
-                                        Dim prop = result.Properties
-                                        Dim eintrag As New cLetzterStartEintrag() With {.Computer = result.Properties("Name")(0).ToString().ToUpper(),
-                                                                                        .Ou = result.Properties("distinguishedName")(0).ToString().ToUpper()}
-                                        Try
-                                            ' lastLogon is kept separately on each DC and is not replicated, so
-                                            ' every DC must be asked. FromFileTime turns the stored file time into
-                                            ' local time. If a computer has no value, the index (0) throws and
-                                            ' Zeit becomes Date.MinValue, so any real time from another DC
-                                            ' replaces it.
-                                            eintrag.Zeit = Date.FromFileTime(CLng(result.Properties("lastLogon")(0)))
-                                        Catch
-                                            eintrag.Zeit = Date.MinValue
-                                        End Try
-                                        eintrag.DC = DcName
+                            search.Filter = "(&(objectClass=computer)(" & sFilter & "))"
+                            Using ergebnisse As SearchResultCollection = search.FindAll()
+                                For Each result As SearchResult In ergebnisse
+                                    Dim eintrag As New cLetzterStartEintrag() With {.Computer = result.Properties("Name")(0).ToString().ToUpper(),
+                                                                                    .Ou = result.Properties("distinguishedName")(0).ToString().ToUpper()}
+                                    Try
+                                        ' lastLogon is kept separately on each DC and is not replicated, so
+                                        ' every DC must be asked. FromFileTime turns the stored file time into
+                                        ' local time. If a computer has no value, the index (0) throws and
+                                        ' Zeit becomes Date.MinValue, so any real time from another DC
+                                        ' replaces it.
+                                        eintrag.Zeit = Date.FromFileTime(CLng(result.Properties("lastLogon")(0)))
+                                    Catch
+                                        eintrag.Zeit = Date.MinValue
+                                    End Try
+                                    eintrag.DC = DcName
 
-                                        ' Names are already upper-cased, so this matches the same computer
-                                        ' reported by several DCs. The list holds at most one entry per computer.
-                                        Dim vorhandenEintrag = Liste.Find(Function(c) c.Computer.ToUpper.Equals(eintrag.Computer.ToUpper))
+                                    ' Names are already upper-cased, so this matches the same computer
+                                    ' reported by several DCs. The list holds at most one entry per computer.
+                                    Dim vorhandenEintrag = Liste.Find(Function(c) c.Computer.ToUpper.Equals(eintrag.Computer.ToUpper))
 
-                                        If vorhandenEintrag IsNot Nothing Then
-                                            ' The comparison is strict, so on equal times the entry from the DC
-                                            ' queried first stays.
-                                            If vorhandenEintrag.Zeit < eintrag.Zeit Then
-                                                ' Remove plus Add moves the entry to the end, so list order means
-                                                ' nothing until sortiere runs.
-                                                Liste.Remove(vorhandenEintrag)
-                                                Liste.Add(eintrag)
-                                            End If
-                                        Else
+                                    If vorhandenEintrag IsNot Nothing Then
+                                        ' The comparison is strict, so on equal times the entry from the DC
+                                        ' queried first stays.
+                                        If vorhandenEintrag.Zeit < eintrag.Zeit Then
+                                            ' Remove plus Add moves the entry to the end, so list order means
+                                            ' nothing until sortiere runs.
+                                            Liste.Remove(vorhandenEintrag)
                                             Liste.Add(eintrag)
                                         End If
+                                    Else
+                                        Liste.Add(eintrag)
+                                    End If
 
-                                    Next
-                                End Using
+                                Next
                             End Using
+                        End Using
 
-                        Catch ex As Exception
-                            SchreibeLogDatei("'findeLetztesStartenFuerComputer': " & ex.Message, ELogÜberschrift.Fehler)
-                            ' A failure on a single DC ends the whole run with 0. The partly filled list
-                            ' is then never bound to the grid.
-                            Return 0
-                        End Try
-                    End Using
+                    Catch ex As Exception
+                        SchreibeLogDatei("'findeLetztesStartenFuerComputer': " & ex.Message, ELogÜberschrift.Fehler)
+                        ' A failure on a single DC ends the whole run with 0. The partly filled list
+                        ' is then never bound to the grid.
+                        Return 0
+                    End Try
                 End Using
             Next
 
