@@ -641,7 +641,6 @@ Partial Public Class frmMain
 
     Private Sub KürzeTextBoxZeilen(richTextBoxNew As RichTextBoxNew, zeilen As Integer)
         Dim found As Integer
-        Dim anzahlCr As Integer = 0
         Dim wo As String()
         Dim readOnlyStatus As Boolean
 
@@ -650,12 +649,6 @@ Partial Public Class frmMain
 
         ' Nothing is changed when the text already has no more lines than zeilen.
         If zeilen < wo.Count Then
-            For i As Integer = 0 To richTextBoxNew.TextLength - 1
-                If richTextBoxNew.Text.Substring(i, 1).StartsWith(vbCr) Then
-                    anzahlCr += 1
-                End If
-            Next
-
             richTextBoxNew.SuspendLayout()
             ' ReadOnly is lifted for the edit and restored to its earlier value afterwards.
             richTextBoxNew.ReadOnly = False
