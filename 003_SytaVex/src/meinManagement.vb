@@ -85,7 +85,7 @@ Public Module meinManagement
                             ' The comparison ignores case; names are stored upper-case below.
                             If strZuIgnorierenderComputer.ToUpper = deResult.Properties("Name")(0).ToString.ToUpper Then
                                 IstZuIgnorierenderComputer = True
-                                If MKlassen.gLogLevel > 0 Then mCommon.SchreibeLogDatei("Ignoriere Computer: " & strZuIgnorierenderComputer, mCommon.ELogÜberschrift.Info)
+                                If MKlassen.gLogLevel > mCommon.eLoglevel.Normal Then mCommon.SchreibeLogDatei("Ignoriere Computer: " & strZuIgnorierenderComputer, mCommon.ELogÜberschrift.Info)
                                 Exit For
                             End If
                         Next
@@ -183,7 +183,7 @@ Public Module meinManagement
             mCommon.SchreibeLogDatei("Es wurde für die Abfrage vom DNS-Server kein Server-Namen angeben", mCommon.ELogÜberschrift.Info)
             Return 0
         End If
-        If MKlassen.gLogLevel > 0 Then mCommon.SchreibeLogDatei("Frage DNS Server mit dem Namen " & dnsServer & " ab", mCommon.ELogÜberschrift.Info)
+        If MKlassen.gLogLevel > mCommon.eLoglevel.Normal Then mCommon.SchreibeLogDatei("Frage DNS Server mit dem Namen " & dnsServer & " ab", mCommon.ELogÜberschrift.Info)
 
         'Verbindung zum Remoterechner herstellen
         Dim scope As ManagementScope
@@ -197,7 +197,7 @@ Public Module meinManagement
 
 
         Try
-            If MKlassen.gLogLevel > 0 Then mCommon.SchreibeLogDatei("Ermittle DNS-Namen vom Server: " & dnsServer, mCommon.ELogÜberschrift.Info)
+            If MKlassen.gLogLevel > mCommon.eLoglevel.Normal Then mCommon.SchreibeLogDatei("Ermittle DNS-Namen vom Server: " & dnsServer, mCommon.ELogÜberschrift.Info)
             Dim Abfragetext As New ObjectQuery("SELECT * FROM MicrosoftDNS_PTRType")
             Dim moSearcher As New ManagementObjectSearcher(scope, Abfragetext)
             Dim queryResults As ManagementObjectCollection = moSearcher.Get()
@@ -256,7 +256,7 @@ Public Module meinManagement
             mCommon.SchreibeLogDatei("Es wurde für die Abfrage vom DNS-Server kein Server-Namen angeben", mCommon.ELogÜberschrift.Info)
             Return 0
         End If
-        If MKlassen.gLogLevel > 0 Then mCommon.SchreibeLogDatei("Frage DNS Server mit dem Namen " & dnsServer & " ab", mCommon.ELogÜberschrift.Info)
+        If MKlassen.gLogLevel > mCommon.eLoglevel.Normal Then mCommon.SchreibeLogDatei("Frage DNS Server mit dem Namen " & dnsServer & " ab", mCommon.ELogÜberschrift.Info)
 
         'Verbindung zum Remoterechner herstellen
         Dim scope As ManagementScope
@@ -270,7 +270,7 @@ Public Module meinManagement
 
 
         Try
-            If MKlassen.gLogLevel > 0 Then mCommon.SchreibeLogDatei("Ermittle DNS-Namen vom Server: " & dnsServer, mCommon.ELogÜberschrift.Info)
+            If MKlassen.gLogLevel > mCommon.eLoglevel.Normal Then mCommon.SchreibeLogDatei("Ermittle DNS-Namen vom Server: " & dnsServer, mCommon.ELogÜberschrift.Info)
             ' Backslash and single quote are escaped for the WQL string literal. The zone is named
             ' in dot notation.
             Dim Abfragetext As New ObjectQuery("SELECT * FROM MicrosoftDNS_AType WHERE  ContainerName='" & Replace(Replace(MeineKlassenUNDGloableVariablen.gdomäne.PuntkSchreibweise, "\", "\\"), "'", "\'") & "'")
@@ -442,7 +442,7 @@ Public Module meinManagement
                 Else
                     Subnetz = "unbekannt."
                 End If
-                If gLogLevel > 2 Then mCommon.SchreibeLogDatei("WakeUp Paket an " & pc.Name & " (" & item & ") geschickt. Subnet " & Subnetz, mCommon.ELogÜberschrift.Info)
+                If gLogLevel > mCommon.eLoglevel.Ausführlich Then mCommon.SchreibeLogDatei("WakeUp Paket an " & pc.Name & " (" & item & ") geschickt. Subnet " & Subnetz, mCommon.ELogÜberschrift.Info)
             Catch ex As Exception
                 mCommon.SchreibeLogDatei("Aufwecken von MAC: " & item & vbNewLine & ex.Message.ToString, mCommon.ELogÜberschrift.Fehler)
                 OperationErfolgreich = True
@@ -482,7 +482,7 @@ Public Module meinManagement
             ' connection.
             scope.Options.EnablePrivileges = True
         Catch ex As Exception
-            If gLogLevel > 0 Then mCommon.SchreibeLogDatei("RestartShutdownLogOFFComputer: Kann Computer " & Computername & " nicht erreichen", mCommon.ELogÜberschrift.Info)
+            If gLogLevel > mCommon.eLoglevel.Normal Then mCommon.SchreibeLogDatei("RestartShutdownLogOFFComputer: Kann Computer " & Computername & " nicht erreichen", mCommon.ELogÜberschrift.Info)
             Return -1
 
         End Try
@@ -514,7 +514,7 @@ Public Module meinManagement
 
             Return 1
         Catch ex As Exception
-            If gLogLevel > 0 Then mCommon.SchreibeLogDatei("Shutdown/LogOff/Reboot von " & Computername & ":" & ex.ToString, mCommon.ELogÜberschrift.Fehler)
+            If gLogLevel > mCommon.eLoglevel.Normal Then mCommon.SchreibeLogDatei("Shutdown/LogOff/Reboot von " & Computername & ":" & ex.ToString, mCommon.ELogÜberschrift.Fehler)
             Return 0
         End Try
 
@@ -710,7 +710,7 @@ Public Module meinManagement
             Dim strHostname As String = Dns.GetHostEntry(IPAdresse).HostName.ToString
             Return strHostname
         Catch ex As Exception
-            If gLogLevel > 0 Then mCommon.SchreibeLogDatei("Hostname zu " & IPAdresse & " konnte nicht ermittelt werdern", mCommon.ELogÜberschrift.Fehler)
+            If gLogLevel > mCommon.eLoglevel.Normal Then mCommon.SchreibeLogDatei("Hostname zu " & IPAdresse & " konnte nicht ermittelt werdern", mCommon.ELogÜberschrift.Fehler)
             Return String.Empty
         End Try
     End Function
@@ -737,7 +737,7 @@ Public Module meinManagement
             For Each item In iPInterfaceProperties.DnsAddresses
                 ' Link-local and site-local IPv6 entries are skipped.
                 If item.IsIPv6LinkLocal = True Or item.IsIPv6SiteLocal = True Then Continue For
-                If gLogLevel > 0 Then mCommon.SchreibeLogDatei("'ErmittleDNSServerIP' Folgender DNS Sever wird versucht: " & item.ToString, mCommon.ELogÜberschrift.Info)
+                If gLogLevel > mCommon.eLoglevel.Normal Then mCommon.SchreibeLogDatei("'ErmittleDNSServerIP' Folgender DNS Sever wird versucht: " & item.ToString, mCommon.ELogÜberschrift.Info)
                 ZeichenKette = ErmittleHostName(item.ToString)
                 If ZeichenKette <> "" Then Return ZeichenKette
             Next
@@ -761,7 +761,7 @@ Public Module meinManagement
             scope = New ManagementScope("\\" & pc & "\root\cimv2")
             scope.Connect()
         Catch ex As Exception
-            If gLogLevel > 0 Then mCommon.SchreibeLogDatei("'ErmittleHardware': PC  " & pc & " per WMI nicht erreichbar: " & ex.ToString, mCommon.ELogÜberschrift.Info)
+            If gLogLevel > mCommon.eLoglevel.Normal Then mCommon.SchreibeLogDatei("'ErmittleHardware': PC  " & pc & " per WMI nicht erreichbar: " & ex.ToString, mCommon.ELogÜberschrift.Info)
             Return Nothing
         End Try
 
@@ -853,7 +853,7 @@ Public Module meinManagement
             Return MeineHardware
 
         Catch ex As Exception
-            If gLogLevel > 0 Then mCommon.SchreibeLogDatei("Problem beim ermitteln der Hardware auf PC  " & pc & " WMI ist aber OK: " & ex.ToString, mCommon.ELogÜberschrift.Fehler)
+            If gLogLevel > mCommon.eLoglevel.Normal Then mCommon.SchreibeLogDatei("Problem beim ermitteln der Hardware auf PC  " & pc & " WMI ist aber OK: " & ex.ToString, mCommon.ELogÜberschrift.Fehler)
             Return Nothing
         End Try
 
@@ -872,7 +872,7 @@ Public Module meinManagement
             scope = New ManagementScope("\\" & pc & "\root\cimv2")
             scope.Connect()
         Catch ex As Exception
-            If gLogLevel > 0 Then mCommon.SchreibeLogDatei("'ErmittleBetriebssystem': PC  " & pc & " per WMI nicht erreichbar: " & ex.ToString, mCommon.ELogÜberschrift.Info)
+            If gLogLevel > mCommon.eLoglevel.Normal Then mCommon.SchreibeLogDatei("'ErmittleBetriebssystem': PC  " & pc & " per WMI nicht erreichbar: " & ex.ToString, mCommon.ELogÜberschrift.Info)
             Return Nothing
         End Try
 
@@ -912,7 +912,7 @@ Public Module meinManagement
 
 
         Catch ex As Exception
-            If gLogLevel > 0 Then mCommon.SchreibeLogDatei("Problem beim ermitteln des Betriebssystems auf PC  " & pc & " WMI ist OK: " & ex.ToString, mCommon.ELogÜberschrift.Fehler)
+            If gLogLevel > mCommon.eLoglevel.Normal Then mCommon.SchreibeLogDatei("Problem beim ermitteln des Betriebssystems auf PC  " & pc & " WMI ist OK: " & ex.ToString, mCommon.ELogÜberschrift.Fehler)
             Return Nothing
         End Try
 
@@ -954,7 +954,7 @@ Public Module meinManagement
             scope = New ManagementScope("\\" & pc & "\root\cimv2")
             scope.Connect()
         Catch ex As Exception
-            If gLogLevel > 0 Then mCommon.SchreibeLogDatei("'ErmittleEingeloggtenUser': PC  " & pc & " per WMI nicht erreichen: " & ex.ToString, mCommon.ELogÜberschrift.Info)
+            If gLogLevel > mCommon.eLoglevel.Normal Then mCommon.SchreibeLogDatei("'ErmittleEingeloggtenUser': PC  " & pc & " per WMI nicht erreichen: " & ex.ToString, mCommon.ELogÜberschrift.Info)
             Return New cErgebnisEingeloggterUser(cErgebnisEingeloggterUser.EAntwortSnapStatus.Ausgeschaltet)
         End Try
 
@@ -1138,7 +1138,7 @@ Public Module meinManagement
             service.Refresh()
             Return service.Status
         Catch ex As Exception
-            If gLogLevel > 0 Then mCommon.SchreibeLogDatei("Kann den Satus vom Service " & meinService & " auf " & Computer & " nicht bestimmen", mCommon.ELogÜberschrift.Fehler)
+            If gLogLevel > mCommon.eLoglevel.Normal Then mCommon.SchreibeLogDatei("Kann den Satus vom Service " & meinService & " auf " & Computer & " nicht bestimmen", mCommon.ELogÜberschrift.Fehler)
             ' 0 is not a ServiceControllerStatus member. Callers test for CType(0,
             ' ServiceControllerStatus) to detect an unreachable PC or an unknown service.
             Return CType(0, ServiceControllerStatus)
@@ -1524,7 +1524,7 @@ Public Module meinManagement
         ' Pfad des zu löschenden Users
         Dim COMMDLG_PfadProfilBgd As String = "\\" & GewaehlterPC & "\" & gewähltesProfil.ProfileImagePath.Replace(":", "$")
 
-        If MKlassen.gLogLevel > 0 Then mCommon.SchreibeLogDatei("Lösche Profil: " & COMMDLG_PfadProfilBgd, mCommon.ELogÜberschrift.Info)
+        If MKlassen.gLogLevel > mCommon.eLoglevel.Normal Then mCommon.SchreibeLogDatei("Lösche Profil: " & COMMDLG_PfadProfilBgd, mCommon.ELogÜberschrift.Info)
         Dim i As Integer = 0
 
         ' Prüfen, ob Remote Registry läuft, dieser Dienst wird im Windows XP und 2003 nach Abmeldung nicht aktiv beendet.
