@@ -389,7 +389,7 @@ Public Module meinManagement
     Public Function wakeUpComupter(pc As MKlassen.cComputer) As Integer
         Dim wol = New CWakeOnLan(0)
         Dim address As IPAddress
-        Dim OperationErfolgreich As Boolean = False
+        Dim FehlerAufgetreten As Boolean = False
         Dim Subnetz As String
         If pc.NetzwerkInfo.IstMACBekannt = False OrElse pc.NetzwerkInfo.MACAdressen Is Nothing Then Return -1
         For Each item As String In pc.NetzwerkInfo.MACAdressen
@@ -445,10 +445,10 @@ Public Module meinManagement
                 If gLogLevel > mCommon.eLoglevel.Ausführlich Then mCommon.SchreibeLogDatei("WakeUp Paket an " & pc.Name & " (" & item & ") geschickt. Subnet " & Subnetz, mCommon.ELogÜberschrift.Info)
             Catch ex As Exception
                 mCommon.SchreibeLogDatei("Aufwecken von MAC: " & item & vbNewLine & ex.Message.ToString, mCommon.ELogÜberschrift.Fehler)
-                OperationErfolgreich = True
+                FehlerAufgetreten = True
             End Try
         Next
-        If OperationErfolgreich Then
+        If FehlerAufgetreten Then
             Return 0
         Else
             Return 1
