@@ -53,13 +53,8 @@ Public Class frmMehrereProfileLöschen
             End If
             Refresh()
 
-            ' Copy the selection into a plain list so the delete worker never reads the ListBox.
-            Dim auswahl As New List(Of CProfilMitComputerNamen)
-            For Each Item As CProfilMitComputerNamen In lstProfile.SelectedItems
-                auswahl.Add(Item)
-            Next
-
-            bgWLöschen.RunWorkerAsync(auswahl)
+            ' The selection is copied so the delete worker never reads the ListBox.
+            bgWLöschen.RunWorkerAsync(New System.Collections.ArrayList(lstProfile.SelectedItems))
         End If
     End Sub
     '----------------Backgrounworker-------------
@@ -123,8 +118,7 @@ Public Class frmMehrereProfileLöschen
     '------------------------Löschung -----------------
     Private Sub bgWLöschen_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles bgWLöschen.DoWork
         Dim meldung As New mCommon.CMeldungen
-        Dim zuLöschendeProfile As List(Of CProfilMitComputerNamen) = e.Argument
-        For Each Item As CProfilMitComputerNamen In zuLöschendeProfile
+        For Each Item As CProfilMitComputerNamen In CType(e.Argument, System.Collections.ArrayList)
             BeginInvoke(New MethodInvoker(Sub()
                                               Cursor = Cursors.WaitCursor
                                               Refresh()
