@@ -519,7 +519,7 @@ Public Module mDatenbank
 
         'Löschen aus der Software Tabelle
         Try
-            Dim strSQL As String = "Delete From Software WHERE ComputerName LIKE @ComputerName"
+            Dim strSQL As String = "Delete From Software WHERE ComputerName = @ComputerName"
             Dim cmd As New SqlCommand(strSQL, conn)
             cmd.Parameters.Add("@ComputerName", SqlDbType.NVarChar, 256).Value = PCName
             conn.Open()
@@ -580,7 +580,7 @@ Public Module mDatenbank
 
         'Löschen aus der Hardwaretabelle
         Try
-            Dim strSQL As String = "Delete From Hardware WHERE ComputerName LIKE @ComputerName"
+            Dim strSQL As String = "Delete From Hardware WHERE ComputerName = @ComputerName"
             Dim cmd As New SqlCommand(strSQL, conn)
             cmd.Parameters.Add("@ComputerName", SqlDbType.NVarChar, 256).Value = PCName
             conn.Open()
@@ -594,7 +594,7 @@ Public Module mDatenbank
 
         'Löschen aus der Notizentabelle
         Try
-            Dim strSQL As String = "Delete From Notizen WHERE ComputerName LIKE @ComputerName"
+            Dim strSQL As String = "Delete From Notizen WHERE ComputerName = @ComputerName"
             Dim cmd As New SqlCommand(strSQL, conn)
             cmd.Parameters.Add("@ComputerName", SqlDbType.NVarChar, 256).Value = PCName
             conn.Open()
