@@ -128,13 +128,16 @@ Public Class frmRaumManagement
     End Sub
 
     Private Sub cmdAbbrechen_Click(sender As Object, e As EventArgs) Handles cmdAbbrechen.Click
+        ' Rooms and computers are edited in the global list, so cancelling reloads it as last saved.
+        MeineKlassenUNDGloableVariablen.ImeineRäume.Raeume.Clear()
+        LeseRäume()
         Me.Close()
     End Sub
 
     Private Sub cmdOK_Click(sender As Object, e As EventArgs) Handles cmdOK.Click
         'Prüfen ob es Räume ohne Computer gibt
         Dim ixLeereRäume As New MKlassen.CRaeume
-        ' With no rooms at all, nothing is written to the registry and the form just closes.
+        ' With no rooms at all, only the empty room list is written and the form closes.
         If MeineKlassenUNDGloableVariablen.ImeineRäume.Raeume.Count > 0 Then
             For Each ixRaum As MKlassen.cRaum In MeineKlassenUNDGloableVariablen.ImeineRäume.Raeume
                 If ixRaum.PCNamen.Count = 0 Then
@@ -157,6 +160,8 @@ Public Class frmRaumManagement
             For Each ixRaum As MKlassen.cRaum In MeineKlassenUNDGloableVariablen.ImeineRäume.Raeume
                 mCommon.SchreibeLokalenKeyHKCU(MeineKlassenUNDGloableVariablen.gRegistryPfad & "\Raeume", "R:" & ixRaum.RaumName, ixRaum.SavePCsToCSV)
             Next
+        Else
+            mCommon.SchreibeLokalenKeyHKCU(MeineKlassenUNDGloableVariablen.gRegistryPfad & "\Raeume", "Raumname", "")
         End If
         'Form schließen
         Me.Close()

@@ -30,6 +30,20 @@ Public Class DiagnoseTests
             Next
             Assert.Equal({"Labor", "Bibliothek"}, gelesen.Raeume.Select(Function(r) r.RaumName))
             Assert.Equal({"PC1;PC2", "PC3"}, gelesen.Raeume.Select(Function(r) r.SavePCsToCSV()))
+
+            ' Cancel undoes a deleted room; deleting every room and OK stores an empty room list.
+            Dim klicke = Sub(knöpfe As String())
+                             Using g As New frmRaumManagement
+                                 g.Show()
+                                 For Each knopf In knöpfe
+                                     CType(g.Controls.Find(knopf, True)(0), Button).PerformClick()
+                                 Next
+                             End Using
+                         End Sub
+            klicke({"cmdRaumLöschen", "cmdAbbrechen"})
+            Assert.Equal({"Labor:PC1;PC2", "Bibliothek:PC3"}, ImeineRäume.Raeume.Select(Function(r) r.RaumName & ":" & r.SavePCsToCSV()))
+            klicke({"cmdRaumLöschen", "cmdRaumLöschen", "cmdOK"})
+            Assert.Equal("", CStr(LeseLokalenKeyHKCU(gRegistryPfad & "\Raeume", "Raumname")))
         Finally
             f.Dispose()
             ImeineRäume = räumeVorher
