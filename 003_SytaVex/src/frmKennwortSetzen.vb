@@ -222,10 +222,10 @@ Public Class frmKennwortSetzen
                                                         "$disable = 2" & vbNewLine &
                                                         "$account = [ADSI](""WinNT://""+$c+""/$user, user"")" & vbNewLine
                             If radAktivieren.Checked = True Then
-                                ScriptAktivDeaktivi = ScriptAktivDeaktivi & "$account.userflags = $enable" & vbNewLine
+                                ScriptAktivDeaktivi = ScriptAktivDeaktivi & "$account.userflags = ($account.userflags.value -bor $enable) -band -bnot $disable" & vbNewLine
                                 AktivDeaktvi = "aktiviert"
                             Else
-                                ScriptAktivDeaktivi = ScriptAktivDeaktivi & "$account.userflags = $disable" & vbNewLine
+                                ScriptAktivDeaktivi = ScriptAktivDeaktivi & "$account.userflags = $account.userflags.value -bor $disable" & vbNewLine
                                 AktivDeaktvi = "deaktiviert"
                             End If
                             ScriptAktivDeaktivi = ScriptAktivDeaktivi & "$Account.SetInfo()"
