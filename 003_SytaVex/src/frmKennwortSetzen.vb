@@ -144,8 +144,10 @@ Public Class frmKennwortSetzen
                                     End If
 
                                 Else
+                                    txtMeldung &= comp & ": Fehler beim Setzen des Kennworts"
                                     FirmKennFehler = "Fehler: " & Pipeline4Ergebnis.item(0).ToString
                                 End If
+                                If FirmKennFehler <> "" Then mCommon.SchreibeLogDatei("'Kennwort setzen' (Kennwort setzen) " & comp & " Benutzer:" & User & vbNewLine & FirmKennFehler, mCommon.ELogÜberschrift.Fehler)
 
 
                             Catch ex As Exception
