@@ -200,9 +200,9 @@ Public Module MKlassen
                     Exit Sub
                 End If
 
-                ' Filter entries are prefixes separated by ";". An empty entry, for example one
-                ' from a trailing ";", matches every address, because every string starts with "".
-                Dim filterListe As List(Of String) = FilterCSV.Split(";"c).ToList
+                ' Filter entries are prefixes separated by ";". Empty entries, for example one from
+                ' a trailing ";", are dropped, because every address starts with "".
+                Dim filterListe As List(Of String) = FilterCSV.Split({";"c}, StringSplitOptions.RemoveEmptyEntries).ToList
                 For Each filter As String In filterListe
                     If MACAdresse.StartsWith(filter) Then
                         gefiltert = True

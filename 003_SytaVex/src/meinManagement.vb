@@ -333,7 +333,7 @@ Public Module meinManagement
     Public Function ErmittleMACAdress(Computer As MKlassen.cComputer, ComputerMussVorherGepingtWerden As Boolean) As String
         Dim MacAdressen As String = ""
         Dim ZuIgnorierendeKarte As Boolean
-        Dim ZuIgnorierendeKarten() As String = Split(gMACAdapterFilter, ";")
+        Dim ZuIgnorierendeKarten() As String = gMACAdapterFilter.Split({";"c}, StringSplitOptions.RemoveEmptyEntries)
         If ComputerMussVorherGepingtWerden Then
             ping(Computer.Name, True)
             If Not Computer.Status = MKlassen.EComputerStatus.Eingeschaltet Then Return ""

@@ -46,6 +46,11 @@ Public Class CommonTests
         Assert.True(nurGefiltert.IstMACBekannt)
         Assert.Null(nurGefiltert.MACAdressen)
         Assert.Equal("", nurGefiltert.GetMACsAlsCsv)
+
+        ' A filter ending with its separator filters only by its entries.
+        Dim mitSemikolon As New cNetworkInfo
+        mitSemikolon.AddMACsAlsCsv("00:11:22:33:44:55", "0A:00:27;")
+        Assert.Equal("00:11:22:33:44:55", mitSemikolon.GetMACsAlsCsv)
     End Sub
 
     <Theory>
