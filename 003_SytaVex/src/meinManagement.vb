@@ -217,7 +217,7 @@ Public Module meinManagement
                 For j As Integer = LBound(meineDomäneSuffix) To UBound(meineDomäneSuffix)
                     IP = meineDomäneSuffix(3) & "." & meineDomäneSuffix(2) & "." & meineDomäneSuffix(1) & "." & meineDomäneSuffix(0)
                 Next
-                myComp = MeineKlassenUNDGloableVariablen.ImeineComputer.Find(Function(x) x.Name = CompShortname)
+                myComp = MeineKlassenUNDGloableVariablen.ImeineComputer.Find(Function(x) x.Name.ToUpper = CompShortname.ToUpper)
                 If Not myComp Is Nothing Then
 
                     If myComp.NetzwerkInfo.IPAdress <> "" Then
