@@ -516,7 +516,12 @@ Public Class frmSoftware
         msPath = New System.Management.ManagementPath("\\" & machineName & "\root\cimv2")
 
         msScope = New System.Management.ManagementScope(msPath, connScope)
-        msScope.Connect()
+        Try
+            msScope.Connect()
+        Catch ex As Exception
+            SchreibeLogDatei("Ermitteln der Software " & machineName & " " & ex.ToString, eLogÜberschrift.Fehler)
+            Return -2
+        End Try
 
         If msScope.IsConnected = False Then
             SchreibeLogDatei("Ermitteln der Software " & machineName & ": Kann keine Verbindung zum WMI Namespace aufnehmen", eLogÜberschrift.Fehler)
