@@ -653,7 +653,8 @@ Public Class frmSoftware
 
     ''' <summary>
     ''' The combined text is Positiv, Neutral and Critical. Afterwards the list is read again; if
-    ''' the listing worker is still busy, RunWorkerAsync throws and the re-read is skipped.
+    ''' the listing worker is still busy, RunWorkerAsync throws and the re-read is skipped. The grid
+    ''' lets go of the list first, because the worker clears and refills it.
     ''' </summary>
     Private Sub bgWorkerDeinstallieren_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgWorkerDeinstallieren.RunWorkerCompleted
         Dim meineMeldungen As CMeldungen = e.Result
@@ -662,6 +663,7 @@ Public Class frmSoftware
         MyFrmMeldung.Show()
 
         Try
+            dataG1.DataSource = Nothing
             bgWorkerSoftwareAuflisten.RunWorkerAsync()
         Catch
         End Try
