@@ -208,6 +208,8 @@ Public Class frmRemoteLog
 	End Sub
 
 	Private Sub chkFehler_CheckedChanged(sender As Object, e As EventArgs)
+		' While a query still appends to Liste, its completion sorts and filters with the new choice.
+		If Me.bgWorker.IsBusy Or Me.bgWorkerSchritt2.IsBusy Then Exit Sub
 		sortiere(eEreignisSortierung.TimeGenerated)
 		WeiseDatenGridZu()
 	End Sub
@@ -351,6 +353,7 @@ Public Class frmRemoteLog
     ''' these numbers.
     ''' </summary>
     Private Sub DataGridView1_ColumnHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView1.ColumnHeaderMouseClick
+		If Me.bgWorker.IsBusy Or Me.bgWorkerSchritt2.IsBusy Then Exit Sub
 
 		Me.DataGridView1.Columns("TimeGenerated").HeaderCell.SortGlyphDirection = Windows.Forms.SortOrder.None
 		Me.DataGridView1.Columns("EventCode").HeaderCell.SortGlyphDirection = Windows.Forms.SortOrder.None
