@@ -110,7 +110,8 @@ Public Class frmAnmeldeSnapShot
                 If liste.Count > 0 Then
                     WeiseDatenGridZu()
                 Else
-                    ' Tabelle ist leer
+                    ' Tabelle ist leer: the rows of the last load go too.
+                    dgV1.DataSource = Nothing
                 End If
             Case Else
                 ' The read result is logged as its numeric enum value.

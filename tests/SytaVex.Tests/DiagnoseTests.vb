@@ -106,6 +106,12 @@ Public Class DiagnoseTests
             f.alleAnzeigen = True
             f.LogAnzeigen()
             Assert.Equal({"PC1", "PC2"}, f.liste.Select(Function(x) x.Computer).OrderBy(Function(x) x))
+
+            ' Two weeks with no entry in them leaves no rows of the last load in the grid.
+            File.WriteAllText(Path.Combine(ordner, "TJs AnmeldeSnapShot", "AnmeldeSnapShots.txt"), CStr(Now.AddDays(-30)) & ";PC2;anna" & vbCrLf)
+            f.alleAnzeigen = False
+            f.LogAnzeigen()
+            Assert.Empty(CType(f.Controls.Find("dgV1", True)(0), DataGridView).Rows)
         Finally
             f.Dispose()
             LogfilePfad = logVorher
